@@ -1,0 +1,300 @@
+Partial Class TaskBarForm
+
+#Region " Windows Form Designer generated code "
+
+    Public Sub New()
+        MyBase.New()
+
+        InitializeComponent()
+
+    End Sub
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents pnlMsg As System.Windows.Forms.Panel
+    Friend WithEvents Bar1 As DevExpress.XtraBars.Bar
+    Friend WithEvents seCount As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents btnSave As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents ToolTipController As DevExpress.Utils.ToolTipController
+    Friend WithEvents meInfo As System.Windows.Forms.RichTextBox
+    Friend WithEvents pnlCount As System.Windows.Forms.Panel
+    Friend WithEvents statusInfo As DevExpress.XtraBars.BarStaticItem
+    Friend WithEvents imlTree As System.Windows.Forms.ImageList
+    Friend WithEvents barProgress As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents pBar As DevExpress.XtraEditors.Repository.RepositoryItemProgressBar
+    Friend WithEvents LabelGradient3 As LabelGradient.LabelGradient
+    Friend WithEvents LabelGradient1 As LabelGradient.LabelGradient
+    Friend WithEvents chkTweak As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents tvTweaks As System.Windows.Forms.TreeView
+
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(TaskBarForm))
+        Me.pnlMsg = New System.Windows.Forms.Panel()
+        Me.meInfo = New System.Windows.Forms.RichTextBox()
+        Me.chkTweak = New DevExpress.XtraEditors.CheckEdit()
+        Me.pnlCount = New System.Windows.Forms.Panel()
+        Me.seCount = New DevExpress.XtraEditors.SpinEdit()
+        Me.btnSave = New DevExpress.XtraEditors.SimpleButton()
+        Me.imlTree = New System.Windows.Forms.ImageList(Me.components)
+        Me.tvTweaks = New System.Windows.Forms.TreeView()
+        Me.LabelGradient3 = New LabelGradient.LabelGradient()
+        Me.LabelGradient1 = New LabelGradient.LabelGradient()
+        Me.ToolTipController = New DevExpress.Utils.ToolTipController(Me.components)
+        Me.Bar1 = New DevExpress.XtraBars.Bar()
+        Me.statusInfo = New DevExpress.XtraBars.BarStaticItem()
+        Me.barProgress = New DevExpress.XtraBars.BarEditItem()
+        Me.pBar = New DevExpress.XtraEditors.Repository.RepositoryItemProgressBar()
+        CType(Me.baseBarManager, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pnlPage.SuspendLayout()
+        Me.pnlHeader.SuspendLayout()
+        Me.pnlMsg.SuspendLayout()
+        CType(Me.chkTweak.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pnlCount.SuspendLayout()
+        CType(Me.seCount.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.pBar, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'baseBarManager
+        '
+        Me.baseBarManager.Bars.AddRange(New DevExpress.XtraBars.Bar() {Me.Bar1})
+        Me.baseBarManager.Images = Me.imlTree
+        Me.baseBarManager.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.statusInfo, Me.barProgress})
+        Me.baseBarManager.MaxItemId = 2
+        Me.baseBarManager.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.pBar})
+        Me.baseBarManager.StatusBar = Me.Bar1
+        Me.baseBarManager.ToolTipController = Me.ToolTipController
+        '
+        'lPluginTitle
+        '
+        Me.lPluginTitle.Name = "lPluginTitle"
+        Me.lPluginTitle.Text = "TaskBar Tweaks"
+        '
+        'pnlPage
+        '
+        Me.pnlPage.Controls.Add(Me.tvTweaks)
+        Me.pnlPage.Controls.Add(Me.LabelGradient1)
+        Me.pnlPage.Controls.Add(Me.LabelGradient3)
+        Me.pnlPage.Controls.Add(Me.pnlMsg)
+        Me.pnlPage.DockPadding.All = 3
+        Me.pnlPage.Name = "pnlPage"
+        Me.pnlPage.Size = New System.Drawing.Size(538, 450)
+        Me.pnlPage.TabIndex = 0
+        '
+        'picPluginGraphic
+        '
+        Me.picPluginGraphic.Image = CType(resources.GetObject("picPluginGraphic.Image"), System.Drawing.Image)
+        Me.picPluginGraphic.Name = "picPluginGraphic"
+        '
+        'pnlHeader
+        '
+        Me.pnlHeader.DockPadding.All = 4
+        Me.pnlHeader.Name = "pnlHeader"
+        '
+        'pnlMsg
+        '
+        Me.pnlMsg.BackColor = System.Drawing.SystemColors.Control
+        Me.pnlMsg.Controls.Add(Me.meInfo)
+        Me.pnlMsg.Controls.Add(Me.chkTweak)
+        Me.pnlMsg.Controls.Add(Me.pnlCount)
+        Me.pnlMsg.Controls.Add(Me.btnSave)
+        Me.pnlMsg.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.pnlMsg.DockPadding.All = 4
+        Me.pnlMsg.Location = New System.Drawing.Point(3, 343)
+        Me.pnlMsg.Name = "pnlMsg"
+        Me.pnlMsg.Size = New System.Drawing.Size(532, 104)
+        Me.pnlMsg.TabIndex = 35
+        '
+        'meInfo
+        '
+        Me.meInfo.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+        Me.meInfo.BackColor = System.Drawing.SystemColors.Window
+        Me.meInfo.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.meInfo.ForeColor = System.Drawing.Color.Black
+        Me.meInfo.Location = New System.Drawing.Point(168, 5)
+        Me.meInfo.Name = "meInfo"
+        Me.meInfo.ReadOnly = True
+        Me.meInfo.Size = New System.Drawing.Size(358, 93)
+        Me.meInfo.TabIndex = 30
+        Me.meInfo.TabStop = False
+        Me.meInfo.Text = ""
+        '
+        'chkTweak
+        '
+        Me.chkTweak.Location = New System.Drawing.Point(8, 2)
+        Me.chkTweak.Name = "chkTweak"
+        Me.chkTweak.Properties.Caption = "Tweak is enabled"
+        Me.chkTweak.Properties.Enabled = False
+        Me.chkTweak.Properties.Style = New DevExpress.Utils.ViewStyle("ControlStyle", Nothing, New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte)), "", DevExpress.Utils.StyleOptions.StyleEnabled, True, False, False, CType(0, DevExpress.Utils.HorzAlignment), CType(2, DevExpress.Utils.VertAlignment), Nothing, System.Drawing.SystemColors.Control, System.Drawing.SystemColors.ControlText)
+        Me.chkTweak.Properties.StyleDisabled = New DevExpress.Utils.ViewStyle("ControlStyleDisabled", Nothing, New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte)), "", CType(35, DevExpress.Utils.StyleOptions), True, False, False, CType(0, DevExpress.Utils.HorzAlignment), CType(2, DevExpress.Utils.VertAlignment), Nothing, System.Drawing.SystemColors.Control, System.Drawing.SystemColors.ControlDarkDark)
+        Me.chkTweak.Size = New System.Drawing.Size(152, 22)
+        Me.chkTweak.TabIndex = 53
+        Me.chkTweak.Visible = False
+        '
+        'pnlCount
+        '
+        Me.pnlCount.Controls.Add(Me.seCount)
+        Me.pnlCount.Location = New System.Drawing.Point(8, 2)
+        Me.pnlCount.Name = "pnlCount"
+        Me.pnlCount.Size = New System.Drawing.Size(136, 32)
+        Me.pnlCount.TabIndex = 59
+        Me.pnlCount.Visible = False
+        '
+        'seCount
+        '
+        Me.seCount.EditValue = 0
+        Me.seCount.Location = New System.Drawing.Point(5, 5)
+        Me.seCount.Name = "seCount"
+        Me.seCount.Properties.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.Simple
+        Me.seCount.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
+        Me.seCount.Properties.Style = New DevExpress.Utils.ViewStyle("ControlStyle", Nothing, New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte)), "", DevExpress.Utils.StyleOptions.StyleEnabled, True, False, False, CType(0, DevExpress.Utils.HorzAlignment), CType(2, DevExpress.Utils.VertAlignment), Nothing, System.Drawing.SystemColors.Window, System.Drawing.SystemColors.WindowText)
+        Me.seCount.Properties.UseCtrlIncrement = False
+        Me.seCount.Size = New System.Drawing.Size(123, 22)
+        Me.seCount.TabIndex = 72
+        '
+        'btnSave
+        '
+        Me.btnSave.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btnSave.Enabled = False
+        Me.btnSave.Location = New System.Drawing.Point(8, 72)
+        Me.btnSave.Name = "btnSave"
+        Me.btnSave.Size = New System.Drawing.Size(136, 23)
+        Me.btnSave.Style = New DevExpress.Utils.ViewStyle("ControlStyle", Nothing, New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte)), "", DevExpress.Utils.StyleOptions.StyleEnabled, True, False, False, CType(2, DevExpress.Utils.HorzAlignment), CType(2, DevExpress.Utils.VertAlignment), Nothing, System.Drawing.Color.White, System.Drawing.SystemColors.ControlText)
+        Me.btnSave.TabIndex = 54
+        Me.btnSave.Text = "&Save Changes"
+        Me.btnSave.Visible = False
+        '
+        'imlTree
+        '
+        Me.imlTree.ColorDepth = System.Windows.Forms.ColorDepth.Depth32Bit
+        Me.imlTree.ImageSize = New System.Drawing.Size(16, 16)
+        Me.imlTree.ImageStream = CType(resources.GetObject("imlTree.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imlTree.TransparentColor = System.Drawing.Color.Transparent
+        '
+        'tvTweaks
+        '
+        Me.tvTweaks.BackColor = System.Drawing.Color.White
+        Me.tvTweaks.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.tvTweaks.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tvTweaks.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.tvTweaks.ForeColor = System.Drawing.Color.Black
+        Me.tvTweaks.HideSelection = False
+        Me.tvTweaks.ImageList = Me.imlTree
+        Me.tvTweaks.Location = New System.Drawing.Point(3, 26)
+        Me.tvTweaks.Name = "tvTweaks"
+        Me.tvTweaks.ShowLines = False
+        Me.tvTweaks.ShowPlusMinus = False
+        Me.tvTweaks.ShowRootLines = False
+        Me.tvTweaks.Size = New System.Drawing.Size(532, 294)
+        Me.tvTweaks.TabIndex = 36
+        '
+        'LabelGradient3
+        '
+        Me.LabelGradient3.BorderStyle = System.Windows.Forms.Border3DStyle.Etched
+        Me.LabelGradient3.Dock = System.Windows.Forms.DockStyle.Top
+        Me.LabelGradient3.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LabelGradient3.ForeColor = System.Drawing.SystemColors.ActiveCaptionText
+        Me.LabelGradient3.GradientColorOne = System.Drawing.SystemColors.ActiveCaption
+        Me.LabelGradient3.GradientColorTwo = System.Drawing.SystemColors.InactiveCaption
+        Me.LabelGradient3.Image = CType(resources.GetObject("LabelGradient3.Image"), System.Drawing.Image)
+        Me.LabelGradient3.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.LabelGradient3.Location = New System.Drawing.Point(3, 3)
+        Me.LabelGradient3.Name = "LabelGradient3"
+        Me.LabelGradient3.Size = New System.Drawing.Size(532, 23)
+        Me.LabelGradient3.TabIndex = 57
+        Me.LabelGradient3.Text = "       Available Tweaks"
+        Me.LabelGradient3.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'LabelGradient1
+        '
+        Me.LabelGradient1.BorderStyle = System.Windows.Forms.Border3DStyle.Etched
+        Me.LabelGradient1.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.LabelGradient1.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LabelGradient1.ForeColor = System.Drawing.SystemColors.ActiveCaptionText
+        Me.LabelGradient1.GradientColorOne = System.Drawing.SystemColors.ActiveCaption
+        Me.LabelGradient1.GradientColorTwo = System.Drawing.SystemColors.InactiveCaption
+        Me.LabelGradient1.Image = CType(resources.GetObject("LabelGradient1.Image"), System.Drawing.Image)
+        Me.LabelGradient1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.LabelGradient1.Location = New System.Drawing.Point(3, 320)
+        Me.LabelGradient1.Name = "LabelGradient1"
+        Me.LabelGradient1.Size = New System.Drawing.Size(532, 23)
+        Me.LabelGradient1.TabIndex = 58
+        Me.LabelGradient1.Text = "       Tweak Options && Information"
+        Me.LabelGradient1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'ToolTipController
+        '
+        Me.ToolTipController.Rounded = True
+        Me.ToolTipController.ShowBeak = True
+        Me.ToolTipController.Style = New DevExpress.Utils.ViewStyle("ToolTip style", Nothing, New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte)), "", CType(1023, DevExpress.Utils.StyleOptions), True, True, False, CType(0, DevExpress.Utils.HorzAlignment), CType(2, DevExpress.Utils.VertAlignment), Nothing, System.Drawing.SystemColors.Window, System.Drawing.SystemColors.WindowText)
+        '
+        'Bar1
+        '
+        Me.Bar1.Appearance.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Bar1.Appearance.Options.UseFont = True
+        Me.Bar1.BarName = "Custom 1"
+        Me.Bar1.CanDockStyle = DevExpress.XtraBars.BarCanDockStyle.Bottom
+        Me.Bar1.DockCol = 0
+        Me.Bar1.DockRow = 0
+        Me.Bar1.DockStyle = DevExpress.XtraBars.BarDockStyle.Bottom
+        Me.Bar1.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.statusInfo), New DevExpress.XtraBars.LinkPersistInfo(Me.barProgress)})
+        Me.Bar1.OptionsBar.AllowQuickCustomization = False
+        Me.Bar1.OptionsBar.DrawDragBorder = False
+        Me.Bar1.OptionsBar.UseWholeRow = True
+        Me.Bar1.Text = "Custom 1"
+        '
+        'statusInfo
+        '
+        Me.statusInfo.AutoSize = DevExpress.XtraBars.BarStaticItemSize.Spring
+        Me.statusInfo.Border = DevExpress.XtraEditors.Controls.BorderStyles.Simple
+        Me.statusInfo.Id = 0
+        Me.statusInfo.Name = "statusInfo"
+        Me.statusInfo.PaintStyle = DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph
+        Me.statusInfo.TextAlignment = System.Drawing.StringAlignment.Near
+        Me.statusInfo.Width = 32
+        '
+        'barProgress
+        '
+        Me.barProgress.Border = DevExpress.XtraEditors.Controls.BorderStyles.Simple
+        Me.barProgress.Caption = "Progress: "
+        Me.barProgress.Edit = Me.pBar
+        Me.barProgress.Id = 1
+        Me.barProgress.Name = "barProgress"
+        Me.barProgress.PaintStyle = DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph
+        Me.barProgress.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
+        Me.barProgress.Width = 75
+        '
+        'pBar
+        '
+        Me.pBar.Name = "pBar"
+        '
+        'TaskBarForm
+        '
+        Me.Name = "TaskBarForm"
+        CType(Me.baseBarManager, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pnlPage.ResumeLayout(False)
+        Me.pnlHeader.ResumeLayout(False)
+        Me.pnlMsg.ResumeLayout(False)
+        CType(Me.chkTweak.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pnlCount.ResumeLayout(False)
+        CType(Me.seCount.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.pBar, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+#End Region
+
+End Class
