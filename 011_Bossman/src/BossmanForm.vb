@@ -476,6 +476,20 @@ Imports System.Drawing.Imaging
     End Sub
 
     ''' <summary>
+    ''' Loads Plugins\name and registers its pages with the page manager: one instance of each public
+    ''' Control type in it that implements IPropertyPage. The section's page list starts anew.
+    ''' </summary>
+    Private Sub LoadPropertyPages(ByVal name As String)
+        propertyPages = New ArrayList
+        Dim plugin As [Assembly] = [Assembly].LoadFrom(IO.Path.Combine(plugInPath, name))
+        For Each t As Type In plugin.GetExportedTypes()
+            If Not t.IsAbstract AndAlso GetType(Control).IsAssignableFrom(t) AndAlso GetType(IPropertyPage).IsAssignableFrom(t) Then
+                manager.RegisterPropertyPage(CType(Activator.CreateInstance(t), Control))
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Every hosted page must derive from Control. Controls.Clear removes the previous page from
     ''' the panel without disposing it. The instance lives on in its tree node's tag, so selecting
     ''' that node again re-hosts the same object with its state intact.
@@ -658,6 +672,8 @@ Imports System.Drawing.Imaging
                 If table.GetInt32("programTop") = 0 Then
                     StartPosition = FormStartPosition.CenterScreen
                 Else
+                    ' Manual, or the designer's CenterScreen would move the window after Load.
+                    StartPosition = FormStartPosition.Manual
                     Me.Top = table.GetInt32("programTop")
                     Me.Left = table.GetInt32("programLeft")
                     Me.Width = table.GetInt32("programWidth")
@@ -875,24 +891,24 @@ Imports System.Drawing.Imaging
         Dim newProc As New Process
         ' Starts another copy of this program. Every copy reads and writes the same data\boss.vdb
         ' file. Process.Start throws if the executable is missing from the startup folder.
-        Dim newBoss As Process = Process.Start(Application.StartupPath + "\Bossman.exe")
+        Dim newBoss As Process = Process.Start(IO.Path.Combine(Application.StartupPath, "Bossman.exe"))
     End Sub
 
     Private Sub miSysMon_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles miSysMon.ItemClick
         Dim newProc As New Process
         ' Each Tools item launches a separate executable from the startup folder. The launched
         ' process is not tracked after it starts.
-        Dim newSysMon As Process = Process.Start(Application.StartupPath + "\stSysMon.exe")
+        Dim newSysMon As Process = Process.Start(IO.Path.Combine(Application.StartupPath, "stSysMon.exe"))
     End Sub
 
     Private Sub miFolderGuard_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles miFolderGuard.ItemClick
         Dim newProc As New Process
-        Dim newGuard As Process = Process.Start(Application.StartupPath + "\stBossFolderGuard.exe")
+        Dim newGuard As Process = Process.Start(IO.Path.Combine(Application.StartupPath, "stBossFolderGuard.exe"))
     End Sub
 
     Private Sub miShareMonitor_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles miShareMonitor.ItemClick
         Dim newProc As New Process
-        Dim newSMonitor As Process = Process.Start(Application.StartupPath + "\stNetConOne.exe")
+        Dim newSMonitor As Process = Process.Start(IO.Path.Combine(Application.StartupPath, "stNetConOne.exe"))
     End Sub
 
     Private Sub miAbout_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles miAbout.ItemClick

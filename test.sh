@@ -1,0 +1,12 @@
+#!/bin/sh
+# Builds everything and runs the tests under Xvfb. The tests run from a fresh copy of bin/ (they change
+# its databases), as a new user: HOME and Mono's machine registry are empty folders of that copy.
+set -e
+cd "$(dirname "$0")"
+dotnet build Boss.slnx -nologo -v q -clp:ErrorsOnly
+run=$(mktemp -d /tmp/boss-tests.XXXXXX)
+cp -r bin/. "$run/"
+cp -r tests/bin/. "$run/"
+mkdir -p "$run/home" "$run/machine-registry"
+export HOME="$run/home" MONO_REGISTRY_PATH="$run/machine-registry" MONO_IOMAP=all PATH="$PWD/stubs/bin:$PATH"
+xvfb-run -a -s "-screen 0 1280x1024x24" mono "$run/xunit.console.exe" "$run/BossTests.dll" -parallel none -appdomains denied -noshadow "$@"

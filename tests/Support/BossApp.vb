@@ -1,0 +1,54 @@
+''' <summary>Starts and drives the main program's window as a user does.</summary>
+Public Module BossApp
+    Public Const MadeUpKey As String = "ABCD-1234-EFGH-5678"
+
+    ''' <summary>
+    ''' Opens the main window: the licence dialog comes up, a made-up key is typed and refused, the dialog
+    ''' is closed, and the trial message is answered. Returns the window once shown.
+    ''' </summary>
+    Public Function Start() As Bossman.BossmanForm
+        Dialogs.Handle(AddressOf TypeKey)
+        Dim f As New Bossman.BossmanForm
+        f.Show()
+        WaitUntil(Function() f.Visible)
+        Return f
+    End Function
+
+    Private Function TypeKey(ByVal f As Form) As Boolean
+        If f.GetType().Name <> "LicenseInstallForm" Then Return False
+        f.Controls.Find("txtKey", True)(0).Text = MadeUpKey
+        Dim install As Button = DirectCast(f.Controls.Find("btnInstall", True)(0), Button)
+        f.BeginInvoke(New MethodInvoker(AddressOf install.PerformClick))
+        Dialogs.Handle(Function(g As Form)
+                           If g IsNot f OrElse Not Dialogs.Saw(MadeUpKey) Then Return False
+                           f.DialogResult = DialogResult.Cancel
+                           Return True
+                       End Function)
+        Return True
+    End Function
+
+    ''' <summary>The section tree's node at the path of node texts under the root.</summary>
+    Public Function Node(ByVal f As Form, ByVal ParamArray path() As String) As TreeNode
+        Dim nodes As TreeNodeCollection = Member(Of TreeView)(f, "tvMainSections").Nodes(0).Nodes
+        Dim found As TreeNode = Nothing
+        For Each text As String In path
+            found = Nothing
+            For Each n As TreeNode In nodes
+                If n.Text = text Then found = n
+            Next
+            If found Is Nothing Then Throw New ArgumentException("No section node " & text)
+            found.Expand()
+            nodes = found.Nodes
+        Next
+        Return found
+    End Function
+
+    ''' <summary>Expands the headings on the path and selects its page; returns the page the window hosts.</summary>
+    Public Function OpenPage(ByVal f As Form, ByVal ParamArray path() As String) As Control
+        Dim page As TreeNode = Node(f, path)
+        Member(Of TreeView)(f, "tvMainSections").SelectedNode = page
+        Dim panel As Panel = Member(Of Panel)(f, "pnlBase")
+        WaitUntil(Function() panel.Controls.Count > 0)
+        Return panel.Controls(0)
+    End Function
+End Module
