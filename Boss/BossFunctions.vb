@@ -46,9 +46,18 @@ Public NotInheritable Class BossFunctions
         Return ""
     End Function
 
-    ''' <summary>Opens the file with the program the desktop gives it.</summary>
+    ''' <summary>
+    ''' Opens the file with the program the desktop gives it. Where the runtime's shell cannot open a
+    ''' document (Mono on Linux never reaches the desktop's opener), xdg-open is asked directly.
+    ''' </summary>
     Public Shared Sub OpenFile(ByVal path As String)
-        Process.Start(path)
+        Try
+            Process.Start(path)
+        Catch ex As System.ComponentModel.Win32Exception
+            Dim opener As New ProcessStartInfo("xdg-open", """" & path.Replace("\"c, IO.Path.DirectorySeparatorChar) & """")
+            opener.UseShellExecute = False
+            Process.Start(opener)
+        End Try
     End Sub
 
     ''' <summary>
