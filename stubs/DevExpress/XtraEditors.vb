@@ -283,41 +283,18 @@ Namespace DevExpress.XtraEditors.Repository
     Public Class RepositoryItemSpinEdit
         Inherits RepositoryItem
 
-        Private mMin, mMax As Decimal
         Public UseCtrlIncrement As Boolean
 
-        ''' <summary>MinValue and MaxValue both 0 (the default) mean no limits.</summary>
-        Public Property MinValue() As Decimal
-            Get
-                Return mMin
-            End Get
-            Set(ByVal value As Decimal)
-                mMin = value
-                ApplyRange()
-            End Set
-        End Property
+        ''' <summary>
+        ''' The range of what the user types or spins to; a value set in code is taken as it is. Both 0 (the
+        ''' default) mean no limits.
+        ''' </summary>
+        Public MinValue, MaxValue As Decimal
 
-        Public Property MaxValue() As Decimal
-            Get
-                Return mMax
-            End Get
-            Set(ByVal value As Decimal)
-                mMax = value
-                ApplyRange()
-            End Set
-        End Property
-
-        Friend Sub ApplyRange()
-            Dim spin As NumericUpDown = TryCast(OwnerEdit, NumericUpDown)
-            If spin Is Nothing Then Return
-            If mMin = 0 AndAlso mMax = 0 Then
-                spin.Minimum = Decimal.MinValue
-                spin.Maximum = Decimal.MaxValue
-            Else
-                spin.Minimum = mMin
-                spin.Maximum = mMax
-            End If
-        End Sub
+        Friend Function Limit(ByVal value As Decimal) As Decimal
+            If MinValue = 0 AndAlso MaxValue = 0 Then Return value
+            Return Math.Max(MinValue, Math.Min(MaxValue, value))
+        End Function
     End Class
 
     Public Class RepositoryItemCheckEdit
@@ -637,6 +614,7 @@ Namespace DevExpress.XtraEditors
 
     ''' <summary>
     ''' A NumericUpDown; EditValue is a Decimal. EditValueChanging comes before each change and may cancel it.
+    ''' Text set in code (a keypad appending to it) stays as written until the value is read.
     ''' </summary>
     Public Class SpinEdit
         Inherits NumericUpDown
@@ -647,9 +625,12 @@ Namespace DevExpress.XtraEditors
         Public Event EditValueChanging As ChangingEventHandler
         Public Event EditValueChanged As EventHandler
 
+        Private settingText As Boolean
+
         Public Sub New()
             mProperties.OwnerEdit = Me
-            mProperties.ApplyRange()
+            Minimum = Decimal.MinValue
+            Maximum = Decimal.MaxValue
         End Sub
 
         <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)> _
@@ -679,30 +660,42 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
+        Public Overrides Property Text() As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(ByVal value As String)
+                settingText = True
+                MyBase.Text = value
+                settingText = False
+            End Set
+        End Property
+
+        ''' <summary>Shows the value with as many decimals as it holds (1.5 typed shows as 1.5).</summary>
         Private Sub ChangeTo(ByVal newValue As Decimal)
-            newValue = Math.Max(Minimum, Math.Min(Maximum, newValue))
-            If newValue = Value Then
-                UpdateEditText()
-                Return
+            If newValue <> Value Then
+                Dim e As New ChangingEventArgs(Value, newValue)
+                RaiseEvent EditValueChanging(Me, e)
+                If Not e.Cancel Then Value = newValue
             End If
-            Dim e As New ChangingEventArgs(Value, newValue)
-            RaiseEvent EditValueChanging(Me, e)
-            If Not e.Cancel Then Value = newValue
+            DecimalPlaces = (Decimal.GetBits(Value)(3) >> 16) And &HFF
             UpdateEditText()
         End Sub
 
         Public Overrides Sub UpButton()
-            ChangeTo(Value + Increment)
+            ChangeTo(mProperties.Limit(Value + Increment))
         End Sub
 
         Public Overrides Sub DownButton()
-            ChangeTo(Value - Increment)
+            ChangeTo(mProperties.Limit(Value - Increment))
         End Sub
 
         Protected Overrides Sub ValidateEditText()
+            If settingText Then Return
+            UserEdit = False
             Dim typed As Decimal
             If Decimal.TryParse(Text, typed) Then
-                ChangeTo(typed)
+                ChangeTo(mProperties.Limit(typed))
             Else
                 UpdateEditText()
             End If
