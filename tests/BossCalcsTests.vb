@@ -20,6 +20,8 @@ Public Class BossCalcsTests
     <Fact> Public Sub ConvertShowsTheResultAndTheSummary()
         Ui.Run(Sub()
                    Dim page As Control = OpenConverter()
+                   Member(Of Button)(page, "btnConvert").PerformClick()
+                   Assert.Equal("1.0000 Bytes", Member(Of TextEdit)(page, "tResult").Text)
                    Convert(page, 5D, 2, 1)
                    Assert.Equal("5120 Kilobytes (KB)", Member(Of TextEdit)(page, "tResult").Text)
                    Dim summary() As String = Member(Of MemoEdit)(page, "tPaper").Lines.Where(Function(l) l <> "").ToArray()

@@ -101,7 +101,7 @@ Public Class XpFirewallLogClass
     Public Sub FillDatasource()
         ' The parent of the System folder is the Windows folder. For example, C:\Windows\System32
         ' gives C:\Windows\pfirewall.log.
-        Dim strWinDir As DirectoryInfo = New DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.System))
+        Dim strWinDir As DirectoryInfo = New DirectoryInfo(Boss.BossFunctions.SpecialFolderPath(Environment.SpecialFolder.System))
         winDir = strWinDir.Parent
         LogFile = winDir.FullName.ToString() & "\pfirewall.log"
         ' The table is built before the file check, so FirewallLog is an empty table rather than

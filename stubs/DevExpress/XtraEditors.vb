@@ -139,8 +139,10 @@ Namespace DevExpress.XtraEditors.Controls
             owner.Items.Add(item)
         End Sub
 
+        ''' <summary>An edit value set before its item was there (as designers do) selects the item.</summary>
         Public Sub AddRange(ByVal items() As Object)
             owner.Items.AddRange(items)
+            If owner.SelectedIndex < 0 AndAlso owner.Items.Contains(owner.Text) Then owner.SelectedItem = owner.Text
         End Sub
 
         Public Sub Clear()
