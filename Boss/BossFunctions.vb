@@ -3,7 +3,7 @@ Imports Microsoft.Win32
 
 ''' <summary>
 ''' Small functions the plugin pages share: stamps for backup names, the user's folders, save dialogs,
-''' opening and saving files, and sizes in words.
+''' grid exports, opening and saving files, and sizes in words.
 ''' </summary>
 Public NotInheritable Class BossFunctions
 
@@ -45,6 +45,11 @@ Public NotInheritable Class BossFunctions
         End Using
         Return ""
     End Function
+
+    ''' <summary>Writes the grid view's columns and rows to the provider's file (text, HTML, Excel or XML).</summary>
+    Public Shared Sub ExportTo(ByVal view As DevExpress.XtraGrid.Views.Base.ColumnView, ByVal provider As DevExpress.XtraExport.ExportProvider)
+        view.ExportTo(provider)
+    End Sub
 
     ''' <summary>
     ''' Opens the file with the program the desktop gives it. Where the runtime's shell cannot open a

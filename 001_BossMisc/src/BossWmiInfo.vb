@@ -149,7 +149,7 @@ Public Class BossWmiInfo
                 ' TotalWidth minus DataWidth gives the check bits. With 0 data bits and 8 total, 8
                 ' - 0 = 8, so every bit is used for error correction.
                 Return "Data width of the physical memory, in bits. A data width of 0 and a total width of 8 would indicate that the memory is solely used to provide error correction bits."
-            Case "dyalightsavings"
+            Case "daylightsavings"
                 ' Only the False case is spelled out. True means daylight saving time is applied.
                 Return "The Enable Daylight Savings Time property indicates whether Daylight Savings time is recognized on this machine." & vbCrLf & vbCrLf & "False - time does not move an hour ahead or behind in the year."
             Case "dblspeedthreshold"

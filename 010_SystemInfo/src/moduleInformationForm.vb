@@ -108,10 +108,9 @@ Public Class moduleInformationForm
                     If MessageBox.Show("File information has been saved to file." & ControlChars.CrLf & "Would you like to preview the saved information?", "CalsaRel BOSS Professional", _
                         MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
                         Dim p As New System.Diagnostics.Process
-                        Dim ps As New ProcessStartInfo(file)
-                        ' Opens the saved file with whatever program Windows associates with its
+                        ' Opens the saved file with whatever program the desktop associates with its
                         ' extension.
-                        Process.Start(ps)
+                        BossFunctions.OpenFile(file)
                     End If
 
                 End If

@@ -13,6 +13,10 @@ Namespace System.Management
             mPath = path
         End Sub
 
+        Public Sub New(ByVal path As String, ByVal options As ConnectionOptions)
+            mPath = path
+        End Sub
+
         ''' <summary>Connects to root\cimv2, the namespace this stand-in serves, where /proc can be read.</summary>
         Public Sub Connect()
             If Not mPath.EndsWith("root\cimv2", StringComparison.OrdinalIgnoreCase) Then
@@ -27,6 +31,10 @@ Namespace System.Management
                 Return mConnected
             End Get
         End Property
+    End Class
+
+    ''' <summary>How to connect (user, password...); the local namespace needs none of it.</summary>
+    Public Class ConnectionOptions
     End Class
 
     Public Class ManagementException
