@@ -414,12 +414,24 @@ Namespace DevExpress.XtraBars
 
         Protected Overrides Function CreateToolStripItem(ByVal inMenu As Boolean, ByVal onStatusBar As Boolean) As ToolStripItem
             If TypeOf mEdit Is RepositoryItemProgressBar Then
-                Dim p As New ToolStripProgressBar
+                Dim p As New StripProgressBar
                 If Width > 0 Then p.Width = Width
                 Return p
             End If
             Return New ToolStripLabel
         End Function
+
+        ''' <summary>
+        ''' Disposed only with its strip: Mono's ToolStripControlHost also disposes its control from the
+        ''' finalizer (a page the window never disposed), off the UI thread, and that fails.
+        ''' </summary>
+        Private Class StripProgressBar
+            Inherits ToolStripProgressBar
+
+            Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+                If disposing Then MyBase.Dispose(disposing)
+            End Sub
+        End Class
 
         Friend Sub Refresh()
             ShowValue(Me, EventArgs.Empty)

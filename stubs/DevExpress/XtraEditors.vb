@@ -701,6 +701,8 @@ Namespace DevExpress.XtraEditors
 
         Protected Overrides Sub ValidateEditText()
             Dim typed As Decimal
+            ' The typed text is taken once: reading Value while UserEdit holds would validate it again.
+            UserEdit = False
             If Decimal.TryParse(Text, typed) Then
                 ChangeTo(typed)
             Else
