@@ -694,6 +694,7 @@ Namespace DevExpress.XtraEditors
 
         Protected Overrides Sub ValidateEditText()
             If settingText Then Return
+            ' The typed text is taken once: reading Value while UserEdit holds would validate it again.
             UserEdit = False
             Dim typed As Decimal
             If Decimal.TryParse(Text, typed) Then
