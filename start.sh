@@ -2,8 +2,26 @@
 # Starts one of the programs from bin/ (build first with ./test.sh or dotnet build Boss.slnx):
 #   ./start.sh            the main program (Bossman)
 #   ./start.sh stSysMon   (or stNetConOne, stBossFolderGuard)
-# The registry keys a Windows installation has are made first (stubs/Desktop/windows-keys.reg).
+# The folders of a Windows installation stand in $BOSS_WINDOWS (by default ~/.local/share/boss-windows):
+# the Windows folder (SystemRoot) and the user's Favorites, Cookies and Startup folders, recorded in the
+# registry where Windows keeps them, a Temp folder as TEMP, and the machine's registry hive. The registry
+# keys a Windows installation has are made too (stubs/Desktop/windows-keys.reg).
 cd "$(dirname "$0")"
-export MONO_IOMAP=all PATH="$PWD/stubs/bin:$PATH"
+win=${BOSS_WINDOWS:-${XDG_DATA_HOME:-$HOME/.local/share}/boss-windows}
+mkdir -p "$win/Windows/system32" "$win/Favorites" "$win/Cookies" "$win/Startup" "$win/Temp"
+export MONO_IOMAP=all PATH="$PWD/stubs/bin:$PATH" TEMP="$win/Temp"
+export MONO_REGISTRY_PATH="${MONO_REGISTRY_PATH:-$win/machine-registry}"
+cat > "$win/folders.reg" <<REG
+Windows Registry Editor Version 5.00
+
+[HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows NT\CurrentVersion]
+"SystemRoot"="$win/Windows"
+
+[HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders]
+"Favorites"="$win/Favorites"
+"Cookies"="$win/Cookies"
+"Startup"="$win/Startup"
+REG
 mono bin/regedit.exe /s stubs/Desktop/windows-keys.reg
+mono bin/regedit.exe /s "$win/folders.reg"
 exec mono "bin/${1:-Bossman}.exe"
