@@ -45,16 +45,7 @@ Public Class SystemInfoTests
     <Fact> Public Sub ExportWritesTheCardAsTextHtmlExcelAndXmlAndOpensIt()
         Ui.Run(Sub()
                    Dim page As Control = OpenMyComputer()
-                   Dim folder As String = NewFolder()
-                   Dim files() As String = {"tbText.txt", "pmiHtml.html", "tbExcel.xls", "pmiXml.xml"}
-                   Dim opened() As String = Opener.Opened(4, Sub()
-                                                                 For i As Integer = 0 To files.Length - 1
-                                                                     files(i) = Path.Combine(folder, files(i))
-                                                                     Dialogs.ChooseFile(files(i))
-                                                                     Ui.ClickItem(page, Path.GetFileNameWithoutExtension(files(i)))
-                                                                 Next
-                                                             End Sub)
-                   Assert.Equal(files, opened)
+                   Dim files() As String = Opener.Exported(page, NewFolder(), "tbText.txt", "pmiHtml.html", "tbExcel.xls", "pmiXml.xml")
                    Dim count As String = Environment.ProcessorCount.ToString()
                    Dim text() As String = File.ReadAllLines(files(0))
                    Dim at As Integer = text(0).IndexOf("Processor Count")

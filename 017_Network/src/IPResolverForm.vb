@@ -177,9 +177,8 @@ Public Class IPResolverForm
             ' No is the default button, so pressing Enter does not open the file.
             If (MessageBox.Show("IP Resolver information has been saved to file." & vbCrLf & "Would you like to preview the saved information?", "CalsaRel BOSS Professional", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes) Then
                 Dim oProcess As New Process()
-                Dim oInfo As New ProcessStartInfo(fileSpec)
-                ' Opens the saved file with the shell's default program for its extension.
-                Process.Start(oInfo)
+                ' Opens the saved file with the desktop's default program for its extension.
+                Boss.BossFunctions.OpenFile(fileSpec)
             End If
         End If
 

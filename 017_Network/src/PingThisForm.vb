@@ -156,8 +156,7 @@ Public Class PingThisForm
             = Windows.Forms.DialogResult.Yes Then
                 Dim prcShowSavedFile As New Process
                 ' This opens the saved file in whatever program is associated with its extension.
-                Dim prcShowSavedFileInfo As New ProcessStartInfo(fileToSave)
-                Process.Start(prcShowSavedFileInfo)
+                OpenFile(fileToSave)
             End If
         End If
     End Sub

@@ -79,8 +79,10 @@ Public Class WhoIsForm
         ' Both the success and the failure paths below turn the button back on.
         btnLookup.Enabled = False
 
-        'Get current server details
+        'Get current server details: the host program's setting WhoIsServer, else the default.
         Dim whoisserver As String = "whois.opensrs.net"
+        Dim setting As System.Configuration.KeyValueConfigurationElement = System.Configuration.ConfigurationManager.OpenExeConfiguration(System.IO.Path.Combine(Application.StartupPath, "Bossman.exe")).AppSettings.Settings("WhoIsServer")
+        If Not setting Is Nothing Then whoisserver = setting.Value
 
         'Display initial information.
         meInfo.Text = "Running CalsaRel BOSS Domain WhoIs" & vbNewLine
@@ -105,7 +107,8 @@ Public Class WhoIsForm
             tcpclient = New System.Net.Sockets.TcpClient(whoisserver, 43)
             networkstream = tcpclient.GetStream()
             streamwrite = New System.IO.StreamWriter(networkstream)
-            streamwrite.Write(teAddress.Text)
+            ' A WHOIS query ends with CR LF (RFC 3912); the server waits for it before it answers.
+            streamwrite.Write(teAddress.Text & vbCrLf)
             streamwrite.Flush()
 
             'Now read back all the information returned.
@@ -168,8 +171,7 @@ Public Class WhoIsForm
                 'Preview the file in it's default program.
                 Dim pProcess As New System.Diagnostics.Process
                 ' A bare file path opens in whatever program is associated with .txt files.
-                Dim startInfo As New System.Diagnostics.ProcessStartInfo(saveFile)
-                System.Diagnostics.Process.Start(startInfo)
+                Boss.BossFunctions.OpenFile(saveFile)
             End If
 
         End If

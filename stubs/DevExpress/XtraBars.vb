@@ -517,7 +517,7 @@ Namespace DevExpress.XtraBars
     ''' dock control of its side (Top, Bottom, Left, Right, in the order the dock controls were added).
     ''' </summary>
     Public Class BarManager
-        Inherits Component
+        Inherits DevExpress.XtraEditors.Container.ComponentEditorContainer
         Implements ISupportInitialize
 
         Public ReadOnly Bars As New BarCollection
@@ -532,7 +532,6 @@ Namespace DevExpress.XtraBars
         Public DockWindowTabFont As Font
         Public MaxItemId As Integer
         Public Images As ImageList
-        Public ToolTipController As DevExpress.Utils.ToolTipController
         Public ShowFullMenus As Boolean
         Private strips As New List(Of ToolStrip)
 

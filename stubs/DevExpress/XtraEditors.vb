@@ -1,5 +1,5 @@
-' Stand-in for the DevExpress WinForms editors (DevExpress.XtraEditors, .Controls, .Repository), which
-' cannot be had here. Each editor is the WinForms control it resembles; its Properties object passes its
+' Stand-in for the DevExpress WinForms editors (DevExpress.XtraEditors, .Controls, .Repository, .Container),
+' which cannot be had here. Each editor is the WinForms control it resembles; its Properties object passes its
 ' settings on to that control. Look-and-style settings are kept, font and colours applied.
 Imports System.ComponentModel
 Imports System.Drawing
@@ -885,6 +885,17 @@ Namespace DevExpress.XtraEditors
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
+    End Class
+
+End Namespace
+
+Namespace DevExpress.XtraEditors.Container
+
+    ''' <summary>A component whose editors share one tool tip controller (the BarManager is one).</summary>
+    Public Class ComponentEditorContainer
+        Inherits Component
+
+        Public ToolTipController As ToolTipController
     End Class
 
 End Namespace

@@ -23,4 +23,19 @@ Public Module Opener
         End Try
         Return If(File.Exists(log), File.ReadAllLines(log), New String() {})
     End Function
+
+    ''' <summary>
+    ''' Clicks the page's export items, each named as one of the files without its extension, choosing that
+    ''' file of the folder in the save dialog; checks that each is opened in turn and returns their paths.
+    ''' </summary>
+    Public Function Exported(ByVal page As Control, ByVal folder As String, ByVal ParamArray files() As String) As String()
+        Dim paths() As String = files.Select(Function(f) Path.Combine(folder, f)).ToArray()
+        Assert.Equal(paths, Opened(paths.Length, Sub()
+                                                     For Each p As String In paths
+                                                         Dialogs.ChooseFile(p)
+                                                         Ui.ClickItem(page, Path.GetFileNameWithoutExtension(p))
+                                                     Next
+                                                 End Sub))
+        Return paths
+    End Function
 End Module
