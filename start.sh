@@ -24,4 +24,7 @@ Windows Registry Editor Version 5.00
 REG
 mono bin/regedit.exe /s stubs/Desktop/windows-keys.reg
 mono bin/regedit.exe /s "$win/folders.reg"
+# The main program's Domain WhoIs page asks the WHOIS stand-in on 127.0.0.1 (bin/Bossman.exe.config): it is
+# started in the background and stays; it ends at once when a server already listens on port 43.
+[ "${1:-Bossman}" = Bossman ] && mono bin/WhoisServer.exe >/dev/null 2>&1 &
 exec mono "bin/${1:-Bossman}.exe"
