@@ -62,7 +62,7 @@ Namespace DevExpress.XtraEditors.Controls
 
         Public Sub New(ByVal kind As ButtonPredefines, ByVal caption As String, ByVal width As Integer, ByVal enabled As Boolean, _
                        ByVal visible As Boolean, ByVal isLeft As Boolean, ByVal imageAlignment As HorzAlignment, ByVal image As Image, _
-                       ByVal style As ViewStyle, ByVal shortcut As Object)
+                       ByVal style As ViewStyle, Optional ByVal shortcut As Object = Nothing)
             Me.Kind = kind
             Me.Caption = caption
         End Sub
@@ -101,10 +101,13 @@ Namespace DevExpress.XtraEditors.Controls
             End Get
         End Property
 
-        Public ReadOnly Property NewValue() As Object
+        Public Property NewValue() As Object
             Get
                 Return mNew
             End Get
+            Set(ByVal value As Object)
+                mNew = value
+            End Set
         End Property
     End Class
 
@@ -678,10 +681,19 @@ Namespace DevExpress.XtraEditors
             If newValue <> Value Then
                 Dim e As New ChangingEventArgs(Value, newValue)
                 RaiseEvent EditValueChanging(Me, e)
-                If Not e.Cancel Then Value = newValue
+                If Not e.Cancel Then Value = CDec(e.NewValue)
             End If
             DecimalPlaces = (Decimal.GetBits(Value)(3) >> 16) And &HFF
             UpdateEditText()
+        End Sub
+
+        ''' <summary>
+        ''' Showing the same text again raises no TextChanged, which would leave ChangingText set: the next
+        ''' text set in code would then not count as typed and the value would not be read from it.
+        ''' </summary>
+        Protected Overrides Sub UpdateEditText()
+            MyBase.UpdateEditText()
+            ChangingText = False
         End Sub
 
         Public Overrides Sub UpButton()
