@@ -132,8 +132,9 @@ Partial Public Class XpFirewallProgramsForm
     ''' </summary>
     Private Sub lvExclude_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvExclude.SelectedIndexChanged
         ' Stays False when creating the firewall object throws, so no handler reaches
-        ' lFirewall in that case.
-        If isLoaded = False Then
+        ' lFirewall in that case. A selection made without focus (a box drawn with the mouse
+        ' after the list was reloaded) has no focused item to show.
+        If isLoaded = False Or lvExclude.FocusedItem Is Nothing Then
             Exit Sub
         End If
 

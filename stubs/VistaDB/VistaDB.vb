@@ -82,9 +82,11 @@ Namespace VistaDB
             Reload(-1)
         End Sub
 
+        ''' <summary>Closes the cursor; the next Open goes over the whole table again (the filter is dropped).</summary>
         Public Sub Close()
             isOpen = False
             inserting = False
+            filter = ""
             pending.Clear()
         End Sub
 
