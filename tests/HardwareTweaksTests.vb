@@ -95,54 +95,11 @@ Public Class HardwareTweaksTests
         Assert.Empty(Directory.GetFiles(cdBackups, "*.reg", SearchOption.AllDirectories))
     End Sub
 
-    ''' <summary>
-    ''' Starts the program, opens the page from the tree and selects the tweak's node: its text from
-    ''' tweakInfo.vdb shows, and Save waits for a change.
-    ''' </summary>
     Private Shared Function OpenTweak(ByVal pageName As String, ByVal tweak As String) As Control
-        Dim f As Form = Application.OpenForms.OfType(Of Bossman.BossmanForm)().FirstOrDefault()
-        If f Is Nothing Then f = BossApp.Start()
-        Dim page As Control = BossApp.OpenPage(f, "Tweaks", "Hardware Tweaks", pageName)
-        PickTweak(page, tweak)
-        Assert.Equal(tweak, Member(Of RichTextBox)(page, "meInfo").Text)
-        Assert.False(Member(Of Button)(page, "btnSave").Enabled)
-        Return page
+        Return TweakPages.OpenTweak("Hardware Tweaks", pageName, tweak)
     End Function
 
-    Private Shared Sub PickTweak(ByVal page As Control, ByVal tweak As String)
-        Dim tree As TreeView = Member(Of TreeView)(page, "tvTweaks")
-        tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = tweak)
-    End Sub
-
-    ''' <summary>Presses Save and checks that the page's text tells each of the parts given.</summary>
-    Private Shared Sub Save(ByVal page As Control, ByVal ParamArray told() As String)
-        Dim save As Button = Member(Of Button)(page, "btnSave")
-        Assert.True(save.Enabled)
-        save.PerformClick()
-        For Each part As String In told
-            Assert.Contains(part, Member(Of RichTextBox)(page, "meInfo").Text)
-        Next
-        Assert.False(save.Enabled)
-    End Sub
-
-    Private Shared Sub SetValue(ByVal root As RegistryKey, ByVal key As String, ByVal name As String, ByVal value As Object)
-        Using k As RegistryKey = root.CreateSubKey(key)
-            k.SetValue(name, value)
-        End Using
-    End Sub
-
-    ''' <summary>The tweak's backup folder, emptied for the test.</summary>
     Private Shared Function BackupFolder(ByVal page As String, ByVal tweak As String) As String
-        Dim folder As String = Path.Combine(Application.StartupPath, "archives", "TweakRegistryBackups", "HardwareTweaks", page, tweak)
-        If Directory.Exists(folder) Then Directory.Delete(folder, True)
-        Directory.CreateDirectory(folder)
-        Return folder
-    End Function
-
-    ''' <summary>The text of the one .reg file in the folder, named after its date folder.</summary>
-    Private Shared Function OnlyBackup(ByVal folder As String) As String
-        Dim file As String = Directory.GetFiles(folder, "*.reg", SearchOption.AllDirectories).Single()
-        Assert.StartsWith("regBackup_", Path.GetFileName(file))
-        Return IO.File.ReadAllText(file)
+        Return TweakPages.BackupFolder("HardwareTweaks", page, tweak)
     End Function
 End Class

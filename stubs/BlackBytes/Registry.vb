@@ -67,7 +67,7 @@ Namespace BlackBytes.Registry
             End Get
         End Property
 
-        Public Function OpenSubKey(ByVal name As String, ByVal writable As Boolean) As RegistryKey
+        Public Function OpenSubKey(ByVal name As String, Optional ByVal writable As Boolean = False) As RegistryKey
             Dim k As Microsoft.Win32.RegistryKey = key.OpenSubKey(name, writable)
             If k Is Nothing Then Return Nothing
             Return New RegistryKey(k, SubPath(name), root)

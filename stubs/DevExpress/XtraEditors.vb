@@ -52,6 +52,19 @@ Namespace DevExpress.XtraEditors.Controls
     Public Class EditorButton
         Public Kind As ButtonPredefines = ButtonPredefines.Ellipsis
         Public Caption As String = ""
+        Friend Shown As Button
+        Private mVisible As Boolean = True
+
+        ''' <summary>Whether the ButtonEdit shows the button.</summary>
+        Public Property Visible() As Boolean
+            Get
+                Return mVisible
+            End Get
+            Set(ByVal value As Boolean)
+                mVisible = value
+                If Shown IsNot Nothing Then Shown.Visible = value
+            End Set
+        End Property
 
         Public Sub New()
         End Sub
@@ -498,11 +511,11 @@ Namespace DevExpress.XtraEditors
         End Function
 
         Private Sub ShowButtons(ByVal sender As Object, ByVal e As EventArgs)
-            For i As Integer = Controls.Count - 1 To 0 Step -1
-                If TypeOf Controls(i) Is Button Then Controls.RemoveAt(i)
-            Next
             For Each eb As EditorButton In Properties.Buttons
+                If eb.Shown IsNot Nothing Then Continue For
                 Dim b As New Button
+                eb.Shown = b
+                b.Visible = eb.Visible
                 b.Text = If(eb.Caption <> "", eb.Caption, "...")
                 b.Dock = DockStyle.Right
                 b.Width = 24
