@@ -52,3 +52,27 @@ INSERT INTO tweakInfo VALUES
     (90, 'Internet Tweaks', 'Internet Explorer - Security', 'Disable caching of secure web pages', 'Disable caching of secure web pages'),
     (91, 'Internet Tweaks', 'Internet Explorer - Security', 'Disable Save As Web Page', 'Disable Save As Web Page'),
     (92, 'Internet Tweaks', 'Internet Explorer - Security', 'Disable toolbar customizing', 'Disable toolbar customizing');
+-- Windows OS Apps pages
+INSERT INTO tweakInfo VALUES
+    (50, 'Windows OS Apps', 'Explorer - Files', 'Change sort order', 'Change sort order'),
+    (51, 'Windows OS Apps', 'Explorer - Files', 'Remove Go To menu item', 'Remove Go To menu item'),
+    (52, 'Windows OS Apps', 'Explorer - Files', 'Restore folder windows on startup', 'Restore folder windows on startup'),
+    (53, 'Windows OS Apps', 'Explorer - Files', 'Remove Shared Documents from My Computer', 'Remove Shared Documents from My Computer'),
+    (54, 'Windows OS Apps', 'Explorer - Files', 'Speed up access to AVI media files', 'Speed up access to AVI media files'),
+    (55, 'Windows OS Apps', 'Explorer - Files', 'Add menu option to Move or Copy To as folder', 'Add menu option to Move or Copy To as folder'),
+    (56, 'Windows OS Apps', 'Explorer - Files', 'Change auto complete mode', 'Change auto complete mode'),
+    (57, 'Windows OS Apps', 'Explorer - Files', 'Show hidden operating system files', 'Show hidden operating system files'),
+    (58, 'Windows OS Apps', 'Explorer - Files', 'Show encryption commands on shortcut menu', 'Show encryption commands on shortcut menu'),
+    (59, 'Windows OS Apps', 'Explorer - Files', 'Launch folder windows as seperate process', 'Launch folder windows as seperate process'),
+    (60, 'Windows OS Apps', 'Explorer - Files', 'Show ''Open With'' program checkbox', 'Show ''Open With'' program checkbox'),
+    (61, 'Windows OS Apps', 'Explorer - Files', 'Auto expand folders in Explorer', 'Auto expand folders in Explorer'),
+    (62, 'Windows OS Apps', 'Explorer - Files', 'Show Send To context menu', 'Show Send To context menu'),
+    (63, 'Windows OS Apps', 'Explorer - Files', 'Disable thumbnail cache', 'Disable thumbnail cache'),
+    (64, 'Windows OS Apps', 'Explorer - Files', 'Show attribute column', 'Show attribute column'),
+    (65, 'Windows OS Apps', 'Explorer - Files', 'Add Explore From Here to every folder', 'Add Explore From Here to every folder'),
+    (66, 'Windows OS Apps', 'Explorer - Files', 'Show hidden files and folders', 'Show hidden files and folders'),
+    (67, 'Windows OS Apps', 'Explorer - Search', 'Search all file types', 'Search all file types'),
+    (68, 'Windows OS Apps', 'Explorer - Search', 'Use classic search', 'Use classic search'),
+    (69, 'Windows OS Apps', 'Explorer - Search', 'Show filter in Active Directory search', 'Show filter in Active Directory search'),
+    (70, 'Windows OS Apps', 'Explorer - Search', 'Hide search button in Explorer toolbar', 'Hide search button in Explorer toolbar'),
+    (71, 'Windows OS Apps', 'Explorer - Search', 'Change default search options', 'Change default search options');

@@ -653,6 +653,7 @@ Public Class ExplorerFileForm
 
                     Try
                         RegKey = RegistryDatabase.OpenBaseKey(BlackBytes.Registry.RegistryRootKey.HKEY_CLASSES_ROOT).OpenSubKey("CLSID\{87D62D94-71B3-4b9a-9489-5FE6850DC73E}", False)
+                        If RegKey Is Nothing Then RegKey = RegistryDatabase.OpenBaseKey(BlackBytes.Registry.RegistryRootKey.HKEY_CLASSES_ROOT).OpenSubKey("CLSID\-{87D62D94-71B3-4b9a-9489-5FE6850DC73E}", False)
                         If RegKey Is Nothing Then
                             Me.chkTweak.Checked = False
                             Me.chkTweak.Text = Check
@@ -667,6 +668,7 @@ Public Class ExplorerFileForm
                             Else
                                 Me.chkTweak.Checked = False
                                 Me.chkTweak.Text = Check
+                                Me.chkTweak.Enabled = True
                             End If
                             RegKey.Close()
                         End If
@@ -679,7 +681,7 @@ Public Class ExplorerFileForm
                     Me.meInfo.Text = table.GetMemo("tweak")
                     table.Close()
                     Try
-                        RegKey = RegistryDatabase.OpenBaseKey(BlackBytes.Registry.RegistryRootKey.HKEY_CLASSES_ROOT).OpenSubKey("AllFilesystemObjects\shellex\ContextMenuHandlers\CopyTo", False)
+                        RegKey = RegistryDatabase.OpenBaseKey(BlackBytes.Registry.RegistryRootKey.HKEY_CLASSES_ROOT).OpenSubKey("AllFilesystemObjects\shellex\ContextMenuHandlers\Copy To", False)
                         If RegKey Is Nothing Then
                             Me.chkTweak.Checked = False
                             Me.chkTweak.Text = Check
@@ -689,6 +691,7 @@ Public Class ExplorerFileForm
                             ' the state.
                             Me.chkTweak.Checked = True
                             Me.chkTweak.Text = Uncheck
+                            Me.chkTweak.Enabled = True
                             RegKey.Close()
                         End If
                     Catch ex As Exception
