@@ -5,7 +5,7 @@
 # The folders of a Windows installation stand in $BOSS_WINDOWS (by default ~/.local/share/boss-windows):
 # the Windows folder (SystemRoot) and the user's Favorites, Cookies and Startup folders, recorded in the
 # registry where Windows keeps them, a Temp folder as TEMP, and the machine's registry hive. The registry
-# keys a Windows installation has are made too (stubs/Desktop/windows-keys.reg).
+# keys a Windows installation has are made at the first start (stubs/Desktop/windows-keys.reg).
 cd "$(dirname "$0")"
 win=${BOSS_WINDOWS:-${XDG_DATA_HOME:-$HOME/.local/share}/boss-windows}
 mkdir -p "$win/Windows/system32" "$win/Favorites" "$win/Cookies" "$win/Startup" "$win/Temp"
@@ -22,7 +22,7 @@ Windows Registry Editor Version 5.00
 "Cookies"="$win/Cookies"
 "Startup"="$win/Startup"
 REG
-mono bin/regedit.exe /s stubs/Desktop/windows-keys.reg
+[ -f "$win/keys-made" ] || { mono bin/regedit.exe /s stubs/Desktop/windows-keys.reg && touch "$win/keys-made"; }
 mono bin/regedit.exe /s "$win/folders.reg"
 # The main program's Domain WhoIs page asks the WHOIS stand-in on 127.0.0.1 (bin/Bossman.exe.config): it is
 # started in the background and stays; it ends at once when a server already listens on port 43.

@@ -95,22 +95,11 @@ Public Class HardwareTweaksTests
         Assert.Empty(Directory.GetFiles(cdBackups, "*.reg", SearchOption.AllDirectories))
     End Sub
 
-    ''' <summary>Presses Save and checks that the page's text tells each of the parts given.</summary>
-    Private Shared Sub Save(ByVal page As Control, ByVal ParamArray told() As String)
-        Dim save As Button = Member(Of Button)(page, "btnSave")
-        Assert.True(save.Enabled)
-        save.PerformClick()
-        For Each part As String In told
-            Assert.Contains(part, Member(Of RichTextBox)(page, "meInfo").Text)
-        Next
-        Assert.False(save.Enabled)
-    End Sub
-
     Private Shared Function OpenTweak(ByVal pageName As String, ByVal tweak As String) As Control
-        Return Tweaks.OpenTweak("Hardware Tweaks", pageName, tweak)
+        Return TweakPages.OpenTweak("Hardware Tweaks", pageName, tweak)
     End Function
 
     Private Shared Function BackupFolder(ByVal page As String, ByVal tweak As String) As String
-        Return Tweaks.BackupFolder("HardwareTweaks", page, tweak)
+        Return TweakPages.BackupFolder("HardwareTweaks", page, tweak)
     End Function
 End Class

@@ -166,10 +166,10 @@ Public Class TweaksShellTests
     End Sub
 
     Private Shared Function OpenTweak(ByVal pageName As String, ByVal tweak As String) As Control
-        Return Tweaks.OpenTweak("Windows Shell", pageName, tweak)
+        Return TweakPages.OpenTweak("Windows Shell", pageName, tweak)
     End Function
 
     Private Shared Function BackupFolder(ByVal page As String, ByVal tweak As String) As String
-        Return Tweaks.BackupFolder("TweaksShell", page, tweak)
+        Return TweakPages.BackupFolder("TweaksShell", page, tweak)
     End Function
 End Class
