@@ -67,6 +67,8 @@ Public Class SystemMonitorForm : Inherits System.Windows.Forms.Form
             ' saved. A window last left at exactly x = 0 or y = 0 keeps the designer's centred
             ' start position.
             If Not (table.GetInt32("monLeft") = 0) And Not (table.GetInt32("monTop") = 0) Then
+                ' Manual, or the designer's CenterScreen would move the window after Load.
+                Me.StartPosition = FormStartPosition.Manual
                 Me.Left = table.GetInt32("monLeft")
                 Me.Top = table.GetInt32("monTop")
             End If

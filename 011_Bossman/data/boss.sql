@@ -4,3 +4,13 @@ CREATE TABLE settings (username TEXT, programTop INTEGER, programLeft INTEGER, p
 INSERT INTO settings VALUES ('', 0, 0, 0, 0, 0, 0, 0);
 CREATE TABLE misc (testint INTEGER);
 INSERT INTO misc VALUES (0);
+-- The System Monitor's one row: its place (a 0 means "not placed yet"), whether it stays on top, and per bar
+-- (memOne physical memory, memTwo virtual memory, page, cpu) its colours as ARGB numbers: gradient start
+-- (light sky blue) and end (royal blue), percent text (black), background (white), label text (black).
+CREATE TABLE sysMon (monLeft INTEGER, monTop INTEGER, onTop INTEGER,
+    memOneStart INTEGER, memOneEnd INTEGER, memOneForeground INTEGER, memOneBackground INTEGER, memOneText INTEGER,
+    memTwoStart INTEGER, memTwoEnd INTEGER, memTwoForeground INTEGER, memTwoBackground INTEGER, memTwoText INTEGER,
+    pageStart INTEGER, pageEnd INTEGER, pageForeground INTEGER, pageBackground INTEGER, pageText INTEGER,
+    cpuStart INTEGER, cpuEnd INTEGER, cpuForeground INTEGER, cpuBackground INTEGER, cpuText INTEGER);
+INSERT INTO sysMon VALUES (0, 0, 0, -7876870, -12490271, -16777216, -1, -16777216, -7876870, -12490271, -16777216, -1, -16777216,
+    -7876870, -12490271, -16777216, -1, -16777216, -7876870, -12490271, -16777216, -1, -16777216);

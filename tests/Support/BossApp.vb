@@ -1,3 +1,5 @@
+Imports System.IO
+
 ''' <summary>Starts and drives the main program's window as a user does.</summary>
 Public Module BossApp
     Public Const MadeUpKey As String = "ABCD-1234-EFGH-5678"
@@ -50,5 +52,27 @@ Public Module BossApp
         Dim panel As Panel = Member(Of Panel)(f, "pnlBase")
         WaitUntil(Function() panel.Controls.Count > 0)
         Return panel.Controls(0)
+    End Function
+
+    ''' <summary>Clicks the menu item of the window and returns the new process running exe, still running after three seconds.</summary>
+    Public Function StartedProgram(ByVal f As Form, ByVal item As String, ByVal exe As String) As Process
+        Dim before As Integer() = Process.GetProcesses().Select(Function(p) p.Id).ToArray()
+        Ui.ClickItem(f, item)
+        Dim started As Process = Nothing
+        Assert.True(WaitUntil(Function()
+                                  started = Process.GetProcesses().FirstOrDefault(Function(p) Not before.Contains(p.Id) AndAlso CommandLine(p.Id).Contains(exe))
+                                  Return started IsNot Nothing
+                              End Function))
+        Pump(3000)
+        Assert.False(started.HasExited)
+        Return started
+    End Function
+
+    Private Function CommandLine(ByVal pid As Integer) As String
+        Try
+            Return File.ReadAllText("/proc/" & pid & "/cmdline").Replace(ChrW(0), " "c)
+        Catch ex As IOException
+            Return ""
+        End Try
     End Function
 End Module
