@@ -107,7 +107,7 @@ Public Class IEFavoritesBackupForm
                                             MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
         statusInfo.Caption = ""
-        Dim sourceFolder As String = Environment.GetFolderPath(Environment.SpecialFolder.Favorites)
+        Dim sourceFolder As String = Boss.BossFunctions.SpecialFolderPath(Environment.SpecialFolder.Favorites)
 
         'make sure we have a backup directory structure in place with todays date and time
         Dim zipFilename As String = basePath & ReturnStampFolderPath() & tArchiveName.Text.Trim
@@ -252,7 +252,7 @@ Public Class IEFavoritesBackupForm
         barProgress.Visibility = DevExpress.XtraBars.BarItemVisibility.Always
         Application.DoEvents()
 
-        Dim destinationFolder As String = Environment.GetFolderPath(Environment.SpecialFolder.Favorites)
+        Dim destinationFolder As String = Boss.BossFunctions.SpecialFolderPath(Environment.SpecialFolder.Favorites)
         Dim result As Boolean = True
         result = ExtractZip(beBrowse.Text.Trim, destinationFolder, "*.*", tRestorePassword.Text.Trim)
 

@@ -167,10 +167,9 @@ Public Class TweakRestoreForm
 #End Region
 
     Private Sub btnRestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRestore.Click
-        Dim p As New Process
         ' The file is opened through the shell, so the restore is done by whatever program is
         ' registered for its type.
-        p.Start(Me.lvTweaks.FocusedItem.Tag)
+        Boss.BossFunctions.OpenFile(Me.lvTweaks.FocusedItem.Tag)
 
     End Sub
 End Class
