@@ -639,7 +639,7 @@ Namespace DevExpress.XtraBars
                 strip.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow
                 host.Width += strip.PreferredSize.Width
             Else
-                host.Height += strip.PreferredSize.Height
+                host.Height += Math.Max(strip.PreferredSize.Height, strip.Height)
             End If
             host.Controls.Add(strip)
         End Sub
