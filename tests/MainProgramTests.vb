@@ -95,26 +95,9 @@ Public Class MainProgramTests
     <Fact> Public Sub NewBossStartsASecondProgramAndExitEndsThisOne()
         Ui.Run(Sub()
                    Dim f As Bossman.BossmanForm = BossApp.Start()
-                   Dim before As Integer() = Process.GetProcesses().Select(Function(p) p.Id).ToArray()
-                   Ui.ClickItem(f, "miNewBoss")
-                   Dim second As Process = Nothing
-                   Assert.True(Ui.WaitUntil(Function()
-                                                second = Process.GetProcesses().FirstOrDefault(Function(p) Not before.Contains(p.Id) AndAlso CommandLine(p.Id).Contains("Bossman.exe"))
-                                                Return second IsNot Nothing
-                                            End Function))
-                   Ui.Pump(3000)
-                   Assert.False(second.HasExited)
-                   second.Kill()
+                   BossApp.StartedBy(f, "miNewBoss", "Bossman.exe").Kill()
                    Ui.ClickItem(f, "miExit")
                    Assert.True(f.IsDisposed)
                End Sub)
     End Sub
-
-    Private Shared Function CommandLine(ByVal pid As Integer) As String
-        Try
-            Return File.ReadAllText("/proc/" & pid & "/cmdline").Replace(ChrW(0), " "c)
-        Catch ex As IOException
-            Return ""
-        End Try
-    End Function
 End Class

@@ -55,6 +55,8 @@ Public Class MonitorForm
         ' The saved position is used only when both top and left are non-zero. A zero in either
         ' leaves the designer's CenterScreen start.
         If Not (table.GetInt32("top") = 0) And Not (table.GetInt32("left") = 0) Then
+            ' Manual, or the designer's CenterScreen would move the window after Load.
+            Me.StartPosition = FormStartPosition.Manual
             Me.Top = table.GetInt32("top")
             Me.Left = table.GetInt32("left")
         End If

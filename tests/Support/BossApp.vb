@@ -27,6 +27,31 @@ Public Module BossApp
         Return True
     End Function
 
+    ''' <summary>
+    ''' Clicks the window's menu item and returns the process it starts (one whose command line names
+    ''' program) once that has run for three seconds and still runs; the caller ends it.
+    ''' </summary>
+    Public Function StartedBy(ByVal f As Form, ByVal item As String, ByVal program As String) As Process
+        Dim before As Integer() = Process.GetProcesses().Select(Function(p) p.Id).ToArray()
+        ClickItem(f, item)
+        Dim started As Process = Nothing
+        Assert.True(WaitUntil(Function()
+                                  started = Process.GetProcesses().FirstOrDefault(Function(p) Not before.Contains(p.Id) AndAlso CommandLine(p.Id).Contains(program))
+                                  Return started IsNot Nothing
+                              End Function))
+        Pump(3000)
+        Assert.False(started.HasExited)
+        Return started
+    End Function
+
+    Private Function CommandLine(ByVal pid As Integer) As String
+        Try
+            Return IO.File.ReadAllText("/proc/" & pid & "/cmdline").Replace(ChrW(0), " "c)
+        Catch ex As IO.IOException
+            Return ""
+        End Try
+    End Function
+
     ''' <summary>The section tree's node at the path of node texts under the root.</summary>
     Public Function Node(ByVal f As Form, ByVal ParamArray path() As String) As TreeNode
         Dim nodes As TreeNodeCollection = Member(Of TreeView)(f, "tvMainSections").Nodes(0).Nodes
