@@ -135,27 +135,14 @@ Public Class ShareMonitorTests
     <Fact> Public Sub ViewLogListsTheRowsByDateAndClearLogDeletesThemAfterTheQuestion()
         Ui.Run(Sub()
                    Data.Exec("shrinfo.vdb", "DELETE FROM logging")
-                   Dim later As New Date(2024, 3, 2, 14, 30, 0)
                    Data.Exec("shrinfo.vdb", "INSERT INTO logging VALUES ('2024-03-02 14:30:00', 'pc-two', 'microsoft-ds', 'ann'), ('2024-03-01 09:00:00', 'pc-one', 'netbios-ssn', 'bob')")
                    Dim tray As trayForm = Start()
                    Dim mon As MonitorForm = Monitor(tray)
-                   Dim listed As New List(Of String)
-                   Dim left As Integer = -1
-                   Dialogs.Handle(Function(f As Form)
-                                      If f.GetType().Name <> "LoggingForm" Then Return False
-                                      Dim lv As ListView = Member(Of ListView)(f, "lvLog")
-                                      listed.AddRange(lv.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text))
-                                      listed.Add(lv.Items(1).Text & " " & lv.Items(1).SubItems(1).Text)
-                                      f.BeginInvoke(New MethodInvoker(Sub()
-                                                                          Member(Of Button)(f, "btnClear").PerformClick()
-                                                                          left = lv.Items.Count
-                                                                          Member(Of Button)(f, "btnClose").PerformClick()
-                                                                      End Sub))
-                                      Return True
-                                  End Function)
-                   Ui.ClickItem(mon, "mViewLog")
-                   Assert.True(WaitUntil(Function() left >= 0))
-                   Assert.Equal({"pc-one", "pc-two", later.ToShortDateString() & " " & later.ToShortTimeString()}, listed.ToArray())
+                   Dim left As Integer
+                   Dim listed() As String = LogWindow.ListedThenCleared(Sub() Ui.ClickItem(mon, "mViewLog"), 0, left)
+                   Dim one As New Date(2024, 3, 1, 9, 0, 0), two As New Date(2024, 3, 2, 14, 30, 0)
+                   Assert.Equal({one.ToShortDateString() & " " & one.ToShortTimeString() & " pc-one netbios-ssn bob",
+                                 two.ToShortDateString() & " " & two.ToShortTimeString() & " pc-two microsoft-ds ann"}, listed)
                    Assert.True(Dialogs.Saw("clear the logging database of all records"))
                    Assert.Equal(0, left)
                    Assert.Equal(0L, CLng(Data.Scalar("shrinfo.vdb", "SELECT COUNT(*) FROM logging")))
@@ -176,11 +163,8 @@ Public Class ShareMonitorTests
         Ui.Run(Sub()
                    Dim tray As trayForm = Start()
                    Dim mon As MonitorForm = Monitor(tray)
-                   Dim title As PictureBox = Member(Of PictureBox)(mon, "picTitle")
                    Dim before As Point = mon.Location
-                   CallMember(title, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 5, 0))
-                   CallMember(title, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 40, 25, 0))
-                   CallMember(title, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 40, 25, 0))
+                   Ui.Drag(Member(Of PictureBox)(mon, "picTitle"), New Point(10, 5), New Point(40, 25))
                    placed = New Point(before.X + 30, before.Y + 20)
                    Assert.Equal(placed, mon.Location)
                    Ui.ClickItem(mon, "mUnloadMonitor")

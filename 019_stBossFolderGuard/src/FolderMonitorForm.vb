@@ -177,6 +177,8 @@ Public Class FolderMonitorForm
 
         LoadWatchers()
 
+        isLoaded = True
+
     End Sub
     ''' <summary>
     ''' This returns True while testint in the first "misc" row is 30 or less. If the read throws,
@@ -249,6 +251,8 @@ Public Class FolderMonitorForm
             Do While filterTable.EndOfSet = False
                 Try
                     watcher = New FileSystemWatcher
+                    ' Events come to the form's thread one at a time (Mono raises them on several threads at once).
+                    watcher.SynchronizingObject = Me
                     AddHandler watcher.Created, AddressOf watcher_created
                     AddHandler watcher.Deleted, AddressOf watcher_deleted
                     AddHandler watcher.Renamed, AddressOf watcher_rename

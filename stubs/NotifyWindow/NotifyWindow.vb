@@ -45,9 +45,10 @@ Namespace TestNotifyWindow
             closer.Start()
         End Sub
 
+        ''' <summary>Disposes the window: Mono ignores Close while another window is modal (as a startup dialog may be).</summary>
         Private Sub closer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles closer.Tick
             closer.Stop()
-            Close()
+            Dispose()
         End Sub
 
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)

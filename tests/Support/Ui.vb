@@ -114,6 +114,13 @@ Public Module Ui
         Return owner.GetType().GetMethod(name, flags).Invoke(owner, args)
     End Function
 
+    ''' <summary>Drags with the left mouse button on the control from one of its points to another.</summary>
+    Public Sub Drag(ByVal c As Control, ByVal from As Point, ByVal [to] As Point)
+        CallMember(c, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, from.X, from.Y, 0))
+        CallMember(c, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, [to].X, [to].Y, 0))
+        CallMember(c, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, [to].X, [to].Y, 0))
+    End Sub
+
     ''' <summary>
     ''' Clicks the menu, tool or status bar item of that name (a bar item's Name) on the control, or a
     ''' context menu of one of its controls.
