@@ -9,6 +9,8 @@
 cd "$(dirname "$0")"
 win=${BOSS_WINDOWS:-${XDG_DATA_HOME:-$HOME/.local/share}/boss-windows}
 mkdir -p "$win/Windows/system32" "$win/Favorites" "$win/Cookies" "$win/Startup" "$win/Temp"
+# and the common (all users') Startup folder, recorded in the machine's Shell Folders as Windows does
+mkdir -p "$win/Common Startup"
 export MONO_IOMAP=all PATH="$PWD/stubs/bin:$PATH" TEMP="$win/Temp"
 export MONO_REGISTRY_PATH="${MONO_REGISTRY_PATH:-$win/machine-registry}"
 cat > "$win/folders.reg" <<REG
@@ -16,6 +18,9 @@ Windows Registry Editor Version 5.00
 
 [HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows NT\CurrentVersion]
 "SystemRoot"="$win/Windows"
+
+[HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders]
+"Common Startup"="$win/Common Startup"
 
 [HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders]
 "Favorites"="$win/Favorites"

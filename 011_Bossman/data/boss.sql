@@ -4,6 +4,11 @@ CREATE TABLE settings (username TEXT, programTop INTEGER, programLeft INTEGER, p
 INSERT INTO settings VALUES ('', 0, 0, 0, 0, 0, 0, 0);
 CREATE TABLE misc (testint INTEGER);
 INSERT INTO misc VALUES (0);
+-- Maintenance: the cookies each user keeps from cleaning, the file extensions cleaning deletes, and each
+-- user's folder filters.
+CREATE TABLE cookieExclude (recid INTEGER PRIMARY KEY, username TEXT, cookie TEXT);
+CREATE TABLE deleteExtensions (extID INTEGER PRIMARY KEY, extension TEXT);
+CREATE TABLE drives (fID INTEGER PRIMARY KEY, owner TEXT, drive TEXT);
 -- The System Monitor's one row: its place (a 0 means "not placed yet"), whether it stays on top, and per bar
 -- (memOne physical memory, memTwo virtual memory, page, cpu) its colours as ARGB numbers: gradient start
 -- (light sky blue) and end (royal blue), percent text (black), background (white), label text (black).

@@ -16,7 +16,7 @@ Public Class CookieExclusionForm
     '>>>>>>>>>>>  Form level variable declarations
     Dim db As VistaDBDatabase
     Dim table As VistaDBTable
-    Dim cookies As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Cookies)
+    Dim cookies As String = Boss.BossFunctions.SpecialFolderPath(System.Environment.SpecialFolder.Cookies)
     Dim isLoaded As Boolean = False
 
     Private Sub CookieExclusionForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

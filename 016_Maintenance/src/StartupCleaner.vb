@@ -69,7 +69,7 @@ Partial Public Class StartupCleanerForm
         SourceFolderFile.CopyFilesTo(m_events, Type, zaZipArchive, recursive, True, fileMask)
     End Sub
 
-    Private Sub tbDelete_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub tbDelete_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbDelete.ItemClick
         Dim sBackDir As String
         Dim mText As String
 

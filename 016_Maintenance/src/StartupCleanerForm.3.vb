@@ -444,7 +444,7 @@ Partial Public Class StartupCleanerForm
         Dim linkString As ShellShortcut
         Dim linkfilespec As String
 
-        path = Environment.GetFolderPath(Environment.SpecialFolder.Startup)
+        path = Boss.BossFunctions.SpecialFolderPath(Environment.SpecialFolder.Startup)
 
         dirInfo = New DirectoryInfo(path)
 

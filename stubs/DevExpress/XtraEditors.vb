@@ -802,8 +802,15 @@ Namespace DevExpress.XtraEditors
     ''' <summary>A ListBox.</summary>
     Public Class ListBoxControl
         Inherits ListBox
+        Implements ISupportInitialize
 
         Private mStyle As ViewStyle
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
 
         Public Property Style() As ViewStyle
             Get
