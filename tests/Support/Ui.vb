@@ -39,7 +39,7 @@ Public Module Ui
     ''' <summary>Runs the steps on the UI thread and waits (at most two minutes) until they are done.</summary>
     Public Sub Run(ByVal steps As Action)
         EnsureThread()
-        ready.WaitOne()
+        If Not ready.WaitOne(120000) Then Throw New TimeoutException("The UI thread did not come back within two minutes.")
         Dim failure As Exception = Nothing
         Dim done As New ManualResetEvent(False)
         host.BeginInvoke(New MethodInvoker(Sub()
