@@ -10,6 +10,7 @@ Public Module Ui
     Private uiThread As Thread
     Private host As Form
     Private ready As New ManualResetEvent(False)
+    Private lastDone As ManualResetEvent
     ''' <summary>Exceptions that escaped an event handler of the program (the program would show them).</summary>
     Public ReadOnly Errors As New List(Of Exception)
 
@@ -40,8 +41,10 @@ Public Module Ui
     Public Sub Run(ByVal steps As Action)
         EnsureThread()
         If Not ready.WaitOne(120000) Then Throw New TimeoutException("The UI thread did not come back within two minutes.")
+        If lastDone IsNot Nothing AndAlso Not lastDone.WaitOne(0) Then Throw New InvalidOperationException("The UI thread is still busy with an earlier test's steps.")
         Dim failure As Exception = Nothing
         Dim done As New ManualResetEvent(False)
+        lastDone = done
         host.BeginInvoke(New MethodInvoker(Sub()
                                                 Try
                                                     steps()
