@@ -215,17 +215,4 @@ Public Class SecurityTests
             Data.Exec("misc.vdb", "INSERT INTO users (name, password, isAdmin) VALUES (@p0, @p1, @p2)", n, n & "-pw", n = "admin")
         Next
     End Sub
-
-    ''' <summary>Focuses and selects the row of that text, as a click does.</summary>
-    Private Shared Function Pick(ByVal list As ListView, ByVal text As String) As ListViewItem
-        Dim item As ListViewItem = list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = text)
-        list.SelectedItems.Clear()
-        item.Focused = True
-        item.Selected = True
-        Return item
-    End Function
-
-    Private Shared Function Rows(ByVal list As ListView) As String()
-        Return list.Items.Cast(Of ListViewItem)().Select(Function(i) If(i.SubItems.Count > 1, i.Text & " " & i.SubItems(1).Text, i.Text)).ToArray()
-    End Function
 End Class

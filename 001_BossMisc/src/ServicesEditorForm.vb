@@ -210,4 +210,19 @@ Public Class ServicesEditorForm
 
         End Select
     End Sub
+
+    Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
+        If MessageBox.Show("Are you sure you want to delete this service information?", "CalsaRel BOSS DB Editor", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
+            table.Open()
+            table.ActiveIndex = "PRIMARY_KEY"
+            table.SetFilter("recID = " & lvNames.FocusedItem.Tag & "")
+            If table.RowCount > 0 Then
+                table.DeleteAllRows(True)
+            End If
+            table.Close()
+            ' LoadService rebuilds the list and disables Edit and Delete until a new selection.
+            LoadService()
+            MessageBox.Show("Service information has been deleted.", "CalsaRel BOSS DB Editor", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
+    End Sub
 End Class

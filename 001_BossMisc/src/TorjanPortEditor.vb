@@ -162,6 +162,7 @@ Partial Public Class TorjanPortEditor
             tName.Text = ""
         Else
             'add new trojan name
+            table.Open()
             table.ClearFilter()
             table.First()
             table.Insert()

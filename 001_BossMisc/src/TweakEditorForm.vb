@@ -163,6 +163,16 @@ Public Class TweakEditorForm
         btnEditItem.Enabled = False
     End Sub
 
+    Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+            Handles btnNew.Click
+        teTitle.Text = ""
+        meInfo.Text = ""
+        teTitle.Enabled = True
+        meInfo.Enabled = True
+        btnSaveItem.Enabled = True : btnSaveItem.Tag = "NEW"
+        btnEditItem.Enabled = False
+    End Sub
+
     Private Sub SaveEditTweak()
         table = New VistaDBTable(db, "tweakInfo")
         table.Open()
@@ -198,7 +208,6 @@ Public Class TweakEditorForm
         table.PutMemo("tweak", meInfo.Text)
         table.Post()
         table.Close()
-        db.Close()
 
         btnSaveItem.Enabled = False
         btnEditItem.Enabled = False

@@ -14,3 +14,8 @@ CREATE TABLE sysMon (monLeft INTEGER, monTop INTEGER, onTop INTEGER,
     cpuStart INTEGER, cpuEnd INTEGER, cpuForeground INTEGER, cpuBackground INTEGER, cpuText INTEGER);
 INSERT INTO sysMon VALUES (0, 0, 0, -7876870, -12490271, -16777216, -1, -16777216, -7876870, -12490271, -16777216, -1, -16777216,
     -7876870, -12490271, -16777216, -1, -16777216, -7876870, -12490271, -16777216, -1, -16777216);
+-- Document Index Filters: the document extensions indexed for content (lowercase, with the dot).
+CREATE TABLE filterExtensions (extension TEXT);
+INSERT INTO filterExtensions VALUES ('.doc'), ('.htm'), ('.html'), ('.rtf'), ('.txt');
+-- Drive filters: each user's folders left out of searches.
+CREATE TABLE tSearchDriveFilter (id INTEGER PRIMARY KEY, user TEXT, folder TEXT);

@@ -128,3 +128,6 @@ INSERT INTO tweakInfo VALUES
     (69, 'Windows OS Apps', 'Explorer - Search', 'Show filter in Active Directory search', 'Show filter in Active Directory search'),
     (70, 'Windows OS Apps', 'Explorer - Search', 'Hide search button in Explorer toolbar', 'Hide search button in Explorer toolbar'),
     (71, 'Windows OS Apps', 'Explorer - Search', 'Change default search options', 'Change default search options');
+-- The tweak editor browses by section and page: every section and page the rows above name is listed.
+INSERT INTO tweakSection (section) SELECT DISTINCT tweakSection FROM tweakInfo WHERE tweakSection NOT IN (SELECT section FROM tweakSection);
+INSERT INTO pages SELECT DISTINCT sid, tweakPage FROM tweakInfo JOIN tweakSection ON section = tweakSection WHERE tweakPage NOT IN (SELECT pageName FROM pages);

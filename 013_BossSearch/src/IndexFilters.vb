@@ -98,10 +98,7 @@ Partial Public Class IndexFilters
             Case "UPDATE"
                 table.Open()
                 table.ActiveIndex = "extension"
-                strExtension = teExtension.Text.ToLower
-                If Not strExtension.StartsWith(".") Then
-                    strExtension = "." & strExtension
-                End If
+                strExtension = lvExtensions.FocusedItem.Text
                 table.SetFilter("extension = '" & strExtension.Replace("'", "''") & "'")
                 If table.RowCount = 1 Then
                     If Not teExtension.Text.StartsWith(".") Then

@@ -729,7 +729,9 @@ Namespace DevExpress.XtraEditors
             End If
         End Sub
 
+        ''' <summary>The text shows the new value before the handlers run (they may read Text).</summary>
         Protected Overrides Sub OnValueChanged(ByVal e As EventArgs)
+            UpdateEditText()
             MyBase.OnValueChanged(e)
             RaiseEvent EditValueChanged(Me, e)
         End Sub

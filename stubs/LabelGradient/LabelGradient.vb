@@ -12,6 +12,7 @@ Namespace LabelGradient
         Private mOne As Color = SystemColors.ActiveCaption
         Private mTwo As Color = SystemColors.Control
         Private mBorder As Border3DStyle = Border3DStyle.Flat
+        Private mMode As LinearGradientMode = LinearGradientMode.Horizontal
 
         Public Property GradientColorOne() As Color
             Get
@@ -33,6 +34,16 @@ Namespace LabelGradient
             End Set
         End Property
 
+        Public Property GradientMode() As LinearGradientMode
+            Get
+                Return mMode
+            End Get
+            Set(ByVal value As LinearGradientMode)
+                mMode = value
+                Invalidate()
+            End Set
+        End Property
+
         Public Shadows Property BorderStyle() As Border3DStyle
             Get
                 Return mBorder
@@ -45,7 +56,7 @@ Namespace LabelGradient
 
         Protected Overrides Sub OnPaintBackground(ByVal e As PaintEventArgs)
             If Width > 0 AndAlso Height > 0 Then
-                Using b As New LinearGradientBrush(ClientRectangle, mOne, mTwo, LinearGradientMode.Horizontal)
+                Using b As New LinearGradientBrush(ClientRectangle, mOne, mTwo, mMode)
                     e.Graphics.FillRectangle(b, ClientRectangle)
                 End Using
             End If

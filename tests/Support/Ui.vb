@@ -156,4 +156,18 @@ Public Module Ui
         Next
         Return Nothing
     End Function
+
+    ''' <summary>Focuses and selects the list's row of that text, as a click does.</summary>
+    Public Function Pick(ByVal list As ListView, ByVal text As String) As ListViewItem
+        Dim item As ListViewItem = list.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = text)
+        list.SelectedItems.Clear()
+        item.Focused = True
+        item.Selected = True
+        Return item
+    End Function
+
+    ''' <summary>The list's rows, each as its text and its second column's.</summary>
+    Public Function Rows(ByVal list As ListView) As String()
+        Return list.Items.Cast(Of ListViewItem)().Select(Function(i) If(i.SubItems.Count > 1, i.Text & " " & i.SubItems(1).Text, i.Text)).ToArray()
+    End Function
 End Module
