@@ -282,9 +282,18 @@ Public Class DialogsTests
     End Sub
 
     ''' <summary>Their own issues test these dialogs' jobs: here, that the example opens each as its caller would.</summary>
-    <Fact> Public Sub TheExampleOpensTheModuleInformationAndLockboxDialogs()
+    <Fact> Public Sub TheExampleOpensTheDialogsOfOtherParts()
         Data.Exec("misc.vdb", "DELETE FROM boxSections")
         Data.Exec("misc.vdb", "INSERT INTO boxSections (ownerID, name) VALUES (0, 'Banking'), (2, 'Mine'), (3, 'Other')")
+        Dim cookies As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "cookies-" & Guid.NewGuid().ToString("N"))).FullName
+        File.WriteAllText(Path.Combine(cookies, "user@site.txt"), "")
+        Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", "Cookies", cookies)
+        Data.Exec("boss.vdb", "DELETE FROM cookieExclude")
+        Data.Exec("boss.vdb", "INSERT INTO cookieExclude (username, cookie) VALUES (@p0, 'user@kept.txt')", Environment.UserName)
+        Data.Exec("boss.vdb", "DELETE FROM deleteExtensions")
+        Data.Exec("boss.vdb", "INSERT INTO deleteExtensions (extension) VALUES ('.tmp')")
+        Data.Exec("boss.vdb", "DELETE FROM drives")
+        Data.Exec("boss.vdb", "INSERT INTO drives (owner, drive) VALUES (@p0, '/old')", Environment.UserName)
         Ui.Run(Sub()
                    Dim exe As String = Path.Combine(Application.StartupPath, "Bossman.exe")
                    Dim dialog As Form = Open("moduleInformationForm", exe)
@@ -293,6 +302,13 @@ Public Class DialogsTests
                    Assert.Equal({"Banking Global", "Mine Personal"}, Rows(Member(Of ListView)(dialog, "lvSections")))
                    dialog = Open("ManageLockboxUsers", "1", "True")
                    Assert.True(Member(Of Button)(dialog, "btnNew").Visible)
+                   dialog = Open("CookieExclusionForm")
+                   Assert.Equal({"user@site.txt", "user@kept.txt"}, {Rows(Member(Of ListView)(dialog, "lvExisting")).Single(), Rows(Member(Of ListView)(dialog, "lvExcludes")).Single()})
+                   dialog = Open("addExtensions")
+                   Dim extensions As ListBox = Member(Of ListBox)(dialog, "lstExtensions")
+                   Assert.Equal(".tmp", extensions.GetItemText(extensions.Items.Cast(Of Object)().Single()))
+                   dialog = Open("folderFilterForm")
+                   Assert.Equal({"/old"}, Rows(Member(Of ListView)(dialog, "lvFolders")))
                End Sub)
     End Sub
 

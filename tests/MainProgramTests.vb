@@ -95,7 +95,7 @@ Public Class MainProgramTests
     <Fact> Public Sub NewBossStartsASecondProgramAndExitEndsThisOne()
         Ui.Run(Sub()
                    Dim f As Bossman.BossmanForm = BossApp.Start()
-                   BossApp.StartedProgram(f, "miNewBoss", "Bossman.exe").Kill()
+                   BossApp.StartedBy(f, "miNewBoss", "Bossman.exe").Kill()
                    Ui.ClickItem(f, "miExit")
                    Assert.True(f.IsDisposed)
                End Sub)

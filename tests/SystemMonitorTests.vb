@@ -126,7 +126,7 @@ Public Class SystemMonitorTests
 
     <Fact> Public Sub BossmansToolsSystemMonitorStartsTheMonitorProgram()
         Ui.Run(Sub()
-                   BossApp.StartedProgram(BossApp.Start(), "miSysMon", "stSysMon.exe").Kill()
+                   BossApp.StartedBy(BossApp.Start(), "miSysMon", "stSysMon.exe").Kill()
                End Sub)
     End Sub
 
