@@ -2,6 +2,7 @@
 # Starts one of the programs from bin/ (build first with ./test.sh or dotnet build Boss.slnx):
 #   ./start.sh            the main program (Bossman)
 #   ./start.sh stSysMon   (or stNetConOne, stBossFolderGuard)
+#   ./start.sh OpenDialog <dialog> [arguments]   the example that opens a dialog (see README)
 # The folders of a Windows installation stand in $BOSS_WINDOWS (by default ~/.local/share/boss-windows):
 # the Windows folder (SystemRoot) and the user's Favorites, Cookies and Startup folders, recorded in the
 # registry where Windows keeps them, a Temp folder as TEMP, and the machine's registry hive. The registry
@@ -32,4 +33,6 @@ mono bin/regedit.exe /s "$win/folders.reg"
 # The main program's Domain WhoIs page asks the WHOIS stand-in on 127.0.0.1 (bin/Bossman.exe.config): it is
 # started in the background and stays; it ends at once when a server already listens on port 43.
 [ "${1:-Bossman}" = Bossman ] && mono bin/WhoisServer.exe >/dev/null 2>&1 &
-exec mono "bin/${1:-Bossman}.exe"
+program="bin/${1:-Bossman}.exe"
+[ $# -gt 0 ] && shift
+exec mono "$program" "$@"
