@@ -105,12 +105,6 @@ Public Module Ui
         Throw New MissingMemberException(owner.GetType().Name, name)
     End Function
 
-    ''' <summary>Sets a private field of an object (state the program keeps, such as a flag a test starts from).</summary>
-    Public Sub SetMember(ByVal owner As Object, ByVal name As String, ByVal value As Object)
-        Const flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-        owner.GetType().GetField(name, flags).SetValue(owner, value)
-    End Sub
-
     ''' <summary>Calls a method of an object, private or not.</summary>
     Public Function CallMember(ByVal owner As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
         Const flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
