@@ -73,17 +73,8 @@ Namespace DevExpress.XtraBars
     Public Class ItemClickEventArgs
         Inherits EventArgs
 
-        Private mItem As BarItem
-
-        Public Sub New(ByVal item As BarItem)
-            mItem = item
+        Friend Sub New()
         End Sub
-
-        Public ReadOnly Property Item() As BarItem
-            Get
-                Return mItem
-            End Get
-        End Property
     End Class
 
     Public Delegate Sub ItemClickEventHandler(ByVal sender As Object, ByVal e As ItemClickEventArgs)
@@ -278,7 +269,7 @@ Namespace DevExpress.XtraBars
         End Function
 
         Protected Friend Overridable Sub OnClick()
-            RaiseEvent ItemClick(Me, New ItemClickEventArgs(Me))
+            RaiseEvent ItemClick(Me, New ItemClickEventArgs())
         End Sub
     End Class
 
@@ -301,7 +292,7 @@ Namespace DevExpress.XtraBars
                     If TypeOf t Is ToolStripMenuItem Then DirectCast(t, ToolStripMenuItem).Checked = value
                     If TypeOf t Is ToolStripButton Then DirectCast(t, ToolStripButton).Checked = value
                 Next
-                RaiseEvent CheckedChanged(Me, New ItemClickEventArgs(Me))
+                RaiseEvent CheckedChanged(Me, New ItemClickEventArgs())
             End Set
         End Property
 

@@ -101,18 +101,11 @@ Namespace DevExpress.XtraEditors.Controls
     Public Class ChangingEventArgs
         Inherits CancelEventArgs
 
-        Private mOld, mNew As Object
+        Private mNew As Object
 
-        Public Sub New(ByVal oldValue As Object, ByVal newValue As Object)
-            mOld = oldValue
+        Public Sub New(ByVal newValue As Object)
             mNew = newValue
         End Sub
-
-        Public ReadOnly Property OldValue() As Object
-            Get
-                Return mOld
-            End Get
-        End Property
 
         Public Property NewValue() As Object
             Get
@@ -164,18 +157,6 @@ Namespace DevExpress.XtraEditors.Controls
         Public Sub Clear()
             owner.Items.Clear()
         End Sub
-
-        Public ReadOnly Property Count() As Integer
-            Get
-                Return owner.Items.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As Object
-            Get
-                Return owner.Items(index)
-            End Get
-        End Property
     End Class
 
 End Namespace
@@ -692,7 +673,7 @@ Namespace DevExpress.XtraEditors
         ''' <summary>Shows the value with as many decimals as it holds (1.5 typed shows as 1.5).</summary>
         Private Sub ChangeTo(ByVal newValue As Decimal)
             If newValue <> Value Then
-                Dim e As New ChangingEventArgs(Value, newValue)
+                Dim e As New ChangingEventArgs(newValue)
                 RaiseEvent EditValueChanging(Me, e)
                 If Not e.Cancel Then Value = CDec(e.NewValue)
             End If
