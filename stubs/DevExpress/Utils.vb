@@ -41,24 +41,18 @@ Namespace DevExpress.Utils
 
     ''' <summary>A named set of font and colours; StyleOptions say which of them a control takes.</summary>
     Public Class ViewStyle
-        Public Name As String
         Public Font As Font
         Public Options As StyleOptions
         Public BackColor As Color = Color.Empty
         Public ForeColor As Color = Color.Empty
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal name As String)
-            Me.Name = name
         End Sub
 
         Public Sub New(ByVal name As String, ByVal parentName As String, ByVal font As Font, ByVal imageName As String, _
                        ByVal options As StyleOptions, ByVal wordWrap As Boolean, ByVal drawFocusRect As Boolean, _
                        ByVal drawEndEllipsis As Boolean, ByVal hAlignment As HorzAlignment, ByVal vAlignment As VertAlignment, _
                        ByVal image As Image, ByVal backColor As Color, ByVal foreColor As Color)
-            Me.Name = name
             Me.Font = font
             Me.Options = options
             Me.BackColor = backColor
@@ -83,9 +77,6 @@ Namespace DevExpress.Utils
         Public RoundRadius As Integer
         Public ShowBeak As Boolean
         Public Style As ViewStyle
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(ByVal container As IContainer)
             If container IsNot Nothing Then container.Add(Me)
@@ -122,9 +113,6 @@ Namespace DevExpress.LookAndFeel
         Inherits Component
 
         Public ReadOnly LookAndFeel As New UserLookAndFeel
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(ByVal container As IContainer)
             If container IsNot Nothing Then container.Add(Me)

@@ -82,14 +82,12 @@ Namespace DevExpress.XtraBars
     Public Class AppearanceOptions
         Public UseFont As Boolean
         Public UseBackColor As Boolean
-        Public UseForeColor As Boolean
     End Class
 
     Public Class AppearanceObject
         Public Font As Font
         Public BackColor As Color
         Public BackColor2 As Color
-        Public ForeColor As Color
         Public GradientMode As Drawing2D.LinearGradientMode
         Public ReadOnly Options As New AppearanceOptions
     End Class
@@ -148,9 +146,6 @@ Namespace DevExpress.XtraBars
     Public Class LinkPersistInfo
         Public Item As BarItem
         Public BeginGroup As Boolean
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(ByVal item As BarItem)
             Me.Item = item
@@ -393,7 +388,7 @@ Namespace DevExpress.XtraBars
             For Each t As ToolStripItem In Shown
                 Dim p As ToolStripProgressBar = TryCast(t, ToolStripProgressBar)
                 If p IsNot Nothing AndAlso bar IsNot Nothing Then
-                    p.Maximum = Math.Max(bar.Minimum, bar.Maximum)
+                    p.Maximum = Math.Max(0, bar.Maximum)
                     Dim v As Integer = 0
                     If mEditValue IsNot Nothing AndAlso IsNumeric(mEditValue) Then v = CInt(mEditValue)
                     p.Value = Math.Max(p.Minimum, Math.Min(p.Maximum, v))
@@ -479,13 +474,6 @@ Namespace DevExpress.XtraBars
         Public Name As String
         Private mStrip As ContextMenuStrip
 
-        Public Sub New()
-        End Sub
-
-        Public Sub New(ByVal container As IContainer)
-            If container IsNot Nothing Then container.Add(Me)
-        End Sub
-
         ''' <summary>The context menu; its items are made anew each time it opens.</summary>
         Friend ReadOnly Property Strip() As ContextMenuStrip
             Get
@@ -537,13 +525,6 @@ Namespace DevExpress.XtraBars
         Public Images As ImageList
         Public ShowFullMenus As Boolean
         Private strips As New List(Of ToolStrip)
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(ByVal container As IContainer)
-            If container IsNot Nothing Then container.Add(Me)
-        End Sub
 
         Public Sub SetPopupContextMenu(ByVal ctl As Control, ByVal menu As PopupMenu)
             ctl.ContextMenuStrip = If(menu Is Nothing, Nothing, menu.Strip)
@@ -729,13 +710,6 @@ Namespace DevExpress.XtraBars.Docking
         Public ReadOnly DockingOptions As New DockingOptions
         Public ReadOnly RootPanels As New DockPanels
         Public ReadOnly TopZIndexControls As New List(Of String)
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(ByVal container As IContainer)
-            If container IsNot Nothing Then container.Add(Me)
-        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub

@@ -50,7 +50,6 @@ Namespace DevExpress.XtraEditors.Controls
 
     ''' <summary>A button on a ButtonEdit (or a drop-down arrow on other editors, where it is only kept).</summary>
     Public Class EditorButton
-        Public Kind As ButtonPredefines = ButtonPredefines.Ellipsis
         Public Caption As String = ""
         Friend Shown As Button
         Private mVisible As Boolean = True
@@ -70,13 +69,11 @@ Namespace DevExpress.XtraEditors.Controls
         End Sub
 
         Public Sub New(ByVal kind As ButtonPredefines)
-            Me.Kind = kind
         End Sub
 
         Public Sub New(ByVal kind As ButtonPredefines, ByVal caption As String, ByVal width As Integer, ByVal enabled As Boolean, _
                        ByVal visible As Boolean, ByVal isLeft As Boolean, ByVal imageAlignment As HorzAlignment, ByVal image As Image, _
                        ByVal style As ViewStyle, Optional ByVal shortcut As Object = Nothing)
-            Me.Kind = kind
             Me.Caption = caption
         End Sub
     End Class
@@ -248,14 +245,6 @@ Namespace DevExpress.XtraEditors.Repository
         End Property
     End Class
 
-    Public Class RepositoryItemMemoEdit
-        Inherits RepositoryItemTextEdit
-    End Class
-
-    Public Class RepositoryItemButtonEdit
-        Inherits RepositoryItemTextEdit
-    End Class
-
     Public Class RepositoryItemComboBox
         Inherits RepositoryItem
 
@@ -309,10 +298,6 @@ Namespace DevExpress.XtraEditors.Repository
         End Property
     End Class
 
-    Public Class RepositoryItemColorEdit
-        Inherits RepositoryItem
-    End Class
-
     ''' <summary>Settings of a progress bar: range, the two colours of its gradient, the percentage title.</summary>
     Public Class RepositoryItemProgressBar
         Inherits RepositoryItem
@@ -321,7 +306,6 @@ Namespace DevExpress.XtraEditors.Repository
         Private mStart As Color = SystemColors.Highlight
         Private mEnd As Color = SystemColors.Highlight
         Private mShowTitle As Boolean
-        Public Minimum As Integer
 
         Friend Event Changed As EventHandler
 
@@ -414,21 +398,15 @@ Namespace DevExpress.XtraEditors
     Public Class TextEdit
         Inherits TextBox
 
-        Private mProperties As RepositoryItemTextEdit
+        Private mProperties As New RepositoryItemTextEdit
         Private mToolTip As String = ""
         Public ToolTipController As ToolTipController
         Public MenuManager As Object
-        Public StyleController As StyleController
         Public Event EditValueChanged As EventHandler
 
         Public Sub New()
-            mProperties = CreateProperties()
             mProperties.OwnerEdit = Me
         End Sub
-
-        Protected Overridable Function CreateProperties() As RepositoryItemTextEdit
-            Return New RepositoryItemTextEdit
-        End Function
 
         <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)> _
         Public ReadOnly Property Properties() As RepositoryItemTextEdit
@@ -474,10 +452,6 @@ Namespace DevExpress.XtraEditors
             Multiline = True
             ScrollBars = ScrollBars.Vertical
         End Sub
-
-        Protected Overrides Function CreateProperties() As RepositoryItemTextEdit
-            Return New RepositoryItemMemoEdit
-        End Function
     End Class
 
     ''' <summary>A TextEdit with a button for each of its Properties.Buttons; a click raises ButtonClick.</summary>
@@ -489,10 +463,6 @@ Namespace DevExpress.XtraEditors
         Public Sub New()
             AddHandler Properties.Buttons.Changed, AddressOf ShowButtons
         End Sub
-
-        Protected Overrides Function CreateProperties() As RepositoryItemTextEdit
-            Return New RepositoryItemButtonEdit
-        End Function
 
         Private Sub ShowButtons(ByVal sender As Object, ByVal e As EventArgs)
             For Each eb As EditorButton In Properties.Buttons
@@ -522,7 +492,6 @@ Namespace DevExpress.XtraEditors
         Private mProperties As New RepositoryItemCheckEdit
         Private mToolTip As String = ""
         Public ToolTipController As ToolTipController
-        Public StyleController As StyleController
 
         Public Sub New()
             mProperties.OwnerEdit = Me
@@ -561,9 +530,7 @@ Namespace DevExpress.XtraEditors
         Inherits ComboBox
 
         Private mProperties As New RepositoryItemComboBox
-        Private mToolTip As String = ""
         Public ToolTipController As ToolTipController
-        Public StyleController As StyleController
         Public Event EditValueChanged As EventHandler
 
         Public Sub New()
@@ -592,16 +559,6 @@ Namespace DevExpress.XtraEditors
                     SelectedIndex = -1
                     Text = value.ToString()
                 End If
-            End Set
-        End Property
-
-        Public Property ToolTip() As String
-            Get
-                Return mToolTip
-            End Get
-            Set(ByVal value As String)
-                mToolTip = value
-                SetTip(Me, ToolTipController, value)
             End Set
         End Property
 
@@ -722,7 +679,7 @@ Namespace DevExpress.XtraEditors
     Public Class ColorEdit
         Inherits Control
 
-        Private mProperties As New RepositoryItemColorEdit
+        Private mProperties As New RepositoryItem
         Private mColor As Color = Color.Black
         Private WithEvents btnPick As New Button
         Public ToolTipController As ToolTipController
@@ -738,7 +695,7 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)> _
-        Public ReadOnly Property Properties() As RepositoryItemColorEdit
+        Public ReadOnly Property Properties() As RepositoryItem
             Get
                 Return mProperties
             End Get
@@ -836,7 +793,7 @@ Namespace DevExpress.XtraEditors
             End Get
             Set(ByVal value As Object)
                 If value Is Nothing OrElse value Is DBNull.Value Then value = 0
-                mPosition = Math.Max(mProperties.Minimum, Math.Min(mProperties.Maximum, CInt(value)))
+                mPosition = Math.Max(0, Math.Min(mProperties.Maximum, CInt(value)))
                 Invalidate()
             End Set
         End Property
@@ -863,8 +820,8 @@ Namespace DevExpress.XtraEditors
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             Dim g As Graphics = e.Graphics
             g.Clear(BackColor)
-            Dim span As Integer = mProperties.Maximum - mProperties.Minimum
-            Dim fraction As Double = If(span > 0, (mPosition - mProperties.Minimum) / span, 0)
+            Dim span As Integer = mProperties.Maximum
+            Dim fraction As Double = If(span > 0, mPosition / span, 0)
             Dim w As Integer = CInt((Width - 2) * fraction)
             If w > 0 AndAlso Height > 2 Then
                 Dim r As New Rectangle(1, 1, w, Height - 2)
@@ -888,9 +845,6 @@ Namespace DevExpress.XtraEditors
         Public ButtonsStyle As BorderStyles
         Public Style As ViewStyle
         Public StyleDisabled As ViewStyle
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(ByVal container As IContainer)
             If container IsNot Nothing Then container.Add(Me)

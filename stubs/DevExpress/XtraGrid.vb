@@ -17,12 +17,9 @@ Imports DevExpress.XtraGrid.Views.Base
 
 Namespace DevExpress.Utils
 
-    ''' <summary>A ViewStyle with a second back colour and a gradient direction (kept).</summary>
+    ''' <summary>A ViewStyle made with a second back colour and a gradient direction (not drawn).</summary>
     Public Class ViewStyleEx
         Inherits ViewStyle
-
-        Public BackColor2 As Color
-        Public GradientMode As Drawing2D.LinearGradientMode
 
         Public Sub New(ByVal name As String, ByVal parentName As String, ByVal imageName As String, ByVal wordWrap As Boolean, _
                        ByVal drawFocusRect As Boolean, ByVal drawEndEllipsis As Boolean, ByVal hAlignment As HorzAlignment, _
@@ -39,8 +36,6 @@ Namespace DevExpress.Utils
         Public Sub New(ByVal name As String, ByVal parentName As String, ByVal font As Font, ByVal options As StyleOptions, _
                        ByVal backColor As Color, ByVal foreColor As Color, ByVal backColor2 As Color, ByVal gradientMode As Drawing2D.LinearGradientMode)
             MyBase.New(name, parentName, font, "", options, False, False, False, HorzAlignment.Default, VertAlignment.Default, Nothing, backColor, foreColor)
-            Me.BackColor2 = backColor2
-            Me.GradientMode = gradientMode
         End Sub
 
         Public Sub New(ByVal name As String, ByVal parentName As String, ByVal font As Font, ByVal imageName As String, _
@@ -48,8 +43,6 @@ Namespace DevExpress.Utils
                        ByVal hAlignment As HorzAlignment, ByVal vAlignment As VertAlignment, ByVal image As Image, _
                        ByVal backColor As Color, ByVal foreColor As Color, ByVal backColor2 As Color, ByVal gradientMode As Drawing2D.LinearGradientMode)
             MyBase.New(name, parentName, font, imageName, StyleOptions.All, wordWrap, drawFocusRect, drawEndEllipsis, hAlignment, vAlignment, image, backColor, foreColor)
-            Me.BackColor2 = backColor2
-            Me.GradientMode = gradientMode
         End Sub
     End Class
 

@@ -45,12 +45,6 @@ Namespace HNetCfg
             Write(apps)
         End Sub
 
-        Public ReadOnly Property Count() As Integer
-            Get
-                Return Read().Count
-            End Get
-        End Property
-
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return Read().GetEnumerator()
         End Function

@@ -3,7 +3,7 @@
 ' legend from the start, and keeps them when the designer assigns Nothing from resources. It paints each
 ' chart in its margins: the Y axis from 0 to the largest value, the X axis with every so many of its
 ' labels, and each line series as a polyline in its line colour and width. Projection, walls, value
-' formats, fill effects and the legend's look are kept, not drawn.
+' formats, fill effects and the legend's look are taken, not drawn.
 Imports System.Collections.ObjectModel
 Imports System.Drawing
 Imports System.Windows.Forms
@@ -36,10 +36,7 @@ Namespace Nevron.GraphicsCore
     End Class
 
     Public Class NFillEffect
-        Public Color As Color
-
         Public Sub SetSolidColor(ByVal color As Color)
-            Me.Color = color
         End Sub
     End Class
 End Namespace
@@ -231,10 +228,7 @@ Namespace Nevron.NChart
     End Class
 
     Public Class NChartView
-        Public Projection As PredefinedProjection
-
         Public Sub SetPredefinedProjection(ByVal projection As PredefinedProjection)
-            Me.Projection = projection
         End Sub
     End Class
 
