@@ -52,8 +52,8 @@ Public NotInheritable Class BossFunctions
     End Sub
 
     ''' <summary>
-    ''' Opens the file with the program the desktop gives it. Where the runtime's shell cannot open a
-    ''' document (Mono on Linux never reaches the desktop's opener), xdg-open is asked directly.
+    ''' Opens the file or web address with the program the desktop gives it. Where the runtime's shell
+    ''' cannot open a document (Mono on Linux never reaches the desktop's opener), xdg-open is asked directly.
     ''' </summary>
     Public Shared Sub OpenFile(ByVal path As String)
         Try

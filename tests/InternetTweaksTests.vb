@@ -9,8 +9,9 @@ Public Class InternetTweaksTests
 
     Private Const Policies As String = "Software\Policies\Microsoft\Internet Explorer"
 
-    <Fact> Public Sub AppearanceSavesTheTypedWindowsUpdateText()
+    <Fact> Public Sub AppearanceSavesTheTypedWindowsUpdateTextAndWindowTitle()
         SetValue(Registry.CurrentUser, Policies, "Windows Update Menu Text", "Update")
+        SetValue(Registry.CurrentUser, "Software\Microsoft\Internet Explorer\Main", "WindowTitle", "Old")
         Dim backups As String = BackupFolder("InternetTweaks", "InternetExplorerAppearance", "ChangeUpdateText")
         Ui.Run(Sub()
                    Dim page As Control = OpenTweak("Internet Explorer - Appearance", "Change Windows Update Text")
@@ -19,9 +20,13 @@ Public Class InternetTweaksTests
                    Assert.Equal("Update", text.Text)
                    text.Text = "Patches"
                    Save(page)
+                   PickTweak(page, "Change IE window title")
+                   text.Text = "My Browser"
+                   Save(page)
                End Sub)
         Assert.Contains("""Windows Update Menu Text""=""Update""", OnlyBackup(backups))
         Assert.Equal("Patches", Registry.GetValue("HKEY_CURRENT_USER\" & Policies, "Windows Update Menu Text", Nothing))
+        Assert.Equal("My Browser", Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\Main", "WindowTitle", Nothing))
     End Sub
 
     ''' <summary>The stylesheet tweak is on when "Use My Stylesheet" is 0; a missing key is created.</summary>

@@ -71,6 +71,7 @@ Public Class MainProgramTests
 
                    Dim version As String = Nothing
                    Dim panels As New List(Of String)
+                   Dim opened() As String = Nothing
                    Dialogs.Handle(Function(about As Form)
                                       If about.GetType().Name <> "AboutBoss" Then Return False
                                       version = Member(Of Label)(about, "lVersion").Text
@@ -83,12 +84,15 @@ Public Class MainProgramTests
                                               If Member(Of Panel)(about, name).Visible Then panels.Add(name)
                                           Next
                                       Next
+                                      Dim link As LinkLabel = Member(Of LinkLabel)(about, "lnkDevExpress")
+                                      opened = Opener.Opened(1, Sub() CallMember(link, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(link.Links(0))))
                                       about.Close()
                                       Return True
                                   End Function)
                    Ui.ClickItem(f, "miAbout")
                    Assert.Contains(FileVersionInfo.GetVersionInfo(Path.Combine(Application.StartupPath, "Bossman.exe")).ProductVersion, version)
                    Assert.Equal({"pnlCredits", "pnlDev", "pnlCommercial", "pnlFreeware"}, panels.ToArray())
+                   Assert.Equal({"http://www.devexpress.com"}, opened)
                End Sub)
     End Sub
 

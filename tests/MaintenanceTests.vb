@@ -65,6 +65,7 @@ Public Class MaintenanceTests
                        Pick(page, entry)
                        backup.Checked = entry = "Kept" OrElse entry = "Zipped"
                        Ui.ClickItem(page, "tbDelete")
+                       Assert.False(Ui.FindItem(page, "tbDelete").Enabled)
                    Next
                    Assert.Equal({"Registry setting successfully backed up and entry was deleted.", "Registry entry successfully deleted.",
                                  "Startup shortcut has been backed up and deleted.", "Startup shortcut has been deleted."}, Dialogs.Messages)

@@ -140,7 +140,7 @@ Public Class RestoreRepairTests
     End Sub
 
     ''' <summary>
-    ''' With no backups the tree is empty; the root turns the buttons off, a folder waits for a file; No
+    ''' With no backups the tree is empty; the buttons start off, the root turns them off, a folder waits for a file; No
     ''' keeps the file and the folder.
     ''' </summary>
     <Fact> Public Sub TweakBackupsPageWaitsForASelectionAndKeepsBackupsOnNo()
@@ -153,6 +153,7 @@ Public Class RestoreRepairTests
                    Dim page As Control = OpenPage("Restore Tweak Backups")
                    Dim tree As TreeView = Member(Of TreeView)(page, "tvTweaks")
                    Dim buttons() As Button = {Member(Of Button)(page, "btnDeleteFolder"), Member(Of Button)(page, "btnDelete"), Member(Of Button)(page, "btnRestore")}
+                   Assert.Equal({False, False, False}, buttons.Select(Function(b) b.Enabled).ToArray())
                    tree.SelectedNode = TweakNode(page, "MouseTweaks", "MouseTrails").Nodes(0)
                    Assert.Equal({True, False, False}, buttons.Select(Function(b) b.Enabled).ToArray())
                    Choose(Member(Of ListView)(page, "lvTweaks").Items(0))

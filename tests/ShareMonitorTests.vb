@@ -113,7 +113,11 @@ Public Class ShareMonitorTests
                                           Ui.ClickItem(mon, "mOnTop")
                                           Assert.True(mon.TopMost)
                                           Assert.True(Member(Of CheckBox)(mon, "chkOnTop").Checked)
-                                          Member(Of DevExpress.XtraEditors.SpinEdit)(mon, "seRefresh").EditValue = 1
+                                          Dim refresh As DevExpress.XtraEditors.SpinEdit = Member(Of DevExpress.XtraEditors.SpinEdit)(mon, "seRefresh")
+                                          refresh.Controls.OfType(Of TextBox)().Single().Text = "70"
+                                          GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(refresh, {EventArgs.Empty})
+                                          Assert.Equal(60L, Data.Scalar("shrinfo.vdb", "SELECT refresh FROM settings"))
+                                          refresh.EditValue = 1
                                           Assert.Equal(1000.0, Member(Of Timers.Timer)(mon, "conTimer").Interval)
                                           Member(Of CheckBox)(mon, "chkLogging").Checked = True
                                           Assert.True(WaitUntil(Function() CLng(Data.Scalar("shrinfo.vdb", "SELECT COUNT(*) FROM logging WHERE ComputerName = '127.0.0.1'")) >= 2, 5000))

@@ -24,6 +24,40 @@ Public Class TweaksShellTests
         Assert.Equal("6", Registry.GetValue("HKEY_LOCAL_MACHINE\" & Winlogon, "ScreenSaverGracePeriod", Nothing))
     End Sub
 
+    ''' <summary>
+    ''' Active window tracking sets the lowest bit of UserPreferencesMask and keeps the others, and shows as
+    ''' saved; the focus settings write both numbers; the desktop name writes an expandable name.
+    ''' </summary>
+    <Fact> Public Sub DesktopSavesWindowTrackingFocusAndTheComputerName()
+        Const MyComputer As String = "CLSID\{20D04FE0-3AEA-1069-A2D8-08002B30309D}"
+        Using k As RegistryKey = Registry.CurrentUser.CreateSubKey("Control Panel\Desktop")
+            k.SetValue("UserPreferencesMask", New Byte() {&H9E, &H3E, 7, &H80}, RegistryValueKind.Binary)
+        End Using
+        Using k As RegistryKey = Registry.ClassesRoot.CreateSubKey(MyComputer)
+            k.SetValue("LocalizedString", "@%SystemRoot%\system32\shell32.dll,-9216", RegistryValueKind.ExpandString)
+        End Using
+        Ui.Run(Sub()
+                   Dim page As Control = OpenTweak("Windows Desktop", "Enable Active Window Tracking")
+                   Member(Of CheckBox)(page, "chkTweak").Checked = True
+                   Save(page)
+                   PickTweak(page, "Change application focus settings")
+                   Member(Of NumericUpDown)(page, "seForeGroundLock").Value = 200000
+                   Member(Of NumericUpDown)(page, "seFlashCount").Value = 3
+                   Save(page)
+                   PickTweak(page, "Show username and computer name on the desktop")
+                   Member(Of CheckBox)(page, "chkTweak").Checked = True
+                   Save(page)
+                   PickTweak(page, "Enable Active Window Tracking")
+                   Assert.True(Member(Of CheckBox)(page, "chkTweak").Checked)
+               End Sub)
+        Assert.Equal(New Byte() {&H9F, &H3E, 7, &H80}, CType(Registry.GetValue("HKEY_CURRENT_USER\Control Panel\Desktop", "UserPreferencesMask", Nothing), Byte()))
+        Assert.Equal({200000, 3}, {"ForegroundLockTimeout", "ForegroundFlashCount"}.Select(Function(n) CInt(Registry.GetValue("HKEY_CURRENT_USER\Control Panel\Desktop", n, Nothing))).ToArray())
+        Using k As RegistryKey = Registry.ClassesRoot.OpenSubKey(MyComputer)
+            Assert.Equal(RegistryValueKind.ExpandString, k.GetValueKind("LocalizedString"))
+            Assert.Equal("%USERNAME% on %COMPUTERNAME%", k.GetValue("LocalizedString", Nothing, RegistryValueOptions.DoNotExpandEnvironmentNames))
+        End Using
+    End Sub
+
     <Fact> Public Sub StartMenuSavesTheMenuDelayAndTheRecentDocumentsCount()
         SetValue(Registry.CurrentUser, "Control Panel\Desktop", "MenuShowDelay", "400")
         Dim backups As String = BackupFolder("StartMenuTweaks", "MenuShowDelay")

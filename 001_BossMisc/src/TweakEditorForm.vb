@@ -244,6 +244,7 @@ Public Class TweakEditorForm
                 clearAndDisable()
                 LoadPagesList()
         End Select
+        f.Dispose()
 
     End Sub
  
@@ -261,6 +262,7 @@ Public Class TweakEditorForm
                 cboPageName.Text = ""
                 LoadSectionsList()
         End Select
+        f.Dispose()
     End Sub
 
 End Class

@@ -447,6 +447,12 @@ Public Class DesktopForm
                 Try
                     Dim regKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CurrentUser).OpenSubKey("Control Panel\Desktop", False)
                     If Not regKey Is Nothing Then
+                        ' Active window tracking is on when the lowest bit of the first byte of
+                        ' UserPreferencesMask is set.
+                        If regKey.QueryOnValueExist("UserPreferencesMask") = True AndAlso (regKey.QueryBinaryValue("UserPreferencesMask")(0) And 1) = 1 Then
+                            chkTweak.Checked = True
+                            chkTweak.Text = Uncheck
+                        End If
                         regKey.Close()
                     End If
                 Catch ex As Exception
@@ -729,6 +735,26 @@ Public Class DesktopForm
                         meInfo.Text = SaveErrMsg & TweakName
                     End Try
                 Case 3
+                    Try
+                        tweakPath = ReturnFileName(CheckForFolder("ActiveWindowTracking", "desktopTweaks"), "ActiveWindowTracking")
+                        regKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CurrentUser).OpenSubKey("Control Panel\Desktop", True)
+                        If File.Exists(tweakPath) = False Then regKey.ToBinary(tweakPath)
+                        ' Only the lowest bit of the mask's first byte is changed; the other bits
+                        ' are Windows' other interface settings.
+                        Dim mask() As Byte = regKey.QueryBinaryValue("UserPreferencesMask")
+                        If chkTweak.Checked = True Then
+                            chkTweak.Text = Uncheck
+                            mask(0) = mask(0) Or 1
+                        Else
+                            chkTweak.Text = Check
+                            mask(0) = mask(0) And &HFE
+                        End If
+                        regKey.SetValue("UserPreferencesMask", mask, RegistryValueType.Binary)
+                        regKey.Close()
+                    Catch ex As Exception
+                        TweakName = "Active Window Tracking"
+                        meInfo.Text = SaveErrMsg & TweakName
+                    End Try
                 Case 4
                     Try
                         tweakPath = ReturnFileName(CheckForFolder("ScreenSaverGracePeriod", "desktopTweaks"), "ScreenSaverGracePeriod")
@@ -746,7 +772,12 @@ Public Class DesktopForm
                     End Try
                 Case 5
                     Try
-
+                        tweakPath = ReturnFileName(CheckForFolder("ApplicationFocus", "desktopTweaks"), "ApplicationFocus")
+                        regKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CurrentUser).OpenSubKey("Control Panel\Desktop", True)
+                        If File.Exists(tweakPath) = False Then regKey.ToBinary(tweakPath)
+                        regKey.SetValue("ForegroundLockTimeout", seForeGroundLock.EditValue, RegistryValueType.DWord)
+                        regKey.SetValue("ForegroundFlashCount", seFlashCount.EditValue, RegistryValueType.DWord)
+                        regKey.Close()
                     Catch ex As Exception
                         TweakName = "Windows Update Menu Text"
                         meInfo.Text = SaveErrMsg & TweakName
@@ -755,7 +786,19 @@ Public Class DesktopForm
                 Case 6
 
                     Try
-
+                        tweakPath = ReturnFileName(CheckForFolder("LocalizedString", "desktopTweaks"), "LocalizedString")
+                        regKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.ClassesRoot).OpenSubKey("CLSID\{20D04FE0-3AEA-1069-A2D8-08002B30309D}", True)
+                        If File.Exists(tweakPath) = False Then regKey.ToBinary(tweakPath)
+                        ' Checked, My Computer is named after the user and the computer; unchecked, it
+                        ' takes Windows' own name from shell32's resources again.
+                        If chkTweak.Checked = True Then
+                            chkTweak.Text = Uncheck
+                            regKey.SetValue("LocalizedString", "%USERNAME% on %COMPUTERNAME%", RegistryValueType.ExpandString)
+                        Else
+                            chkTweak.Text = Check
+                            regKey.SetValue("LocalizedString", "@%SystemRoot%\system32\shell32.dll,-9216", RegistryValueType.ExpandString)
+                        End If
+                        regKey.Close()
                     Catch ex As Exception
                         TweakName = "Windows Update Menu Text"
                         meInfo.Text = SaveErrMsg & TweakName

@@ -1167,9 +1167,9 @@ Public Class InternetExplorerApperanceForm
                             rKey.ToBinary(fileName)
                         End If
 
-                        ' A checked box writes the typed title. An unchecked box removes the
-                        ' WindowTitle value instead of storing an empty string.
-                        If chkTweak.Checked Then
+                        ' The typed title is written. An empty title removes the WindowTitle
+                        ' value instead of storing an empty string.
+                        If beText.Text <> "" Then
                             rKey.SetValue("WindowTitle", beText.Text, BlackBytes.Registry.RegistryValueType.REG_SZ)
                         Else
                             rKey.DeleteValue("WindowTitle")

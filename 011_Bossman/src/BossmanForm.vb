@@ -914,6 +914,7 @@ Imports System.Drawing.Imaging
     Private Sub miAbout_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles miAbout.ItemClick
         Dim myAB As New AboutBoss
         myAB.ShowDialog(Me)
+        myAB.Dispose()
     End Sub
 
     Private Sub miHelp_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles miHelp.ItemClick

@@ -278,6 +278,7 @@ Public Class MonitorForm
     Private Sub mViewLog_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mViewLog.ItemClick
         Dim frm As New LoggingForm
         frm.ShowDialog(Me)
+        frm.Dispose()
     End Sub
 
 End Class

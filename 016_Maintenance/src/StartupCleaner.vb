@@ -128,6 +128,7 @@ Partial Public Class StartupCleanerForm
                 Else
                     MessageBox.Show("Registry entry successfully deleted.", "CalsaRel BOSS", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
+                tvRegStartup.SelectedNode = tvRegStartup.Nodes(0)
 
             Case Is = "STARTUP"
                 Dim sShort As String

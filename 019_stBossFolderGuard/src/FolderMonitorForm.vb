@@ -53,6 +53,7 @@ Public Class FolderMonitorForm
     Private Sub mShowOptions_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mShowOptions.ItemClick
         Dim item As New OptionsForm
         item.ShowDialog(Me)
+        item.Dispose()
 
         ' The options dialog can change colours, logging and folders, so all three are reloaded
         ' after it closes.
@@ -499,6 +500,7 @@ Public Class FolderMonitorForm
     Private Sub mViewLog_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mViewLog.ItemClick
         Dim item As New LoggingForm
         item.ShowDialog(Me)
+        item.Dispose()
     End Sub
     Private Sub mAlwayOnTop_CheckedChanged(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mAlwayOnTop.CheckedChanged
         ' Changes made while isLoaded is False are not saved. One such change is setting Checked

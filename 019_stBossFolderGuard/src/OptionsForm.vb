@@ -504,6 +504,7 @@ Public Class OptionsForm
         ' Modal, with this form as owner.
         Dim lf As New LoggingForm
         lf.ShowDialog(Me)
+        lf.Dispose()
     End Sub
 
 

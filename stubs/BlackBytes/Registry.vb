@@ -33,6 +33,8 @@ Namespace BlackBytes.Registry
         REG_SZ = 1
         ReqSz = REG_SZ
         [String] = REG_SZ
+        ExpandString = 2
+        Binary = 3
         REG_DWORD = 4
         ReqDword = REG_DWORD
         DWord = REG_DWORD
@@ -94,18 +96,22 @@ Namespace BlackBytes.Registry
             Return CStr(Read(name, RegistryValueKind.ExpandString))
         End Function
 
+        Public Function QueryBinaryValue(ByVal name As String) As Byte()
+            Return CType(Read(name, RegistryValueKind.Binary), Byte())
+        End Function
+
         ''' <summary>Writes a String as REG_SZ, an Integer as REG_DWORD.</summary>
         Public Sub SetValue(ByVal name As String, ByVal value As Object)
             key.SetValue(If(Existing(name), name), value)
         End Sub
 
-        ''' <summary>Writes the value as the type: a DWORD from any number up to 4294967295, an SZ as text.</summary>
+        ''' <summary>Writes the value as the type: a DWORD from any number up to 4294967295, a BINARY from bytes, an SZ or EXPAND_SZ as text.</summary>
         Public Sub SetValue(ByVal name As String, ByVal value As Object, ByVal type As RegistryValueType)
             If type = RegistryValueType.REG_DWORD Then
                 Dim n As Long = Convert.ToInt64(value)
                 key.SetValue(If(Existing(name), name), CInt(If(n > Integer.MaxValue, n - 4294967296L, n)), RegistryValueKind.DWord)
             Else
-                key.SetValue(If(Existing(name), name), CStr(value), RegistryValueKind.String)
+                key.SetValue(If(Existing(name), name), If(type = RegistryValueType.Binary, value, CStr(value)), CType(type, RegistryValueKind))
             End If
         End Sub
 

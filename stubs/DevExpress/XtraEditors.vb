@@ -641,8 +641,14 @@ Namespace DevExpress.XtraEditors
         ''' <summary>
         ''' Showing the same text again raises no TextChanged, which would leave ChangingText set: the next
         ''' text set in code would then not count as typed and the value would not be read from it.
+        ''' Typed text goes through ValidateEditText, within MinValue and MaxValue: Mono's own reading of it,
+        ''' as the box is left, would take it as it is.
         ''' </summary>
         Protected Overrides Sub UpdateEditText()
+            If UserEdit AndAlso Not settingText Then
+                ValidateEditText()
+                Return
+            End If
             MyBase.UpdateEditText()
             ChangingText = False
         End Sub
