@@ -58,33 +58,23 @@ Partial Public Class AboutBoss
     End Sub
 
     Private Sub lnkPlugins_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkPlugins.LinkClicked
-        Dim proBrowser As New Process()
-
         ' The URL is opened by the shell's default handler, normally the browser.
         Boss.BossFunctions.OpenFile("http://www.ms-inc.net/dotnet.aspx?ProductID=Plugins")
     End Sub
 
     Private Sub lnkSite_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkSite.LinkClicked
-        Dim proBrowser As New Process()
-
         Boss.BossFunctions.OpenFile("http://www.calsarel.com/Forums/tabid/53/Default.aspx")
     End Sub
 
     Private Sub lnkDevExpress_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkDevExpress.LinkClicked
-        Dim proBrowser As New Process()
-
         Boss.BossFunctions.OpenFile("http://www.devexpress.com")
     End Sub
 
     Private Sub lnkNevron_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkNevron.LinkClicked
-        Dim proBrowser As New Process()
-
         Boss.BossFunctions.OpenFile("http://www.nevron.com/Charting.aspx?nav=ChartWinFormsNav&content=ChartWinForms")
     End Sub
 
     Private Sub lnkProject_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkProject.LinkClicked
-        Dim proBrowser As New Process()
-
         Boss.BossFunctions.OpenFile("http://www.codeproject.com")
     End Sub
 
