@@ -142,6 +142,8 @@ Public Class TweakRestoreForm
             ' after the delete returns without throwing.
             Directory.Delete(Me.tvTweaks.SelectedNode.Tag, True)
             Me.tvTweaks.SelectedNode.Remove()
+            Me.lvTweaks.Items.Clear()
+            Me.tvTweaks.SelectedNode = Me.tvTweaks.Nodes(0)
 
             MessageBox.Show("The selected tweak backup folder; and contents, has been removed.", _
                 "CalsaRel BOSS Professional", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -158,6 +160,8 @@ Public Class TweakRestoreForm
             ' The buttons act on the focused item. Its Tag holds the file's full path.
             File.Delete(item.Tag)
             Me.lvTweaks.FocusedItem.Remove()
+            Me.btnRestore.Enabled = False
+            Me.btnDelete.Enabled = False
             MessageBox.Show("The selected tweak file was successfully removed.", "CalsaRel BOSSProfessional", _
             MessageBoxButtons.OK, MessageBoxIcon.Information)
 
