@@ -246,6 +246,22 @@ Public Class FolderGuardTests
                End Sub)
     End Sub
 
+    <Fact> Public Sub AFileCreatedAfterOptionsWasClosedTwiceIsListedAndLoggedOnce()
+        Ui.Run(Sub()
+                   Dim folder As String = NewFolder()
+                   Dim g As FolderGuard = Start(True, folder)
+                   For i As Integer = 1 To 2
+                       InOptions(Sub() Ui.ClickItem(Monitor(g), "mShowOptions"), Sub(opt As OptionsForm) Member(Of Button)(opt, "btnClose").PerformClick())
+                   Next
+                   File.WriteAllText(Path.Combine(folder, "one.txt"), "x")
+                   Assert.True(WaitUntil(Function() Rows(g).Length > 0))
+                   Ui.Pump(500)
+                   Assert.Equal(1, Rows(g).Length)
+                   Assert.Equal(1L, LogCount(Environment.UserName))
+                   g.Dispose()
+               End Sub)
+    End Sub
+
     <Fact> Public Sub AlwaysOnTopIsKeptDragMovesAndUnloadFromTheMenuEnds()
         Dim folder As String = NewFolder()
         Ui.Run(Sub()

@@ -78,6 +78,7 @@ Public Class FolderMonitorForm
     Private doLogging As New Boolean
     Private isLoaded As New Boolean
     Private watcher As FileSystemWatcher
+    Private watchers As New List(Of FileSystemWatcher)
 
     Private Dragging As Boolean
     Private pointClicked As Point
@@ -239,10 +240,15 @@ Public Class FolderMonitorForm
         table.Close()
     End Sub
     ''' <summary>
-    ''' This creates one FileSystemWatcher per folder row for this user. The watcher field keeps
-    ''' only the last one created.
+    ''' This creates one FileSystemWatcher per folder row for this user, after stopping and
+    ''' disposing the ones the previous call made.
     ''' </summary>
     Private Sub LoadWatchers()
+        For Each w As FileSystemWatcher In watchers
+            w.EnableRaisingEvents = False
+            w.Dispose()
+        Next
+        watchers.Clear()
         filterTable.Open()
         filterTable.ActiveIndex = "username"
         filterTable.SetFilter("username = '" & Environment.UserName & "'")
@@ -252,6 +258,7 @@ Public Class FolderMonitorForm
             Do While filterTable.EndOfSet = False
                 Try
                     watcher = New FileSystemWatcher
+                    watchers.Add(watcher)
                     ' Events come to the form's thread one at a time (Mono raises them on several threads at once).
                     watcher.SynchronizingObject = Me
                     AddHandler watcher.Created, AddressOf watcher_created
