@@ -32,8 +32,7 @@ Public Class HardwareTweaksTests
                    Dim page As Control = OpenTweak("Keyboard Tweaks", "Keyboard delay")
                    Assert.Equal("Delay:", Member(Of Label)(page, "lText").Text)
                    Assert.Equal(1D, Member(Of NumericUpDown)(page, "seSpace").Value)
-                   Member(Of NumericUpDown)(page, "seSpace").UpButton()
-                   Member(Of NumericUpDown)(page, "seSpace").UpButton()
+                   Member(Of NumericUpDown)(page, "seSpace").Controls.OfType(Of TextBox)().Single().Text = "3"
                    Save(page, "Registry key is backed up to:", "regBackup_KeyboardDelay_", "Registry changed completed.")
                End Sub)
         Assert.Contains("[HKEY_CURRENT_USER\Control Panel\Keyboard]" & vbCrLf & """KeyboardDelay""=""1""" & vbCrLf, OnlyBackup(backups))

@@ -673,6 +673,16 @@ Namespace DevExpress.XtraEditors
             End If
         End Sub
 
+        ''' <summary>
+        ''' A number typed raises EditValueChanged at once; the value is taken from the text, within MinValue
+        ''' and MaxValue, when it is read or the box is left.
+        ''' </summary>
+        Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
+            MyBase.OnTextChanged(e)
+            Dim typed As Decimal
+            If UserEdit AndAlso Not settingText AndAlso Decimal.TryParse(Text, typed) Then RaiseEvent EditValueChanged(Me, e)
+        End Sub
+
         ''' <summary>The text shows the new value before the handlers run (they may read Text).</summary>
         Protected Overrides Sub OnValueChanged(ByVal e As EventArgs)
             UpdateEditText()
