@@ -368,7 +368,7 @@ Public Class BossWmiInfo
                 ' Double vbCrLf pairs split the text into three paragraphs for a multi-line
                 ' display.
                 Return "The Processor ID contains the processor specific information that describes the processors features." & vbCrLf & vbCrLf &
-                    "For x86 class CPUs, the fields format depends on the processor's support of the CPUID instruction. If the instruction is supported, the Processor ID property contains two DWORD-formatted values. The first (offset 08h-0Bh) is the EAX value returned by a CPUID instruction with input EAX set to 1. The second (offsets 0Ch-0Fh) is the EAX value returned by that instruction." & vbCrLf & vbCrLf &
+                    "For x86 class CPUs, the fields format depends on the processor's support of the CPUID instruction. If the instruction is supported, the Processor ID property contains two DWORD-formatted values. The first (offset 08h-0Bh) is the EAX value returned by a CPUID instruction with input EAX set to 1. The second (offsets 0Ch-0Fh) is the EDX value returned by that instruction." & vbCrLf & vbCrLf &
                     "Only the first two bytes of the Processor ID are significant (all others are set to 0) and contain (in WORD format) the contents of the DX register at CPU reset."
             Case "procarchitecture"  ' 0  x86  '1 MIPS  '2     Alpha  '3 PowerPC '6 ia64
                 Return "The Architecture property specifies the processor architecture used by this platform. It returns one of the following integer values:" & vbCrLf & "0 - x86 " & vbCrLf & "1 - MIPS " & vbCrLf & "2 - Alpha " & vbCrLf & "3 - PowerPC " & vbCrLf & "6 - ia64 "
