@@ -158,6 +158,7 @@ Public Class IpNetworkInfoEditorForm
                     table.PutString("item", tItemTitle.Text)
                     table.PutMemo("description", meInfo.Text)
                     table.Post()
+                    lvItems.FocusedItem.Text = tItemTitle.Text
                 End If
                 table.Close()
 
@@ -193,6 +194,9 @@ Public Class IpNetworkInfoEditorForm
                     table.Close()
                     btnDelete.Enabled = False
                     btnEdit.Enabled = False
+                    tItemTitle.Text = ""
+                    meInfo.Text = ""
+                    Call LoadItems(cboIndex.Text)
 
                     MessageBox.Show("The selected glossary items has been deleted.", "CalsaRel BOSS Professional", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
@@ -213,9 +217,12 @@ Public Class IpNetworkInfoEditorForm
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
-        ' The database is closed before the form goes away.
-        db.Close()
+        ' The database is closed when the form goes away.
         Me.Close()
+    End Sub
+
+    Private Sub IpNetworkInfoEditorForm_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+        If Not db Is Nothing Then db.Close()
     End Sub
 
     Private Sub cboIndex_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboIndex.EditValueChanged
@@ -226,6 +233,8 @@ Public Class IpNetworkInfoEditorForm
 
     Private Sub lvItems_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvItems.SelectedIndexChanged
         If Not isLoaded Then Exit Sub
+        If lvItems.FocusedItem Is Nothing Then Exit Sub
+        If btnEdit.Tag = "SAVE" Then Exit Sub
 
         table.Open()
         table.ActiveIndex = "PRIMARY_KEY"
