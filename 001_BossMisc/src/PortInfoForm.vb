@@ -153,6 +153,8 @@ Public Class PortInfoForm
 
     Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.Click
 
+        If lvNames.FocusedItem Is Nothing Then Exit Sub
+
         If MessageBox.Show("Are you sure you want to delete this port information?", "WinExtra BOSS DB Editor", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
             'yes, delete the record
 
