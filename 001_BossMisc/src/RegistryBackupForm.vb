@@ -49,8 +49,8 @@ Partial Public Class RegistryBackupForm
             Dim zipfile As String = Environment.UserName & "_RegistryBackupFiles_" & datedir & ".zip"
 
             Me.lKey.Visible = True
-            ' chkCount is not the number of checked boxes. EnableBackup raises it on every check
-            ' change and lowers it only when no hive is checked.
+            ' chkCount is the number of checked hive boxes, kept by EnableBackup on every check
+            ' change.
             Me.pBar.Properties.Maximum = chkCount
             Me.pBar.EditValue = 0
             Me.pBar.Visible = True
@@ -72,8 +72,9 @@ Partial Public Class RegistryBackupForm
             Application.DoEvents()
 
             If Me.chkRoot.Checked Then
-                ' Any failure in this block skips this hive's progress step and Close, and the run
+                ' Any failure in this block skips this hive's progress step, and the run
                 ' goes on to the next hive.
+                regKey = Nothing
                 Try
                     Me.lStatus.Text = "Backing up HKEY_CLASSES_ROOT"
                     Me.lStatus.Refresh()
@@ -88,11 +89,13 @@ Partial Public Class RegistryBackupForm
                     Me.pBar.Increment(1)
                     Me.pBar.Refresh()
 
-                    regKey.Close()
                     Application.DoEvents()
 
                 Catch ex As Exception
-
+                    MsgBox("HKEY_CLASSES_ROOT" & ControlChars.CrLf & ex.Message)
+                Finally
+                    If regKey IsNot Nothing Then regKey.Close()
+                    regKey = Nothing
                 End Try
             End If
 
@@ -300,9 +303,9 @@ Partial Public Class RegistryBackupForm
             Me.chkConfig.Checked = True Then
 
             Me.btnBackup.Enabled = True
-            ' Every change made while any hive is checked adds one, including changes to
-            ' chkArchive.
-            Me.chkCount = Me.chkCount + 1
+            ' The count is the number of checked hive boxes.
+            Me.chkCount = Math.Abs(CInt(Me.chkRoot.Checked) + CInt(Me.chkMachine.Checked) + _
+                CInt(Me.chkCurrent.Checked) + CInt(Me.chkUsers.Checked) + CInt(Me.chkConfig.Checked))
         Else
             Me.btnBackup.Enabled = False
             If Me.chkCount > 0 Then
@@ -359,6 +362,7 @@ Partial Public Class RegistryBackupForm
             Dim sourceRoot As New Xceed.FileSystem.DiskFolder(sourceFolder)
             ' Passing m_events routes per-item errors to m_events_ItemException. Type is passed
             ' through as user data.
+            m_RetryCounter = 0
             sourceRoot.CopyFilesTo(m_events, Type, zipRoot, recursive, _
             True, fileMask)
 
@@ -376,15 +380,20 @@ Partial Public Class RegistryBackupForm
         ByVal e As Xceed.FileSystem.ItemExceptionEventArgs) _
         Handles m_events.ItemException
 
-        ' Every item error is answered with Retry. Nothing here counts the attempts.
-        e.Action = Xceed.FileSystem.ItemExceptionAction.Retry
+        ' An item error is answered with Retry once; a further error is passed on to the caller.
+        m_RetryCounter += 1
+        If m_RetryCounter <= 1 Then
+            e.Action = Xceed.FileSystem.ItemExceptionAction.Retry
+        Else
+            e.Action = Xceed.FileSystem.ItemExceptionAction.Abort
+        End If
 
     End Sub
 
 #End Region
 
     ''' <summary>
-    ''' Toggling the archive option also runs EnableBackup, which changes chkCount.
+    ''' Toggling the archive option also runs EnableBackup, which recounts chkCount.
     ''' </summary>
     Private Sub chkArchive_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkArchive.CheckedChanged
         Me.EnableBackup()
