@@ -138,4 +138,12 @@ Partial Public Class SectionPageForm
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Close()
     End Sub
+
+    Private Sub SectionPageForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' The save paths release the table and connection themselves before closing with OK.
+        If (Me.DialogResult <> DialogResult.OK) Then
+            If (table IsNot Nothing) Then table.Close()
+            If (db IsNot Nothing) Then db.Close()
+        End If
+    End Sub
 End Class
