@@ -122,7 +122,7 @@ Public Class DialogsTests
                    Assert.True(Dialogs.Saw("Service information has been updated."))
                    Assert.Equal(1L, Data.Scalar("services.vdb", "SELECT COUNT(*) FROM services WHERE name = 'Themes Service' AND info = 'Manages visual styles.'"))
 
-                   Pick(list, "Themes")
+                   Pick(list, "Themes Service")
                    Member(Of Button)(dialog, "btnDelete").PerformClick()
                    Assert.True(Dialogs.Saw("Service information has been deleted."))
                    Assert.Equal({"DHCP Client", "DNS Client", "Event Log"}, Rows(list))

@@ -115,7 +115,11 @@ Public Class ServicesEditorForm
 
                 ' Reloading from the table throws away any unsaved edits in the name and
                 ' description.
-                LoadInfo(lvNames.FocusedItem.Tag)
+                If lvNames.FocusedItem Is Nothing Then
+                    LoadService()
+                Else
+                    LoadInfo(lvNames.FocusedItem.Tag)
+                End If
 
 
         End Select
@@ -194,6 +198,8 @@ Public Class ServicesEditorForm
                         table.Post()
                     End If
                 Catch ex As Exception
+                    MessageBox.Show("Service information could not be updated: " & ex.Message, "CalsaRel BOSS DB Editor", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
                 Finally
                     Me.table.Close()
                 End Try
@@ -205,6 +211,10 @@ Public Class ServicesEditorForm
                 btnEdit.Tag = "EDIT"
                 btnEdit.Text = "Edit"
                 btnDelete.Enabled = False
+
+                lvNames.FocusedItem.Text = tName.Text
+                tName.Enabled = False
+                meInfo.Enabled = False
 
                 MessageBox.Show("Service information has been updated.", "CalsaRel BOSS DB Editor", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
