@@ -56,7 +56,8 @@ Public Class SystemMonitorTests
                    For Each bar As ProgressBarControl In {physical, virtualMem, page, cpu}
                        bar.ToolTip = ""
                    Next
-                   Array.ForEach(MonitorTimers(f), Sub(t) t.Interval = 200)
+                   ' The ticks run on the monitor's own thread: each interval is longer than one CPU sample (half a second).
+                   Array.ForEach(MonitorTimers(f), Sub(t) t.Interval = 1000)
                    Assert.True(WaitUntil(Function() {physical, virtualMem, page, cpu}.All(Function(b) b.ToolTip <> "")))
                    Assert.StartsWith("Free Virtual Memory for: ", virtualMem.ToolTip)
                    Assert.Equal("CPU Usage for: " & Environment.MachineName & vbCrLf & "Usage: " & CStr(cpu.EditValue), cpu.ToolTip)

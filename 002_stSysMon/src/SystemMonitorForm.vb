@@ -177,8 +177,9 @@ Public Class SystemMonitorForm : Inherits System.Windows.Forms.Form
             ToolTipController.SetToolTip(Me.picVirtualMem, "Use left mouse button (click, hold and move) to move" + ControlChars.NewLine + "Right click for menu options.")
             'setup timer
             memTimer = New Timers.Timer()
-            ' No SynchronizingObject is set, so Elapsed is raised on a thread-pool thread and the
-            ' Set methods run outside the UI thread.
+            ' SynchronizingObject is the form, so Elapsed is raised on the UI thread and the
+            ' Set methods run there.
+            memTimer.SynchronizingObject = Me
             memTimer.Interval = 15500
             memTimer.Start() ' timer will fire every 15.5 seconds
 
@@ -220,6 +221,7 @@ Public Class SystemMonitorForm : Inherits System.Windows.Forms.Form
             ToolTipController.SetToolTip(Me.picPageFile, "Use left mouse button (click, hold and move) to move" + ControlChars.NewLine + "Right click for menu options.")
             'set up timer
             pageTimer = New Timers.Timer()
+            pageTimer.SynchronizingObject = Me
             pageTimer.Interval = 32000
             pageTimer.Start() ' timer will fire every 32 seconds
 
@@ -243,6 +245,7 @@ Public Class SystemMonitorForm : Inherits System.Windows.Forms.Form
             ToolTipController.SetToolTip(Me.picCpu, "Use left mouse button (click, hold and move) to move" + ControlChars.NewLine + "Right click for menu options.")
             'setup timer
             cpuTimer = New Timers.Timer()
+            cpuTimer.SynchronizingObject = Me
             cpuTimer.Interval = 5000
             cpuTimer.Start() ' timer will fire every 5 seconds
         Catch ex As Exception
@@ -287,7 +290,8 @@ Public Class SystemMonitorForm : Inherits System.Windows.Forms.Form
         query = New ManagementObjectSearcher(info, memQuery)
         Dim mObj As ManagementObject
         Dim mData As PropertyData
-        For Each mObj In query.Get()
+        queryCollection = query.Get()
+        For Each mObj In queryCollection
             For Each mData In mObj.Properties
                 If mData.Name = "FreePhysicalMemory" Then
                     freePhysical = Convert.ToInt32(mData.Value)
@@ -296,6 +300,8 @@ Public Class SystemMonitorForm : Inherits System.Windows.Forms.Form
                 End If
             Next
         Next
+        queryCollection.Dispose()
+        query.Dispose()
         pbPhysicalMem.EditValue = freePhysical
         pbPhysicalMem.ToolTip = "Free Physical Memory for: " + Environment.MachineName + ControlChars.NewLine _
             + "Total Physical Memory: " + pbPhysicalMem.Properties.Maximum.ToString + ControlChars.NewLine _
@@ -316,7 +322,8 @@ Public Class SystemMonitorForm : Inherits System.Windows.Forms.Form
         query = New ManagementObjectSearcher(info, memQuery)
         Dim mObj As ManagementObject
         Dim mData As PropertyData
-        For Each mObj In query.Get()
+        queryCollection = query.Get()
+        For Each mObj In queryCollection
             For Each mData In mObj.Properties
                 If mData.Name = "CurrentUsage" Then
                     currentPage = Convert.ToInt32(mData.Value)
@@ -325,6 +332,8 @@ Public Class SystemMonitorForm : Inherits System.Windows.Forms.Form
                 End If
             Next
         Next
+        queryCollection.Dispose()
+        query.Dispose()
         pbPageFile.EditValue = currentPage
         pbPageFile.ToolTip = "Page File Usage for: " + Environment.MachineName + ControlChars.NewLine + _
                                     "Allowed Page File Size: " + pbPageFile.Properties.Maximum.ToString + ControlChars.NewLine + _
@@ -343,13 +352,16 @@ Public Class SystemMonitorForm : Inherits System.Windows.Forms.Form
         query = New ManagementObjectSearcher(info, memQuery)
         Dim mObj As ManagementObject
         Dim mData As PropertyData
-        For Each mObj In query.Get()
+        queryCollection = query.Get()
+        For Each mObj In queryCollection
             For Each mData In mObj.Properties
                 If mData.Name = "LoadPercentage" Then
                     cpuLoad = Convert.ToInt32(mData.Value)
                 End If
             Next
         Next
+        queryCollection.Dispose()
+        query.Dispose()
         pbCpu.EditValue = cpuLoad
         pbCpu.ToolTip = "CPU Usage for: " + Environment.MachineName + ControlChars.NewLine + _
          "Usage: " + CStr(cpuLoad)
@@ -505,6 +517,9 @@ Public Class SystemMonitorForm : Inherits System.Windows.Forms.Form
     ''' before Close, so listeners run while the form is still open.
     ''' </summary>
     Private Sub mClose_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mClose.ItemClick
+        If memTimer IsNot Nothing Then memTimer.Dispose()
+        If pageTimer IsNot Nothing Then pageTimer.Dispose()
+        If cpuTimer IsNot Nothing Then cpuTimer.Dispose()
         'save left and top to database
         table.Open()
         table.First()

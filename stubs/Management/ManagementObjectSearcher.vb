@@ -7,6 +7,8 @@ Imports System.IO
 Namespace System.Management
 
     Public Class ManagementObjectSearcher
+        Implements IDisposable
+
         Private mScope As ManagementScope
         Private mQuery As ObjectQuery
 
@@ -29,12 +31,22 @@ Namespace System.Management
             Next
             Return found
         End Function
+
+        ''' <summary>The searcher holds no handle: nothing to release.</summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 
     Public Class ManagementObjectCollection
         Inherits Collection(Of ManagementObject)
+        Implements IDisposable
 
         Friend Sub New()
+        End Sub
+
+        ''' <summary>Drops the objects found.</summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Clear()
         End Sub
     End Class
 
