@@ -231,7 +231,7 @@ Public Class KeyboardTweaksForm
             meInfo.Text = "This page of tweaks will let fine tune your registry keyboard settings where possible."
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Heading, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.statusInfo.ImageIndex = -1
             Me.statusInfo.Caption = ""
@@ -274,11 +274,12 @@ Public Class KeyboardTweaksForm
             ' previous option's state showing.
             Me.chkTweak.Checked = False
             Me.chkTweak.Enabled = False
+            Me.seSpace.Enabled = True
             Me.chkTweak.Text = "Check to enable"
             btnSave.Visible = True
             btnSave.Enabled = False
             Me.meInfo.Text = ""
-            Dim RegKey As RegistryKey
+            Dim RegKey As RegistryKey = Nothing
 
             Try
                 'this section will occur once the user selects a sub node item.
@@ -297,8 +298,8 @@ Public Class KeyboardTweaksForm
                             Me.lText.Text = "Delay:"
                             ' The single spin edit is shared by all options, so its range is set
                             ' for this option before the registry value is assigned.
-                            seSpace.Properties.MinValue = 1
-                            seSpace.Properties.MaxValue = 4
+                            seSpace.Properties.MinValue = 0
+                            seSpace.Properties.MaxValue = 3
                             Me.pnlText.Visible = True
                             RegKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CurrentUser).OpenSubKey("Control Panel\Keyboard", False)
                             If Not RegKey Is Nothing Then
@@ -308,7 +309,7 @@ Public Class KeyboardTweaksForm
                                     ' and shows the error text.
                                     seSpace.EditValue = Convert.ToInt32(RegKey.QueryStringValue("KeyboardDelay"))
                                 Else
-                                    ' A missing value or key shows 1, the lowest allowed delay.
+                                    ' A missing value or key shows 1.
                                     seSpace.EditValue = 1
                                 End If
                                 RegKey.Close()
@@ -316,6 +317,7 @@ Public Class KeyboardTweaksForm
                                 Me.seSpace.EditValue = 1
                             End If
                         Catch ex As Exception
+                            If Not RegKey Is Nothing Then RegKey.Close()
                             Me.meInfo.Text = OpenErrMsg & " Keyboard Delay"
                             Me.seSpace.Enabled = False
                             Me.btnSave.Enabled = False
@@ -348,6 +350,7 @@ Public Class KeyboardTweaksForm
                                 Me.seSpace.EditValue = 30
                             End If
                         Catch ex As Exception
+                            If Not RegKey Is Nothing Then RegKey.Close()
                             Me.meInfo.Text = OpenErrMsg & " Keyboard repeat rate"
                             Me.seSpace.Enabled = False
                             Me.btnSave.Enabled = False
@@ -395,6 +398,7 @@ Public Class KeyboardTweaksForm
                                 Me.seSpace.EditValue = 100
                             End If
                         Catch ex As Exception
+                            If Not RegKey Is Nothing Then RegKey.Close()
                             Me.meInfo.Text = OpenErrMsg & " Keyboard buffer size"
                             Me.seSpace.Enabled = False
                             Me.btnSave.Enabled = False
@@ -402,7 +406,9 @@ Public Class KeyboardTweaksForm
                             btnSave.Enabled = False
                         End Try
                 End Select
-            Catch
+            Catch ex As Exception
+                Me.meInfo.Text = OpenErrMsg & vbCrLf & ex.Message
+                Me.table.Close()
             Finally
             End Try
         End If
@@ -428,7 +434,7 @@ Public Class KeyboardTweaksForm
         Dim backUpFile As String
 
         'NOTE: No need to put a registry value/key checker. RegistryKey will create the key/value if it's not present.
-        Dim RegKey As RegistryKey
+        Dim RegKey As RegistryKey = Nothing
         ' Any exception ends the save and leaves Save enabled. The Finally block still restores
         ' the cursor.
         Try
@@ -528,6 +534,8 @@ Public Class KeyboardTweaksForm
             'changes have been made so disable the save button
             btnSave.Enabled = False
         Catch ex As Exception
+            If Not RegKey Is Nothing Then RegKey.Close()
+            MessageBox.Show(SaveErrMsg & vbCrLf & ex.Message, Heading, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Runs on success and on failure alike, so the wait cursor never stays on.
             Me.Cursor = Cursors.Default
