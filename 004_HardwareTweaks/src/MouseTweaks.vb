@@ -275,7 +275,7 @@ Public Class MouseTweaks
         SaveErrMsg = "There has been an error trying to save the new registry setting for: " & TweakName
 
 
-        ' If the database cannot be opened, the exception is swallowed and isLoaded stays False.
+        ' If the database cannot be opened, the error is shown in meInfo and isLoaded stays False.
         ' The tree then stays empty, and later edits never enable Save.
         Try
             db = New VistaDBDatabase(Application.StartupPath & "\data\tweakInfo.vdb")
@@ -289,7 +289,7 @@ Public Class MouseTweaks
             meInfo.Text = "This page of tweaks will let fine tune your registry mouse settings where possible."
 
         Catch ex As Exception
-
+            meInfo.Text = "The tweak information could not be loaded: " & ex.Message
         Finally
             statusInfo.ImageIndex = -1
             statusInfo.Caption = ""
