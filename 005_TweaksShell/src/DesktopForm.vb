@@ -254,6 +254,7 @@ Public Class DesktopForm
             db.Connect()
             meInfo.Text = "This page of tweaks will let you personalize your desktop where possible."
         Catch ex As Exception
+            tvTweaks.Enabled = False
         Finally
             isLoaded = True
         End Try
@@ -642,6 +643,7 @@ Public Class DesktopForm
                     meInfo.Text = OpenErrMsg & TweakName
                 End Try
         End Select
+        btnSave.Enabled = False
 
     End Sub
 #End Region
@@ -711,10 +713,11 @@ Public Class DesktopForm
                             chkTweak.Text = Check
                             regKey.SetValue("ClassicShell", 0, RegistryValueType.DWord)
                         End If
-                        regKey.Close()
                     Catch ex As Exception
                         TweakName = "Classic Shell"
                         meInfo.Text = SaveErrMsg & TweakName
+                    Finally
+                        If Not regKey Is Nothing Then regKey.Close()
                     End Try
                 Case 2
                     Try
