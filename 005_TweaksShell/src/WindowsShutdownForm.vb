@@ -262,7 +262,7 @@ Public Class WindowsShutdownForm
 
             meInfo.Text = "This page of tweaks will let you personalize the Windows shutdown process where possible."
         Catch ex As Exception
-
+            meInfo.Text = "There has been an error trying to load the tweak information: " & ex.Message
         Finally
             isLoaded = True
         End Try
@@ -747,10 +747,11 @@ Public Class WindowsShutdownForm
                             aKey.SetValue("ShutdownReasonUI", 0, RegistryValueType.REG_DWORD)
                         End If
 
-                        aKey.Close()
                     Catch ex As Exception
                         TweakName = "Shutdown Reason UI"
                         meInfo.Text = SaveErrMsg & TweakName
+                    Finally
+                        If Not aKey Is Nothing Then aKey.Close()
                     End Try
 
                 Case 2 'Enable save settings on Windows shutdown
