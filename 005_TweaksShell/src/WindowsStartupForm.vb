@@ -317,7 +317,7 @@ Public Class WindowsStartupForm
 #Region " Form Events "
 
     ''' <summary>
-    ''' Connects the description database, then builds the tree. Any exception is swallowed.
+    ''' Connects the description database, then builds the tree. Any exception is shown in meInfo.
     ''' isLoaded is still set, so the page opens even without the database.
     ''' </summary>
     Private Sub WindowsStartupForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -344,6 +344,7 @@ Public Class WindowsStartupForm
             meInfo.Text = "This page of tweaks will let you fine tune the Windows startup process where possible."
 
         Catch ex As Exception
+            meInfo.Text = "The tweak information could not be loaded: " & ex.Message
         Finally
             isLoaded = True
         End Try
@@ -757,10 +758,12 @@ Public Class WindowsStartupForm
                                 ' Fewer than three parts, or non-numeric parts, throw and show the
                                 ' error text.
                                 Dim strArray() As String = oKey.QueryStringValue("Background").Split(" "c)
+                                oKey.Close()
                                 Dim r As Integer = Convert.ToInt32(strArray(0))
                                 Dim g As Integer = Convert.ToInt32(strArray(1))
                                 Dim b As Integer = Convert.ToInt32(strArray(2))
                                 ceLogonScreen.Color = System.Drawing.Color.FromArgb(r, g, b)
+                            Else
                                 oKey.Close()
                             End If
                         End If
@@ -993,7 +996,7 @@ Public Class WindowsStartupForm
                         'HKEY_LOCAL_MACHINE, "SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon", "LogonType", , 1
                         Dim oKey As RegistryKey = _
                             RegistryDatabase.OpenBaseKey(RegistryRootKey.LocalMachine).OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon", True)
-                        Dim backupFile As String = ReturnFileName(CheckForFolder("LogonType", "WindowsStartupTweaks"), "ParseAutoexec")
+                        Dim backupFile As String = ReturnFileName(CheckForFolder("LogonType", "WindowsStartupTweaks"), "LogonType")
                         If (oKey Is Nothing) Then
                             oKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.LocalMachine).CreateSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon")
                         End If
