@@ -221,7 +221,7 @@ Public Class NetworkProtocolTweaksForm
         SaveErrMsg = "There has been an error trying to save the new registry setting for: " & TweakName
         Try
             db = New VistaDBDatabase(Application.StartupPath & "\data\tweakInfo.vdb")
-            ' If the database or the tree fails, the error is swallowed and isLoaded stays False.
+            ' If the database or the tree fails, the error is shown in meInfo and isLoaded stays False.
             ' The check box and spin edit then never enable Save.
             db.Connect()
             table = New VistaDBTable(db, "tweakInfo")
@@ -232,7 +232,7 @@ Public Class NetworkProtocolTweaksForm
             isLoaded = True
             meInfo.Text = "This page of tweaks will let fine tune your registry network protocol settings where possible."
         Catch ex As Exception
-            'do nothing
+            meInfo.Text = "There has been an error loading the tweak information: " & ex.Message
         Finally
 
         End Try
@@ -653,6 +653,10 @@ Public Class NetworkProtocolTweaksForm
                     Dim RegPath As String = ReturnFileName(CheckForFolder("TcpipDoSHardening", "NetworkTweaks"), "NetworkTweaks")
                     Dim nKey As RegistryKey = BlackBytes.Registry.RegistryDatabase.OpenBaseKey(BlackBytes.Registry.RegistryRootKey.LocalMachine).OpenSubKey("SYSTEM\CurrentControlSet\Services\Tcpip\Parameters", True)
                     If Not nKey Is Nothing Then
+                        If Not File.Exists(RegPath) Then
+                            nKey.ToBinary(RegPath)
+                            meInfo.Text = "Registry key backed up to: " & RegPath & vbCrLf
+                        End If
                         'check for "EnableDeadGWDetect","EnableICMPRedirect","EnablePMTUDiscovery","KeepAliveTime","NoNameReleaseOnDemand","PerformRouterDiscovery","SynAttackProtect"
                         If nKey.QueryOnValueExist("EnableDeadGWDetect") And nKey.QueryOnValueExist("EnableICMPRedirect") And nKey.QueryOnValueExist("EnablePMTUDiscovery") And nKey.QueryOnValueExist("KeepAliveTime") And nKey.QueryOnValueExist("NoNameReleaseOnDemand") And nKey.QueryOnValueExist("PerformRouterDiscovery") And nKey.QueryOnValueExist("SynAttackProtect") Then
                             If chkTweak.Checked Then
@@ -759,8 +763,9 @@ Public Class NetworkProtocolTweaksForm
                     Exit Select
             End Select
         Catch ex As Exception
-            ' Any failure to open, back up or write the key ends the save without a message.
+            ' Any failure to open, back up or write the key ends the save with a message in meInfo.
             ' Values already written before the failure stay written.
+            meInfo.AppendText(SaveErrMsg & tvTweaks.SelectedNode.Text & vbCrLf & ex.Message & vbCrLf)
             Exit Sub
         Finally
             ' The wait cursor is restored on success, on failure, and on the early Exit Sub above.
