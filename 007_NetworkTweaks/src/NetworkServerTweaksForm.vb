@@ -320,6 +320,7 @@ Public Class NetworkServerTweaksForm
              isLoaded = True
              meInfo.Text = "This page of tweaks will let fine tune your registry network server settings where possible."
          Catch ex As Exception
+             meInfo.Text = "There has been an error trying to load the tweak information." & ControlChars.CrLf & ex.Message
          Finally
          End Try
      End Sub
@@ -623,6 +624,11 @@ Public Class NetworkServerTweaksForm
                   End Try
             End Select
          Catch ex As Exception
+            Try
+               table.Close()
+            Catch
+            End Try
+            meInfo.Text = "There has been an error trying to read the information for: " & e.Node.Text & ControlChars.CrLf & ex.Message
          Finally
          End Try
       End If
@@ -643,7 +649,7 @@ Public Class NetworkServerTweaksForm
       ' Restored in Finally on every path, including the early exit from Catch.
       Cursor = Cursors.WaitCursor
       Dim regBakFile As String
-      Dim rkey As BlackBytes.Registry.RegistryKey
+      Dim rkey As BlackBytes.Registry.RegistryKey = Nothing
       Dim CmbInt As Integer
 
       Try
@@ -677,6 +683,7 @@ Public Class NetworkServerTweaksForm
                      rkey.SetValue("Size", CmbInt, RegistryValueType.Dword)
                      Me.meInfo.AppendText("Registry value created and saved." + ControlChars.CrLf)
                   End If
+                  rkey.Close()
                End If
             Case 2 ' DisableDNSCache
                regBakFile = ReturnFileName(CheckForFolder("DisableDNSCache", "NetworkTweaks"), "NetworkTweaks")
@@ -816,6 +823,13 @@ Public Class NetworkServerTweaksForm
      Catch ex As Exception
          ' On any failure the method leaves before Save is disabled, so the button stays on for
          ' another try. Finally still restores the cursor.
+         If Not rkey Is Nothing Then
+            Try
+               rkey.Close()
+            Catch
+            End Try
+         End If
+         Me.meInfo.AppendText(SaveErrMsg & tvTweaks.SelectedNode.Text & ControlChars.CrLf & ex.Message & ControlChars.CrLf)
          Exit Sub
      Finally
          Cursor = System.Windows.Forms.Cursors.Default
