@@ -22,6 +22,7 @@ Public Class IEFavoritesBackupForm
     ''' </summary>
     Dim basePath As String = Application.StartupPath & "\archives\iefavbackups"
     Dim m_RetryCounter As Integer = 0
+    Dim m_RestoreFailed As Boolean = False
     Dim m_method As Xceed.Compression.CompressionMethod = Xceed.Compression.CompressionMethod.Deflated 'zip native deflate
     Private WithEvents m_events As New Xceed.Zip.ZipEvents 'for progress report
     Dim isLoaded As Boolean = False
@@ -148,8 +149,8 @@ Public Class IEFavoritesBackupForm
             ' the ArgumentException handler.
             zipDiskFile.Create()
         End If
-        ' Only ArgumentException is caught. Any other exception from opening or copying propagates
-        ' to the caller.
+        ' Any exception from opening or copying is reported here, and the partial archive is
+        ' removed.
         Try
             ' Open the zip archive
             Dim za As Xceed.Zip.ZipArchive = New Xceed.Zip.ZipArchive(zipDiskFile)
@@ -172,6 +173,12 @@ Public Class IEFavoritesBackupForm
                                             MessageBoxButtons.OK, MessageBoxIcon.Information)
             'if that happens then cleanup the file if it has been created
             zipDiskFile.Delete()
+        Catch ex As Exception
+            MessageBox.Show("The backup could not be completed." & vbNewLine & ex.Message, "CalsaRel BOSS Professional", _
+                                            MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If zipDiskFile.Exists Then
+                zipDiskFile.Delete()
+            End If
         End Try
     End Sub
 
@@ -292,6 +299,7 @@ Public Class IEFavoritesBackupForm
             ' Open the zip archive
             Dim za As Xceed.Zip.ZipArchive = New Xceed.Zip.ZipArchive(zipDiskFile)
             za.DefaultDecryptionPassword = password
+            m_RestoreFailed = False
             ' Get the target directory
             Dim dskDestFolder As DiskFolder = New DiskFolder(destFolder)
             ' Extract the zip archive
@@ -301,7 +309,7 @@ Public Class IEFavoritesBackupForm
                            True, _
                            True, _
                            fileMask)
-            Return True
+            Return Not m_RestoreFailed
         Catch ex As ArgumentException
             ' Only ArgumentException is reported here. Password failures are handled per item in
             ' m_events_ItemException.
@@ -321,12 +329,8 @@ Public Class IEFavoritesBackupForm
                 MessageBox.Show("This backup file requires a password. Either you have not supplied" & vbNewLine & _
                                 "one; or the one supplied is incorrect. Please supply a correct password", _
                                 "CalsaRel BOSS Professional", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                btnBackup.Enabled = True
-                tArchiveName.Enabled = True
-                tPassword.Enabled = True
-                btnRestore.Enabled = True
-                tRestorePassword.Enabled = True
-                beBrowse.Enabled = True
+                m_RestoreFailed = True
+                ' Inputs stay disabled until btnRestore_Click finishes the extraction.
                 pBar.Maximum = 100
                 barProgress.EditValue = 0
                 barProgress.Visibility = DevExpress.XtraBars.BarItemVisibility.Always
