@@ -126,7 +126,10 @@ Public Class TweakRestoreForm
     Private Sub lvTweaks_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvTweaks.SelectedIndexChanged
         If Not Me.isLoaded Then Return
 
-        If Not Me.btnRestore.Enabled Or Not Me.btnDelete.Enabled Then
+        If Me.lvTweaks.SelectedItems.Count = 0 Then
+            Me.btnRestore.Enabled = False
+            Me.btnDelete.Enabled = False
+        ElseIf Not Me.btnRestore.Enabled Or Not Me.btnDelete.Enabled Then
             Me.btnRestore.Enabled = True
             Me.btnDelete.Enabled = True
 
