@@ -126,8 +126,8 @@ Public Class MyComputer
             ' the query returns nothing, an empty row is still added.
             Dim row As DataRow = table.NewRow
             Dim query4 As New ObjectQuery("SELECT * FROM Win32_ComputerSystem")
-            Dim search4 As New ManagementObjectSearcher(info, query4)
-            Dim info4 As ManagementObjectCollection = search4.Get()
+            Using search4 As New ManagementObjectSearcher(info, query4)
+            Using info4 As ManagementObjectCollection = search4.Get()
             Dim mo4 As ManagementObject
             For Each mo4 In info4
                 cvItems.CardCaptionFormat = "My Computer Information For: " & CStr(mo4("Name"))
@@ -225,12 +225,19 @@ Public Class MyComputer
                 Catch ex As Exception
                 End Try
             Next
+            End Using
+            End Using
 
             table.Rows.Add(row)
             Dim vueGroupObjects As New DataView(table)
             grItems.DataSource = vueGroupObjects
 
         Catch ex As Exception
+            MessageBox.Show("An error has occurred while trying to load the WMI information for:" + Chr(13) + Chr(10) +
+                Chr(9) + "My Computer Page" + Chr(13) + Chr(10) +
+                Chr(9) + "Function: LoadInfo" + Chr(13) + Chr(10) +
+                "The actual message is below and you can use Ctrl-C to copy this information to the Clipboard." + Chr(13) + Chr(10) + Chr(13) + Chr(10) +
+                ex.Message, "CalsaRel BOSS Professional - Error Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Finally
         End Try
         isLoaded = True
