@@ -399,6 +399,7 @@ Imports System.Drawing.Imaging
             table.SetFilter("username = '" & Environment.UserName.Replace("'", "''") & "'")
 
             If table.RowCount() = 1 Then
+                table.Close()
                 Exit Sub
             End If
 
