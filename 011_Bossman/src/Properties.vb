@@ -25,7 +25,7 @@ Public Class Properties
     ''' key.
     ''' </summary>
     Private Function lGetProperty(ByVal Key As String, ByVal defaultValue As Object) As Object
-        If Not propertyTable.ContainsKey(Key) Then
+        If Not propertyTable.ContainsKey(Key) OrElse propertyTable(Key) Is Nothing Then
             If (defaultValue IsNot Nothing) Then
                 SetProperty(Key, defaultValue)
             End If
@@ -199,7 +199,7 @@ Public Class Properties
             If TypeOf de.Value Is Interfaces.IXmlPersistable Then
                 isComplex = True
                 val = DirectCast(de.Value, Interfaces.IXmlPersistable).WriteToXml(Document)
-            Else
+            ElseIf Not TypeOf de.Value Is XmlElement Then
                 'treat it like a value/string/button
                 Val = Document.CreateElement("Value")
                 val.InnerText = de.Value.ToString()
