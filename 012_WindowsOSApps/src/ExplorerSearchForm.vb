@@ -533,8 +533,8 @@ Public Class ExplorerSearchForm
 
     ''' <summary>
     ''' Writes the state of the check boxes for tweak pID. The backup folder and file name are
-    ''' worked out before the inner Try, so an IO error there reaches the outer catch, which resets
-    ''' the cursor and button without a message.
+    ''' worked out before the inner Try, so an IO error there reaches the outer catch, which shows
+    ''' the error and resets the cursor and button.
     ''' </summary>
     Private Sub SaveTweaks(ByVal pID As Integer)
         Me.Cursor = Cursors.WaitCursor
@@ -703,6 +703,7 @@ Public Class ExplorerSearchForm
                     End Try
             End Select
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Heading, MessageBoxButtons.OK, MessageBoxIcon.Error)
             ' The cursor and button are reset here and again after the Try. Either way the page
             ' ends with a default cursor and a disabled save button.
             Me.Cursor = Cursors.Default
