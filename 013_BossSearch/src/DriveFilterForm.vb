@@ -54,11 +54,10 @@ Public Class DriveFilterForm
                 table.Next()
             End While
 
-            ' If reading fails, the function returns False, so the folder is refused like a
-            ' duplicate.
+            ' If reading fails, the error is passed on to the caller.
             Return True
         Catch ex As Exception
-
+            Throw
         Finally
             ' This closes the table on every exit, including the early return for a duplicate.
             table.Close()
@@ -68,7 +67,14 @@ Public Class DriveFilterForm
 
 #Region " Private event handlers "
     Private Sub btnAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAdd.Click
-        If CanAdd() Then
+        Dim ok As Boolean
+        Try
+            ok = CanAdd()
+        Catch ex As Exception
+            MessageBox.Show("The drive filters could not be read." & Chr(13) & Chr(10) & ex.Message, "CalsaRel BOSS Professional", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End Try
+        If ok Then
             table.Open()
             table.Insert()
             ' The raw name is stored, because doubling apostrophes is needed only inside filter
@@ -80,6 +86,7 @@ Public Class DriveFilterForm
             ' Clearing the text disables Add through TextChanged.
             beBrowse.Text = ""
             LoadListing()
+            btnDelete.Enabled = False
             MessageBox.Show("New drive filter has been added.", "CalsaRel BOSS Professional", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             MessageBox.Show("You already have a drive filter for the selected folder." & Chr(13) & Chr(10) & "Please select a new path.", "CalsaRel BOSS Professional", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -104,7 +111,7 @@ Public Class DriveFilterForm
     Private Sub lvFilters_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvFilters.SelectedIndexChanged
         ' This keeps Delete disabled while the form is loading, until the user picks a row.
         If Not isLoaded Then Return
-        If Not btnDelete.Enabled Then btnDelete.Enabled = True
+        btnDelete.Enabled = lvFilters.SelectedItems.Count > 0 AndAlso lvFilters.FocusedItem IsNot Nothing
     End Sub
 
     Private Sub beBrowse_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles beBrowse.TextChanged
