@@ -125,6 +125,7 @@ Partial Public Class IndexFilters
     Private Sub btnEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         Select Case btnEdit.Tag
             Case "EDIT"
+                If lvExtensions.FocusedItem Is Nothing Then Exit Sub
                 teExtension.Text = lvExtensions.FocusedItem.Text
                 teExtension.Enabled = True
                 btnAdd.Tag = "UPDATE"
@@ -133,6 +134,15 @@ Partial Public Class IndexFilters
                 btnEdit.Text = "Cancel"
             Case "CANCEL"
                 teExtension.Text = ""
+                btnAdd.Tag = "NEW"
+                btnAdd.Text = "New"
+                btnEdit.Tag = "EDIT"
+                btnEdit.Text = "Edit"
+                ' A row still selected keeps Edit and Delete, as clicking it again raises no selection change.
+                Dim picked As Boolean = lvExtensions.SelectedItems.Count > 0 AndAlso lvExtensions.FocusedItem IsNot Nothing
+                btnEdit.Enabled = picked
+                btnDelete.Enabled = picked
+                teExtension.Enabled = False
         End Select
     End Sub
 
@@ -151,6 +161,7 @@ Partial Public Class IndexFilters
             End If
             table.Close()
             LoadList()
+            btnEdit.Enabled = False
             btnDelete.Enabled = False
         End If
     End Sub
