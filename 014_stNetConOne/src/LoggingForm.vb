@@ -37,7 +37,16 @@ Public Class LoggingForm
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         db.Close()
         db.Dispose()
+        db = Nothing
         Me.Close()
+    End Sub
+
+    Private Sub LoggingForm_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed, MyBase.Disposed
+        If db IsNot Nothing Then
+            db.Close()
+            db.Dispose()
+            db = Nothing
+        End If
     End Sub
 
     Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.Click
