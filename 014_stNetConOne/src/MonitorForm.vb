@@ -22,6 +22,7 @@ Public Class MonitorForm
     Dim db As VistaDBDatabase
     Dim table, logTable As VistaDBTable
     Dim isLoaded As Boolean = False
+    Dim isUnloading As Boolean = False
 
     Public Sub New()
         MyBase.New()
@@ -77,6 +78,7 @@ Public Class MonitorForm
             LoadConnections()
 
             conTimer = New Timers.Timer
+            conTimer.SynchronizingObject = Me
             ' The spin value is in seconds, and its range is 1 to 60, so the interval is 1000 to
             ' 60000 ms. For example, 5 becomes 5000.
             conTimer.Interval = seRefresh.EditValue * 1000
@@ -124,6 +126,7 @@ Public Class MonitorForm
 
         objectQuery = New ObjectQuery("SELECT * FROM Win32_ServerConnection")
         query = New ManagementObjectSearcher(info, objectQuery)
+        Try
         queryCollection = query.Get()
 
         lvCon.Items.Clear()
@@ -141,6 +144,10 @@ Public Class MonitorForm
             End If
 
         Next
+        Finally
+            If queryCollection IsNot Nothing Then queryCollection.Dispose()
+            query.Dispose()
+        End Try
 
     End Sub
 
@@ -163,6 +170,7 @@ Public Class MonitorForm
     Private Sub mUnloadMonitor_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mUnloadMonitor.ItemClick
         ' The timer is stopped before the database closes, because a refresh may still write to
         ' logTable.
+        isUnloading = True
         conTimer.Enabled = False
         conTimer.Dispose()
 
@@ -185,9 +193,15 @@ Public Class MonitorForm
     ''' tick. Re-enabling it afterwards restarts the full interval.
     ''' </summary>
     Private Sub conTimer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles conTimer.Elapsed
+        If isUnloading Then Exit Sub
         conTimer.Enabled = False
-        LoadConnections()
-        conTimer.Enabled = True
+        Try
+            LoadConnections()
+        Catch ex As Exception
+            ' a failed query skips this refresh only; the next tick tries again
+        Finally
+            If Not isUnloading Then conTimer.Enabled = True
+        End Try
     End Sub
 
     Private Sub picTitle_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picTitle.MouseDown
