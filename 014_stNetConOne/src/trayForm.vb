@@ -144,6 +144,7 @@ Public Class trayForm
             "As a result BOSS Professional cannot successfully launch the Shares Monitor.", "CalsaRel BOSS Professional", MessageBoxButtons.OK, _
             MessageBoxIcon.Information)
             ' Ends the message loop started in Main, so a failed query closes the whole tool.
+            NotifyIcon.Visible = False
             Application.Exit()
         End Try
     End Sub
