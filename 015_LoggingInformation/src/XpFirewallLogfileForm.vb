@@ -130,8 +130,8 @@ Public Class XpFirewallLogClass
             File.Copy(LogFile, tempDir & "\Logfile.txt", True)
             LogFile = tempDir & "\Logfile.txt"
 
+            Dim fs As StreamReader = Nothing
             Try
-                Dim fs As StreamReader
                 fs = New StreamReader(LogFile, True)
                 Dim str As String = String.Empty
                 Dim line As String = String.Empty
@@ -162,6 +162,9 @@ Public Class XpFirewallLogClass
                 File.Delete(LogFile)
             Catch e As Exception
             Finally
+                If fs IsNot Nothing Then
+                    fs.Close()
+                End If
                 ' If reading threw before the delete above, the temporary copy is removed here.
                 If (File.Exists(LogFile)) Then
                     File.Delete(LogFile)
