@@ -159,7 +159,11 @@ Public Class CookieExclusionForm
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
-        db.Close()
         Me.Close()
+    End Sub
+
+    Private Sub CookieExclusionForm_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        table.Close()
+        db.Close()
     End Sub
 End Class
