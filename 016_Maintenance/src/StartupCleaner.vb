@@ -90,14 +90,8 @@ Partial Public Class StartupCleanerForm
                     rkReg = Registry.CurrentUser.OpenSubKey(ri.KeyPath, True)
                 End If
                 ' rkReg is Nothing when ClassRoot is neither root or the key path is missing, and
-                ' then this throws. The value is deleted before the backup is written, but the
-                ' backup comes from ri, which still holds the values read earlier.
-                rkReg.DeleteValue(ri.KeyData)
-                rkReg.Close()
-                ' ri is a local reference, so rebuilding the tree does not clear the values used
-                ' for the backup below.
-                BuildRegTree()
-                ClearInfo()
+                ' then the delete below throws. With backup on, the value is deleted only after
+                ' the backup is saved; the backup comes from ri, which holds the values read earlier.
                 If chkBackup.Checked = True Then
                     ' Build the backup header
                     sb.Append("Windows Registry Editor Version 5.00" & vbCrLf & vbCrLf)
@@ -108,10 +102,10 @@ Partial Public Class StartupCleanerForm
                     ' Escape the Backslashes for the Registry String
 
                     mText = ri.KeyValue
-                    ' VB Or evaluates both sides, so Chars(2) is always read and a value shorter
-                    ' than three characters throws here. A colon at index 1 means a bare drive
-                    ' path; a colon at index 2 means a quoted path such as "C:\..."
-                    If mText.Chars(1) = ":" Or mText.Chars(2) = ":" Then
+                    ' Chars(2) is always read, so a value shorter than three characters throws
+                    ' here. A colon at index 2 means a quoted path such as "C:\..."; a bare
+                    ' drive path takes the Else branch.
+                    If mText.Chars(2) = ":" Then
                         mText = "\" & Replace(ri.KeyValue, "\", "\\")
                         ' This assumes the value is wrapped in quotes. The leading quote gets a
                         ' "\" prefix and the trailing quote is swapped for \". For example,
@@ -124,8 +118,20 @@ Partial Public Class StartupCleanerForm
                     End If
 
                     ' Write the current entry to the file
-                    If BossFunctions.SaveTextToFile(sb.ToString, sBackDir & "\" & teName.Text) Then MessageBox.Show("Registry setting successfully backed up and entry was deleted.", "CalsaRel BOSS", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    If BossFunctions.SaveTextToFile(sb.ToString, sBackDir & "\" & teName.Text) Then
+                        rkReg.DeleteValue(ri.KeyData)
+                        rkReg.Close()
+                        BuildRegTree()
+                        ClearInfo()
+                        MessageBox.Show("Registry setting successfully backed up and entry was deleted.", "CalsaRel BOSS", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Else
+                        rkReg.Close()
+                    End If
                 Else
+                    rkReg.DeleteValue(ri.KeyData)
+                    rkReg.Close()
+                    BuildRegTree()
+                    ClearInfo()
                     MessageBox.Show("Registry entry successfully deleted.", "CalsaRel BOSS", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
                 tvRegStartup.SelectedNode = tvRegStartup.Nodes(0)
