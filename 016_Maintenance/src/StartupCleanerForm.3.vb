@@ -177,9 +177,11 @@ Partial Public Class StartupCleanerForm
 
             tvRegStartup.Nodes(0).Nodes(0).Nodes.Add(newnode)
             ' The start-menu helpers catch errors only per file, so a failure while reading the
-            ' folder itself ends the whole build at the Catch below. Every branch added after this
-            ' point, and ExpandAll, are then skipped.
-            AddAllUserStartMenu(newnode)
+            ' folder itself is caught here, and the branches added after this point are still built.
+            Try
+                AddAllUserStartMenu(newnode)
+            Catch ex As Exception
+            End Try
 
             '**********************************************************************************************
             'Add current user settings
@@ -303,7 +305,9 @@ Partial Public Class StartupCleanerForm
 
             localSubKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnceEx", False)
 
-            For Each keyname In localSubKey.GetValueNames
+            For Each subname As String In localSubKey.GetSubKeyNames
+                Dim entryKey As Microsoft.Win32.RegistryKey = localSubKey.OpenSubKey(subname, False)
+            For Each keyname In entryKey.GetValueNames
                 heading = keyname
 
                 If Not keyname.ToLower = "" Then
@@ -312,11 +316,12 @@ Partial Public Class StartupCleanerForm
                     nodeTree.ImageIndex = 0
                     nodeTree.SelectedImageIndex = 0
                     nodeTree.Tag = New RegInfoClass(RegInfoClass.InfoCallType.Reg, _
-                                                    Registry.LocalMachine.Name, "SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnceEx", _
-                                                    keyname, CType(localSubKey.GetValue(keyname), String), String.Empty)
+                                                    Registry.LocalMachine.Name, "SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnceEx\" & subname, _
+                                                    keyname, CType(entryKey.GetValue(keyname), String), String.Empty)
 
                     node.Nodes.Add(nodeTree)
                 End If
+            Next
             Next
 
         Catch ex As Exception
@@ -345,9 +350,9 @@ Partial Public Class StartupCleanerForm
                         nodeTree = New TreeNode
 
                         linkname = fileInfo.Name
-                        ' The name is cut at the first dot, so "My.App.lnk" is shown as "My". A
-                        ' .lnk file always has a dot, so IndexOf is never -1 here.
-                        linkname = linkname.Substring(0, linkname.IndexOf("."))
+                        ' The name is cut at the last dot, so "My.App.lnk" is shown as "My.App". A
+                        ' .lnk file always has a dot, so LastIndexOf is never -1 here.
+                        linkname = linkname.Substring(0, linkname.LastIndexOf("."))
                         nodeTree.Text = linkname
                         nodeTree.ImageIndex = 0
                         nodeTree.SelectedImageIndex = 0
@@ -460,7 +465,7 @@ Partial Public Class StartupCleanerForm
                             nodeTree = New TreeNode
 
                             linkname = fileInfo.Name
-                            linkname = linkname.Substring(0, linkname.IndexOf("."))
+                            linkname = linkname.Substring(0, linkname.LastIndexOf("."))
                             nodeTree.Text = linkname
                             nodeTree.ImageIndex = 0
                             nodeTree.SelectedImageIndex = 0
@@ -586,18 +591,21 @@ Partial Public Class StartupCleanerForm
 
             filestring = fileIn
 
-            ' Quotes are stripped only when they wrap the whole string, so "C:\a b\x.exe" in
-            ' quotes becomes C:\a b\x.exe. A quoted path followed by arguments does not end with a
-            ' quote and falls through to the checks below.
-            If filestring.StartsWith("""") And filestring.EndsWith("""") Then
-                filestring = filestring.Substring(1, filestring.Length - 2)
+            ' A leading quoted path is taken up to its closing quote, so "C:\a b\x.exe" in
+            ' quotes becomes C:\a b\x.exe, and any arguments after the closing quote are
+            ' dropped.
+            If filestring.StartsWith("""") Then
+                filestring = filestring.Substring(1, filestring.IndexOf("""", 1) - 1)
                 Return filestring
             End If
 
-            ' A drive-letter path such as "C:\Tools\app.exe /min" is returned unchanged, arguments
-            ' included. A string shorter than two characters throws here, and the empty Catch
+            ' A drive-letter path such as "C:\Tools\app.exe /min" is cut after ".exe", dropping
+            ' the arguments. A string shorter than two characters throws here, and the empty Catch
             ' below makes the function return Nothing.
             If filestring.Chars(1) = ":" Then
+                If filestring.ToLower.IndexOf(".exe ") > 0 Then
+                    filestring = filestring.Substring(0, filestring.ToLower.IndexOf(".exe ") + 4)
+                End If
                 Return filestring
             End If
 
