@@ -15,6 +15,13 @@ Public Class folderFilterForm
         isLoaded = True
     End Sub
 
+    Private Sub folderFilterForm_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        If db IsNot Nothing Then
+            db.Close()
+            db = Nothing
+        End If
+    End Sub
+
 #Region "Helper Methods"
     Private Sub LoadFolders()
         lvFolders.Items.Clear()
@@ -56,7 +63,7 @@ Public Class folderFilterForm
         If isLoaded = False Then
             Exit Sub
         End If
-        Me.btnDelete.Enabled = True
+        Me.btnDelete.Enabled = (lvFolders.SelectedItems.Count > 0)
     End Sub
 #End Region
 
@@ -90,7 +97,7 @@ Public Class folderFilterForm
             If table.RowCount > 0 Then
                 ' The path is quoted the same way, so a folder such as C:\Bob's files still forms
                 ' a valid filter.
-                table.SetFilter("drive = '" & pPath.Replace("'", "''") & "'")
+                table.SetFilter("owner = '" & Environment.UserName.Replace("'", "''") & "' AND drive = '" & pPath.Replace("'", "''") & "'")
                 If table.RowCount > 0 Then
                     Return False
                 Else
@@ -100,6 +107,8 @@ Public Class folderFilterForm
                 Return True
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "CalsaRel BOSS Professional", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
         Finally
             ' Finally closes the table on every exit, including the early Returns above.
             table.Close()
