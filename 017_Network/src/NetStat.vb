@@ -56,9 +56,10 @@ Friend Class NetStat
         ''' </summary>
         Public Function Update() As Short
             Dim UDPStats As Win32API.MIB_UDPSTATS
+            Dim RetCode As Integer = CInt(Win32API.GetUdpStatistics(UDPStats))
             ' Only a 0 result counts as success. Any other result skips every assignment and
             ' goes to the Else branch.
-            If Win32API.GetUdpStatistics(UDPStats) = 0 Then
+            If RetCode = 0 Then
                 ' The assignments run in order. An exception partway through leaves the
                 ' earlier fields updated and the later ones holding their previous values, so
                 ' the snapshot is then mixed.
@@ -79,9 +80,8 @@ Friend Class NetStat
                     Return 0
                 End Try
             Else
-                ' The message is built from Err.LastDllError, not from the value
-                ' GetUdpStatistics returned.
-                m_LastError = ErrorToString(Err.LastDllError)
+                ' The message is built from the value GetUdpStatistics returned.
+                m_LastError = New System.ComponentModel.Win32Exception(RetCode).Message
                 Return 0
             End If
         End Function
