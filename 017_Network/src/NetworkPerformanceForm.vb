@@ -212,6 +212,10 @@ Partial Public Class NetworkPerformanceForm
                 End If
             End If
 
+            While mByteChart.Axis(StandardAxis.PrimaryX).Labels.Count > xNum
+                mByteChart.Axis(StandardAxis.PrimaryX).Labels.RemoveAt(0)
+            End While
+
             ' Serves as the X label text on the next tick.
             mByteCounter = mByteCounter + 1
             byteChart.Refresh()
@@ -302,6 +306,15 @@ Partial Public Class NetworkPerformanceForm
         netTimer.SynchronizingObject = Me
         netTimer.Enabled = True
         netTimer.Start()
+    End Sub
+
+    Private Sub NetworkPerformanceForm_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        If netTimer IsNot Nothing Then
+            netTimer.Stop()
+            RemoveHandler netTimer.Elapsed, AddressOf netTimer_Elapsed
+            netTimer.Dispose()
+            netTimer = Nothing
+        End If
     End Sub
 
     Private mByteChart As NChart
