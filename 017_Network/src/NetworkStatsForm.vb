@@ -280,6 +280,7 @@ Partial Public Class NetworkStatsForm
                 grdItems.DataSource = tView
 
             Catch ex As System.Exception
+                System.Windows.Forms.MessageBox.Show(ex.Message, Heading)
             End Try
         End If
 
@@ -400,6 +401,7 @@ Partial Public Class NetworkStatsForm
                 grdItems.DataSource = tView
 
             Catch ex As System.Exception
+                System.Windows.Forms.MessageBox.Show(ex.Message, Heading)
             End Try
         End If
 
@@ -451,6 +453,7 @@ Partial Public Class NetworkStatsForm
                 grdItems.DataSource = tView
 
             Catch ex As System.Exception
+                System.Windows.Forms.MessageBox.Show(ex.Message, Heading)
             End Try
         End If
 
@@ -553,6 +556,7 @@ Partial Public Class NetworkStatsForm
                 grdItems.DataSource = tView
 
             Catch ex As System.Exception
+                System.Windows.Forms.MessageBox.Show(ex.Message, Heading)
             End Try
         End If
 
