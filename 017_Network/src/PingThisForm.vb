@@ -79,16 +79,22 @@ Public Class PingThisForm
         SyncLock Me
             If Not proc Is Nothing Then
                 Dim str As String = proc.StandardOutput.ReadToEnd()
-                meInfo.Text &= str
-            Else
+                Me.BeginInvoke(New Action(Of String)(AddressOf AppendInfo), str)
+            ElseIf Not pingTimer Is Nothing Then
                 pingTimer.Stop()
+                pingTimer.Dispose()
                 pingTimer = Nothing
             End If
         End SyncLock
     End Sub
 
+    Private Sub AppendInfo(ByVal str As String)
+        meInfo.Text &= str
+    End Sub
+
     Private Sub proc_exited(ByVal sender As Object, ByVal e As EventArgs)
         SyncLock Me
+            CType(sender, Process).Dispose()
             ' Clearing proc is the only signal that makes the next timer tick stop and release the
             ' timer.
             proc = Nothing
@@ -96,6 +102,9 @@ Public Class PingThisForm
     End Sub
 
     Private Sub btnLookup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLookup.Click
+        SyncLock Me
+            If Not pingTimer Is Nothing Then Return
+        End SyncLock
         meInfo.Text = "" : meInfo.Refresh()
         btnLookup.Enabled = False
 
@@ -128,6 +137,7 @@ Public Class PingThisForm
             End SyncLock
 
         Catch ex As Exception
+            meInfo.Text &= ex.Message & vbCrLf
         Finally
             ' The button comes back as soon as the launch returns or fails, not when ping
             ' finishes.
