@@ -109,8 +109,9 @@ Public Class ManageLockboxSectionsForm
             Exit Sub
 
         Else
-            ' Selection changes fired while the form is still loading leave the buttons alone.
-            If isLoaded = False Then
+            ' Selection changes fired while the form is still loading, or while an entry is being
+            ' edited, leave the buttons alone.
+            If isLoaded = False OrElse CStr(btnDelete.Tag) = "CANCEL" Then
                 Exit Sub
             End If
 
