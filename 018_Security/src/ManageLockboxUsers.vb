@@ -158,11 +158,12 @@ Public Class ManageLockboxUsers
                     MessageBox.Show("Selected user information has been updated.", "CalsaRel BOSS Professional", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
                 Else ' Update existing (Change Password bottom part)
-                    If tUserPass.Text.Trim.ToLower = tVerify.Text.Trim.ToLower Then
+                    If tUserPass.Text.Trim = tVerify.Text.Trim Then
                         table.Open()
                         table.SetFilter("userID = " & lvUsers.FocusedItem.Tag & "")
                         table.PutString("password", tUserPass.Text.Trim)
                         table.Post()
+                        table.Close()
 
                         tVerify.Text = ""
                         btnNew.Enabled = True
@@ -240,7 +241,8 @@ Public Class ManageLockboxUsers
             End If
 
         Catch ex As Exception
-            ' Do nothing
+            table.Close()
+            Throw
         End Try
     End Function
 
@@ -292,6 +294,10 @@ Public Class ManageLockboxUsers
 
     Private Sub lvUsers_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvUsers.SelectedIndexChanged
         If isLoaded = False Then
+            Exit Sub
+        End If
+
+        If lvUsers.FocusedItem Is Nothing Then
             Exit Sub
         End If
 
@@ -379,7 +385,9 @@ Public Class ManageLockboxUsers
                         MessageBox.Show("User information has been deleted.", "CalsaRel BOSS Professional", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
                         table.Open()
-                        If table.RowCount = 0 Then
+                        Dim remainingUsers As Integer = table.RowCount
+                        table.Close()
+                        If remainingUsers = 0 Then
                             'if there are no users in the table, add admin/admin (admin status)
                             MessageBox.Show("All user accounts have been deleted; and .. ummm this is not a good thing." & vbCrLf & _
                             "So, the default Admin account will be created.", "CalsaRel BOSS Professional", MessageBoxButtons.OK, MessageBoxIcon.Warning)
