@@ -119,6 +119,8 @@ Partial Public Class XpFirewallProgramsForm
             Next
             lNumber.Text = "Number of programs: " & i.ToString
         Catch ex As System.Exception
+            lNumber.Text = "Number of programs: " & lvExclude.Items.Count.ToString
+            MessageBox.Show("The program list could not be loaded completely." & vbCrLf & ex.Message, "CalsaRel BOSS Professional", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
@@ -223,7 +225,7 @@ Partial Public Class XpFirewallProgramsForm
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        Dim RETVAL As Boolean = False
+        Dim RETVAL As Boolean = True
 
         Dim dlg As DialogResult = MessageBox.Show("You have selected to remove programs from the Windows Firewall." & vbCrLf & "Click the Yes button to continue and remove; click the No button to cancel.", "CalsaRel BOSS Professional", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If dlg = DialogResult.Yes Then
@@ -232,11 +234,15 @@ Partial Public Class XpFirewallProgramsForm
             ' loop.
             For i = 0 To lvExclude.Items.Count - 1
                 If lvExclude.Items.Item(i).Checked = True Then
-                    RETVAL = lFirewall.RemoveApplication(lvExclude.Items.Item(i))
+                    RETVAL = lFirewall.RemoveApplication(lvExclude.Items.Item(i)) And RETVAL
                 End If
             Next
             LoadPrograms()
-            MessageBox.Show("The selected items have been removed.", "CalsaRel BOSS Professional", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If RETVAL = True Then
+                MessageBox.Show("The selected items have been removed.", "CalsaRel BOSS Professional", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Else
+                MessageBox.Show("Some of the selected items could not be removed.", "CalsaRel BOSS Professional", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            End If
 
         End If
     End Sub
