@@ -26,7 +26,7 @@ Public Class OptionsForm
 
     Private Sub OptionsForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The database file sits in a data folder below the executable. The connection stays open
-        ' while the form is shown; btnClose_Click closes it.
+        ' while the form is shown; it is closed when the form closes.
         db = New VistaDBDatabase(Application.StartupPath & "\data\fone.vdb")
         db.Connect()
 
@@ -66,6 +66,13 @@ Public Class OptionsForm
 
     Private Sub mClose_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mClose.ItemClick
         Me.Close()
+    End Sub
+
+    Private Sub OptionsForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        If db IsNot Nothing Then
+            db.Close()
+            db = Nothing
+        End If
     End Sub
 
     Private Sub btnLog_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnLog.ItemClick
@@ -303,6 +310,7 @@ Public Class OptionsForm
     ''' </summary>
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click, btnClose2.Click, btnClose3.Click
         db.Close()
+        db = Nothing
         Me.Close()
     End Sub
 
@@ -312,6 +320,9 @@ Public Class OptionsForm
     ''' </summary>
     Private Sub lvFolders_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvFolders.SelectedIndexChanged
         If isLoaded = False Then
+            Return
+        End If
+        If lvFolders.FocusedItem Is Nothing Then
             Return
         End If
 
@@ -415,9 +426,15 @@ Public Class OptionsForm
         displayTable.ActiveIndex = "username"
         displayTable.SetFilter("username = '" & Environment.UserName.Replace("'", "''") & "'")
         ' VB applies Not before Or but after =, so this is (RowCount <> 0) Or (RowCount > 1),
-        ' which is true whenever the user has a settings row; with none, nothing is written here
-        ' and no row is inserted.
-        If Not displayTable.RowCount = 0 Or displayTable.RowCount > 1 Then
+        ' which is true whenever the user has a settings row; with none, a new row is inserted
+        ' first and written here.
+        Dim isNew As Boolean = (displayTable.RowCount = 0)
+        If isNew Then
+            displayTable.Insert()
+            displayTable.PutString("username", Environment.UserName)
+            displayTable.PutBoolean("doLogging", chkLogging.Checked)
+        End If
+        If isNew Or Not displayTable.RowCount = 0 Or displayTable.RowCount > 1 Then
 
             'List Color
             displayTable.PutInt32("listColor", CType(ceList.EditValue, System.Drawing.Color).ToArgb)
@@ -472,11 +489,21 @@ Public Class OptionsForm
         displayTable.Open()
         displayTable.ActiveIndex = "username"
         displayTable.SetFilter("username = '" & Environment.UserName.Replace("'", "''") & "'")
-        If Not displayTable.RowCount = 0 Or displayTable.RowCount <= 1 Then
+        If displayTable.RowCount = 0 Then
+            displayTable.Insert()
+            displayTable.PutString("username", Environment.UserName)
+            displayTable.PutInt32("listColor", CType(ceList.EditValue, System.Drawing.Color).ToArgb)
+            displayTable.PutInt32("timeColor", CType(ceTime.EditValue, System.Drawing.Color).ToArgb)
+            displayTable.PutBoolean("timeBold", chkTime.Checked)
+            displayTable.PutInt32("pathColor", CType(cePath.EditValue, System.Drawing.Color).ToArgb)
+            displayTable.PutBoolean("pathBold", chkPath.Checked)
+            displayTable.PutInt32("actionColor", CType(ceAction.EditValue, System.Drawing.Color).ToArgb)
+            displayTable.PutBoolean("actionBold", chkAction.Checked)
+        Else
             displayTable.First()
-            displayTable.PutBoolean("doLogging", chkLogging.Checked)
-            displayTable.Post()
         End If
+        displayTable.PutBoolean("doLogging", chkLogging.Checked)
+        displayTable.Post()
         displayTable.Close()
 
         MessageBox.Show("Your updated logging preference has saved.", "CalsaRel BOSS Professional", MessageBoxButtons.OK, MessageBoxIcon.Information)
