@@ -116,17 +116,23 @@ Public Class stBossFolderGuard
         db = New VistaDB.VistaDBDatabase(Application.StartupPath & "\data\fone.vdb")
         db.Connect()
 
-        table = New VistaDB.VistaDBTable(db, "folders")
-        table.Open()
-        ' Single quotes in the user name are doubled so that a name with an apostrophe stays
-        ' inside the filter's string literal.
-        table.SetFilter("username = '" & Replace(Environment.UserName, "'", "''") & "'")
+        Dim i As Integer
+        Try
+            table = New VistaDB.VistaDBTable(db, "folders")
+            table.Open()
+            Try
+                ' Single quotes in the user name are doubled so that a name with an apostrophe stays
+                ' inside the filter's string literal.
+                table.SetFilter("username = '" & Replace(Environment.UserName, "'", "''") & "'")
 
-        ' After the filter, the row count is the number of watches saved for the current user.
-        Dim i As Integer = CInt(table.RowCount())
-
-
-        table.Close()
+                ' After the filter, the row count is the number of watches saved for the current user.
+                i = CInt(table.RowCount())
+            Finally
+                table.Close()
+            End Try
+        Finally
+            db.Close()
+        End Try
 
         notify = New TestNotifyWindow.NotifyWindow()
         notify.ActualHeight = 165
@@ -189,7 +195,7 @@ Public Class stBossFolderGuard
     End Sub
 
     Private Sub mOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mOptions.Click
-        mon.Close()
+        If Not mon Is Nothing Then mon.Close()
         Dim opt As New OptionsForm
         opt.ShowDialog()
 
