@@ -97,6 +97,12 @@ Public Class DialogsTests
                    Member(Of Button)(dialog, "btnDelete").PerformClick()
                    Assert.True(Dialogs.Saw("Port description and information has been deleted."))
                    Assert.Equal({" ", "HTTP Alternate tcp"}, Rows(list))
+
+                   list.Items(1).Focused = True
+                   list.Items(1).Selected = True
+                   Member(Of SpinEdit)(dialog, "sePort").EditValue = 53D
+                   Member(Of Button)(dialog, "btnDelete").PerformClick()
+                   Assert.Equal({"Domain Name Server tcp", "Domain Name Server udp"}, Rows(list))
                End Sub)
         Assert.Equal("http-alt", Data.Scalar("rports.vdb", "SELECT keyword FROM general WHERE portNum = '8080' AND protocol = 'tcp'"))
     End Sub

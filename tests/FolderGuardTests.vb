@@ -92,6 +92,23 @@ Public Class FolderGuardTests
                End Sub)
     End Sub
 
+    <Fact> Public Sub TheFirstOptionsOfANewUserSaveTheLoggingChoice()
+        Ui.Run(Sub()
+                   Reset(False)
+                   Dim g As FolderGuard = Nothing
+                   InOptions(Sub() g = Restart(),
+                             Sub(opt As OptionsForm)
+                                 Ui.ClickItem(opt, "btnLog")
+                                 Member(Of CheckBox)(opt, "chkLogging").Checked = True
+                                 Member(Of Button)(opt, "btnSaveLog").PerformClick()
+                                 Assert.True(Dialogs.Saw("Your updated logging preference has saved."))
+                                 Member(Of Button)(opt, "btnClose3").PerformClick()
+                             End Sub)
+                   Assert.Equal(1L, Data.Scalar("fone.vdb", "SELECT doLogging FROM settings WHERE username = @p0", Environment.UserName))
+                   g.Dispose()
+               End Sub)
+    End Sub
+
     <Fact> Public Sub OptionsEditsDeletesAndAddsWatchedFolders()
         Ui.Run(Sub()
                    Dim kept As String = NewFolder(), added As String = NewFolder()

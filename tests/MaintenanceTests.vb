@@ -53,7 +53,7 @@ Public Class MaintenanceTests
         Dim tool As String = NewTool()
         Dim own As String = StartupFolders(Registry.CurrentUser, "Startup")
         StartupFolders(Registry.LocalMachine, "Common Startup")
-        RunValues(Registry.CurrentUser, "Run", "Kept", """C:\Program Files\Tool\tool.exe""", "Gone", "gone.exe")
+        RunValues(Registry.CurrentUser, "Run", "Kept", """C:\Program Files\Tool\tool.exe""", "Bare", "C:\Tools\bare.exe", "Gone", "gone.exe")
         WriteLink(Path.Combine(own, "Zipped.lnk"), tool, "", "", "", "", 0)
         WriteLink(Path.Combine(own, "Dropped.lnk"), tool, "", "", "", "", 0)
         Dim archives As String = Path.Combine(Application.StartupPath, "archives", "StartupCleaner")
@@ -62,23 +62,25 @@ Public Class MaintenanceTests
                    Dim page As Control = OpenCleaner()
                    Dim backup As CheckBox = Member(Of CheckBox)(page, "chkBackup")
                    Dialogs.Messages.Clear()
-                   For Each entry As String In {"Kept", "Gone", "Zipped", "Dropped"}
+                   For Each entry As String In {"Kept", "Bare", "Gone", "Zipped", "Dropped"}
                        Pick(page, entry)
-                       backup.Checked = entry = "Kept" OrElse entry = "Zipped"
+                       backup.Checked = entry <> "Gone" AndAlso entry <> "Dropped"
                        Ui.ClickItem(page, "tbDelete")
                        Assert.False(Ui.FindItem(page, "tbDelete").Enabled)
                    Next
-                   Assert.Equal({"Registry setting successfully backed up and entry was deleted.", "Registry entry successfully deleted.",
+                   Assert.Equal({"Registry setting successfully backed up and entry was deleted.", "Registry setting successfully backed up and entry was deleted.",
+                                 "Registry entry successfully deleted.",
                                  "Startup shortcut has been backed up and deleted.", "Startup shortcut has been deleted."}, Dialogs.Messages)
-                   Assert.Empty(TreeLines(page).Intersect({"   Kept", "   Gone", "   Zipped", "   Dropped"}))
+                   Assert.Empty(TreeLines(page).Intersect({"   Kept", "   Bare", "   Gone", "   Zipped", "   Dropped"}))
                End Sub)
         Using k As RegistryKey = Registry.CurrentUser.OpenSubKey(RunKey & "Run")
             Assert.Empty(k.GetValueNames())
         End Using
         Assert.Empty(Directory.GetFiles(own))
-        Assert.Equal({"Kept_backup_reg_file.reg", "Zipped_backup_file.zip"}, Directory.GetFiles(archives).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray())
+        Assert.Equal({"Bare_backup_reg_file.reg", "Kept_backup_reg_file.reg", "Zipped_backup_file.zip"}, Directory.GetFiles(archives).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray())
         Assert.Equal("Windows Registry Editor Version 5.00" & vbCrLf & vbCrLf & "[HKEY_CURRENT_USER\" & RunKey & "Run]" & vbCrLf &
                      """Kept""=""\""C:\\Program Files\\Tool\\tool.exe\""""", File.ReadAllText(Path.Combine(archives, "Kept_backup_reg_file.reg")))
+        Assert.EndsWith("""Bare""=""C:\\Tools\\bare.exe""", File.ReadAllText(Path.Combine(archives, "Bare_backup_reg_file.reg")))
         Using zip As New IO.Compression.ZipArchive(File.OpenRead(Path.Combine(archives, "Zipped_backup_file.zip")))
             Assert.Equal({"Zipped.lnk"}, zip.Entries.Select(Function(e) e.FullName).ToArray())
         End Using
@@ -159,7 +161,7 @@ Public Class MaintenanceTests
     <Fact> Public Sub FolderFiltersAreBrowsedSavedAndDeleted()
         Dim folder As String = NewFolder("filter")
         Data.Exec("boss.vdb", "DELETE FROM drives")
-        Data.Exec("boss.vdb", "INSERT INTO drives (owner, drive) VALUES (@p0, '/old'), ('someone', '/theirs')", Environment.UserName)
+        Data.Exec("boss.vdb", "INSERT INTO drives (owner, drive) VALUES (@p0, '/old'), ('someone', '/theirs'), ('someone', @p1)", Environment.UserName, folder)
         Ui.Run(Sub()
                    Dim dialog As Form = OpenDialog("folderFilterForm")
                    Dim list As ListView = Member(Of ListView)(dialog, "lvFolders")
@@ -168,11 +170,14 @@ Public Class MaintenanceTests
                    Member(Of Button)(dialog, "btnSave").PerformClick()
                    Assert.Equal({"/old", folder}, Rows(list))
                    Pick(list, "/old")
+                   list.Items(0).Selected = False
+                   Assert.False(Member(Of Button)(dialog, "btnDelete").Enabled)
+                   Pick(list, "/old")
                    Member(Of Button)(dialog, "btnDelete").PerformClick()
                    Assert.True(Dialogs.Saw("Filter information has been deleted."))
                    Assert.Equal({folder}, Rows(list))
                End Sub)
-        Assert.Equal("/theirs," & folder, Data.Scalar("boss.vdb", "SELECT group_concat(drive) FROM drives"))
+        Assert.Equal("/theirs," & folder & "," & folder, Data.Scalar("boss.vdb", "SELECT group_concat(drive) FROM drives"))
     End Sub
 
     ''' <summary>

@@ -89,6 +89,9 @@ Public Class RestoreRepairTests
                    Dim list As ListView = Member(Of ListView)(page, "lvTweaks")
                    tree.SelectedNode = node.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "101010")
                    Choose(list.Items(0))
+                   list.Items(0).Selected = False
+                   Assert.False(Member(Of Button)(page, "btnDelete").Enabled)
+                   Choose(list.Items(0))
                    Member(Of Button)(page, "btnDelete").PerformClick()
                    Assert.True(Dialogs.Saw("You have indicated you want to dlete the selected tweak backup file."))
                    Assert.True(Dialogs.Saw("The selected tweak file was successfully removed."))

@@ -125,6 +125,9 @@ Public Class SecurityTests
                    Dim link As LinkLabel = Member(Of LinkLabel)(dialog, "lnkChange")
                    CallMember(link, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(link.Links(0)))
                    Member(Of TextBox)(dialog, "tUserPass").Text = "Other"
+                   Member(Of TextBox)(dialog, "tVerify").Text = "other"
+                   Member(Of Button)(dialog, "btnEdit").PerformClick()
+                   Assert.True(Dialogs.Saw("Please double check your password change as there is a verify error."))
                    Member(Of TextBox)(dialog, "tVerify").Text = "Other"
                    Member(Of Button)(dialog, "btnEdit").PerformClick()
                    Assert.True(Dialogs.Saw("User password has been changed."))
