@@ -80,6 +80,8 @@ Public Class ServicesEditorForm
     Private Sub lvNames_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvNames.SelectedIndexChanged
         ' Selection events are ignored until the Load handler has finished the first list fill.
         If isLoaded = False Then Exit Sub
+        If lvNames.FocusedItem Is Nothing Then Exit Sub
+        If btnNew.Tag = "SAVE" Then Exit Sub
         LoadInfo(lvNames.FocusedItem.Tag)
     End Sub
 
