@@ -179,6 +179,7 @@ Partial Public Class TorjanPortEditor
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
+        If lvNames.FocusedItem Is Nothing Then Exit Sub
         If MessageBox.Show("Are you sure you want to delete this trojan name?", "CalsaRel BOSS DB Editor", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
             table.Open()
             table.ActiveIndex = "PRIMARY_KEY"
@@ -196,6 +197,7 @@ Partial Public Class TorjanPortEditor
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If lvNames.FocusedItem Is Nothing Then Exit Sub
         ' Text with only spaces counts as empty and is not saved.
         If meInfo.Text.Trim = "" Then
             MessageBox.Show("Tsk Tsk ... trying to save no information :) ", "CalsaRel BOSS DB Editor", MessageBoxButtons.OK, MessageBoxIcon.Information)
