@@ -150,6 +150,7 @@ Public Class IpNetworkInfoEditorForm
                 MessageBox.Show("Your new glossary item has been saved.", "CalsaRel BOSS Professional", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             Case "UPDATE"
+                If lvItems.FocusedItem Is Nothing Then Exit Sub
                 table.Open()
                 table.ActiveIndex = "PRIMARY_KEY"
                 table.SetFilter("recid = " & CType(lvItems.FocusedItem.Tag, Int32) & "")
@@ -182,6 +183,7 @@ Public Class IpNetworkInfoEditorForm
         ' Tag is DELETE normally, or CANCEL while a New or Edit is in progress.
         Select Case btnDelete.Tag
             Case "DELETE"
+                If lvItems.FocusedItem Is Nothing Then Exit Sub
                 ' Button2 makes No the default, so pressing Enter does not delete.
                 ans = MessageBox.Show("You picked an existing gloassary item to delete from the database." & vbCrLf & "Click the Yes button to continue and dlete; or click no to cancel.", "CalsaRel BOSS Professional", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
                 If ans = DialogResult.Yes Then
