@@ -100,6 +100,7 @@ Partial Public Class RegistryBackupForm
             End If
 
             If Me.chkMachine.Checked Then
+                regKey = Nothing
                 Try
                     Me.lStatus.Text = "Backing up HKEY_LOCAL_MACHINE"
                     Me.lStatus.Refresh()
@@ -113,15 +114,18 @@ Partial Public Class RegistryBackupForm
                     Me.pBar.Increment(1)
                     Me.pBar.Refresh()
 
-                    regKey.Close()
                     Application.DoEvents()
 
                 Catch ex As Exception
-
+                    MsgBox("HKEY_LOCAL_MACHINE" & ControlChars.CrLf & ex.Message)
+                Finally
+                    If regKey IsNot Nothing Then regKey.Close()
+                    regKey = Nothing
                 End Try
             End If
 
             If Me.chkCurrent.Checked Then
+                regKey = Nothing
                 Try
                     Me.lStatus.Text = "Backing up HKEY_CURRENT_USER"
                     Me.lStatus.Refresh()
@@ -135,15 +139,18 @@ Partial Public Class RegistryBackupForm
                     Me.pBar.Increment(1)
                     Me.pBar.Refresh()
 
-                    regKey.Close()
                     Application.DoEvents()
 
                 Catch ex As Exception
-
+                    MsgBox("HKEY_CURRENT_USER" & ControlChars.CrLf & ex.Message)
+                Finally
+                    If regKey IsNot Nothing Then regKey.Close()
+                    regKey = Nothing
                 End Try
             End If
 
             If Me.chkUsers.Checked Then
+                regKey = Nothing
                 Try
                     Me.lStatus.Text = "Backing up HKEY_USERS"
                     Me.lStatus.Refresh()
@@ -157,15 +164,18 @@ Partial Public Class RegistryBackupForm
                     Me.pBar.Increment(1)
                     Me.pBar.Refresh()
 
-                    regKey.Close()
                     Application.DoEvents()
 
                 Catch ex As Exception
-
+                    MsgBox("HKEY_USERS" & ControlChars.CrLf & ex.Message)
+                Finally
+                    If regKey IsNot Nothing Then regKey.Close()
+                    regKey = Nothing
                 End Try
             End If
 
             If Me.chkConfig.Checked Then
+                regKey = Nothing
                 Try
                     Me.lStatus.Text = "Backing up HKEY_CURRENT_CONFIG"
                     Me.lStatus.Refresh()
@@ -179,11 +189,13 @@ Partial Public Class RegistryBackupForm
                     Me.pBar.Increment(1)
                     Me.pBar.Refresh()
 
-                    regKey.Close()
                     Application.DoEvents()
 
                 Catch ex As Exception
-
+                    MsgBox("HKEY_CURRENT_CONFIG" & ControlChars.CrLf & ex.Message)
+                Finally
+                    If regKey IsNot Nothing Then regKey.Close()
+                    regKey = Nothing
                 End Try
             End If
 
