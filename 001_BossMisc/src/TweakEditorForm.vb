@@ -135,7 +135,11 @@ Public Class TweakEditorForm
 
     Private Sub lvTitle_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
             Handles lvTitle.SelectedIndexChanged
-        If btnEditItem.Enabled = False Then btnEditItem.Enabled = True
+        If lvTitle.SelectedItems.Count = 0 Then
+            btnEditItem.Enabled = False
+        ElseIf btnEditItem.Enabled = False Then
+            btnEditItem.Enabled = True
+        End If
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
