@@ -126,7 +126,7 @@ Public Class CookieExclusionForm
         If isLoaded = False Then
             Exit Sub
         End If
-        btnDelete.Enabled = True
+        btnDelete.Enabled = (lvExcludes.SelectedItems.Count > 0)
 
     End Sub
 
