@@ -18,6 +18,13 @@ Public Class DriveFilterForm
     End Sub
     Dim isLoaded As Boolean = False
 
+    Private Sub DriveFilterForm_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        If db IsNot Nothing Then
+            db.Close()
+            db = Nothing
+        End If
+    End Sub
+
 #Region " Private methods "
     Private Sub LoadListing()
         lvFilters.Items.Clear()
