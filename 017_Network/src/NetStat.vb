@@ -217,7 +217,8 @@ Friend Class NetStat
         ''' </summary>
         Public Function Update(Optional ByVal UpdateStatic As Boolean = False) As Short
             Dim TCPStats As Win32API.MIB_TCPSTATS
-            If Win32API.GetTcpStatistics(TCPStats) = 0 Then
+            Dim RetCode As Integer = CInt(Win32API.GetTcpStatistics(TCPStats))
+            If RetCode = 0 Then
                 Try
                     With TCPStats
                         If UpdateStatic = True Then
@@ -258,7 +259,7 @@ Friend Class NetStat
                     Update = 0
                 End Try
             Else
-                m_LastError = ErrorToString(Err.LastDllError)
+                m_LastError = New System.ComponentModel.Win32Exception(RetCode).Message
                 Update = 0
             End If
         End Function
@@ -427,7 +428,8 @@ Friend Class NetStat
         End Property
         Public Function Update() As Short
             Dim ICMPStats As Win32API.MIBICMPINFO
-            If Win32API.GetIcmpStatistics(ICMPStats) = 0 Then
+            Dim RetCode As Integer = CInt(Win32API.GetIcmpStatistics(ICMPStats))
+            If RetCode = 0 Then
                 Try
                     With ICMPStats
                         m_DestUnreachable = .icmpInStats.dwDestUnreachs
@@ -469,7 +471,7 @@ Friend Class NetStat
                     Update = 0
                 End Try
             Else
-                m_LastError = ErrorToString(Err.LastDllError)
+                m_LastError = New System.ComponentModel.Win32Exception(RetCode).Message
                 Update = 0
             End If
         End Function
@@ -634,7 +636,8 @@ Friend Class NetStat
         ''' </summary>
         Public Function Update(Optional ByVal UpdateStatic As Boolean = False) As Short
             Dim IPStats As Win32API.MIB_IPSTATS
-            If Win32API.GetIpStatistics(IPStats) = 0 Then
+            Dim RetCode As Integer = CInt(Win32API.GetIpStatistics(IPStats))
+            If RetCode = 0 Then
                 Try
                     With IPStats
                         If (UpdateStatic = True) Then
@@ -680,7 +683,7 @@ Friend Class NetStat
                     Update = 0
                 End Try
             Else
-                m_LastError = ErrorToString(Err.LastDllError)
+                m_LastError = New System.ComponentModel.Win32Exception(RetCode).Message
                 Update = 0
             End If
         End Function
