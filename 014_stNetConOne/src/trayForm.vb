@@ -146,6 +146,9 @@ Public Class trayForm
             ' Ends the message loop started in Main, so a failed query closes the whole tool.
             NotifyIcon.Visible = False
             Application.Exit()
+        Finally
+            If queryCollection IsNot Nothing Then queryCollection.Dispose()
+            If query IsNot Nothing Then query.Dispose()
         End Try
     End Sub
 
