@@ -123,7 +123,7 @@ Public Class OptionsForm
             beFolder.Enabled = False
             chkSubfolder.Enabled = False
         Catch ex As Exception
-
+            MessageBox.Show("The folder list could not be loaded completely." & vbNewLine & ex.Message, "CalsaRel BOSS Professional", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
     End Sub
