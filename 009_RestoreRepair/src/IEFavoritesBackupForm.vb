@@ -311,9 +311,12 @@ Public Class IEFavoritesBackupForm
                            fileMask)
             Return Not m_RestoreFailed
         Catch ex As ArgumentException
-            ' Only ArgumentException is reported here. Password failures are handled per item in
-            ' m_events_ItemException.
+            ' Password failures are handled per item in m_events_ItemException.
             MessageBox.Show("There are errors in the file", "CalsaRel BOSS Prosessional", _
+                            MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return False
+        Catch ex As Exception
+            MessageBox.Show("An error has occured trying to restore this backup." & vbNewLine & ex.Message, "CalsaRel BOSS Professional", _
                             MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return False
         End Try
