@@ -56,7 +56,7 @@ Friend Class NetStat
         ''' </summary>
         Public Function Update() As Short
             Dim UDPStats As Win32API.MIB_UDPSTATS
-            Dim RetCode As Integer = CInt(Win32API.GetUdpStatistics(UDPStats))
+            Dim RetCode As Integer = Win32API.GetUdpStatistics(UDPStats)
             ' Only a 0 result counts as success. Any other result skips every assignment and
             ' goes to the Else branch.
             If RetCode = 0 Then
@@ -217,7 +217,7 @@ Friend Class NetStat
         ''' </summary>
         Public Function Update(Optional ByVal UpdateStatic As Boolean = False) As Short
             Dim TCPStats As Win32API.MIB_TCPSTATS
-            Dim RetCode As Integer = CInt(Win32API.GetTcpStatistics(TCPStats))
+            Dim RetCode As Integer = Win32API.GetTcpStatistics(TCPStats)
             If RetCode = 0 Then
                 Try
                     With TCPStats
@@ -428,7 +428,7 @@ Friend Class NetStat
         End Property
         Public Function Update() As Short
             Dim ICMPStats As Win32API.MIBICMPINFO
-            Dim RetCode As Integer = CInt(Win32API.GetIcmpStatistics(ICMPStats))
+            Dim RetCode As Integer = Win32API.GetIcmpStatistics(ICMPStats)
             If RetCode = 0 Then
                 Try
                     With ICMPStats
@@ -636,7 +636,7 @@ Friend Class NetStat
         ''' </summary>
         Public Function Update(Optional ByVal UpdateStatic As Boolean = False) As Short
             Dim IPStats As Win32API.MIB_IPSTATS
-            Dim RetCode As Integer = CInt(Win32API.GetIpStatistics(IPStats))
+            Dim RetCode As Integer = Win32API.GetIpStatistics(IPStats)
             If RetCode = 0 Then
                 Try
                     With IPStats
