@@ -285,8 +285,8 @@ Public Class HardDriveTweaks
 		Try
 			' Open our database connection for later use
 			db = New VistaDB.VistaDBDatabase(Application.StartupPath & "\data\tweakInfo.vdb")
-			' If the connection or BuildTree throws, the empty Catch swallows it and isLoaded
-			' stays False. The change handlers then never enable Save.
+			' If the connection or BuildTree throws, the Catch shows the error in meInfo and
+			' isLoaded stays False. The change handlers then never enable Save.
 			db.Connect()
 			table = New VistaDB.VistaDBTable(db, "tweakInfo")
 
@@ -299,7 +299,7 @@ Public Class HardDriveTweaks
 			' Set our text information for the default node
 			meInfo.Text = "This page of tweaks will let fine tune your disk drives where possible."
 		Catch ex As Exception
-
+			meInfo.Text = "The tweak information could not be loaded: " & ex.Message
 		Finally
 			statusInfo.ImageIndex = -1
 			statusInfo.Caption = ""
@@ -335,6 +335,7 @@ Public Class HardDriveTweaks
 		' fire chkTweak_CheckedChanged and enable Save.
 		btnSave.Enabled = False
 		meInfo.Text = ""
+		Dim pKey As RegistryKey = Nothing
 
 		Try
 			' Load up the vistadb tweak information based on the selected node
@@ -356,7 +357,7 @@ Public Class HardDriveTweaks
 					chkTweak.Enabled = True
 					Try
 						' Open an existing key
-						Dim pKey As RegistryKey = RegistryDatabase.OpenBaseKey( _
+						pKey = RegistryDatabase.OpenBaseKey( _
 						RegistryRootKey.HKEY_CURRENT_USER). _
 						OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", _
 						False)
@@ -391,6 +392,7 @@ Public Class HardDriveTweaks
 						End If
 
 					Catch ex As Exception
+						If Not pKey Is Nothing Then pKey.Close()
 						meInfo.Text = OpenErrMsg & " Disable CD Burning"
 						chkTweak.Enabled = False
 						btnSave.Enabled = False
@@ -417,7 +419,7 @@ Public Class HardDriveTweaks
 
 					Try
 						' Open an existing key
-						Dim pKey As RegistryKey = RegistryDatabase.OpenBaseKey( _
+						pKey = RegistryDatabase.OpenBaseKey( _
 						RegistryRootKey.HKEY_LOCAL_MACHINE). _
 						OpenSubKey("SYSTEM\CurrentControlSet\Services\LanmanServer\Parameters", _
 						False)
@@ -445,6 +447,7 @@ Public Class HardDriveTweaks
 
 						btnSave.Enabled = False
 					Catch ex As Exception
+						If Not pKey Is Nothing Then pKey.Close()
 						meInfo.Text = OpenErrMsg & " Hard Disk Space Warning"
 						seSpace.Enabled = False
 						btnSave.Enabled = False
@@ -465,7 +468,7 @@ Public Class HardDriveTweaks
 
 					Try
 						' Get the current value of the autorun key in the windows registry
-						Dim pKey As RegistryKey = RegistryDatabase.OpenBaseKey( _
+						pKey = RegistryDatabase.OpenBaseKey( _
 						RegistryRootKey.HKEY_LOCAL_MACHINE). _
 						OpenSubKey("SYSTEM\CurrentControlSet\Services\CDRom", _
 						False)
@@ -500,6 +503,7 @@ Public Class HardDriveTweaks
 						End If
 
 					Catch ex As Exception
+						If Not pKey Is Nothing Then pKey.Close()
 						meInfo.Text = OpenErrMsg & " CD-ROM Auto Run"
 						chkTweak.Enabled = False
 						btnSave.Enabled = False
@@ -516,7 +520,7 @@ Public Class HardDriveTweaks
 					chkTweak.Enabled = True
 
 					Try
-						Dim pKey As RegistryKey = RegistryDatabase.OpenBaseKey( _
+						pKey = RegistryDatabase.OpenBaseKey( _
 						RegistryRootKey.HKEY_LOCAL_MACHINE). _
 						OpenSubKey("SYSTEM\CurrentControlSet\Services\Dmadmin\Parameters", _
 						False)
@@ -549,6 +553,7 @@ Public Class HardDriveTweaks
 						End If
 
 					Catch ex As Exception
+						If Not pKey Is Nothing Then pKey.Close()
 						meInfo.Text = OpenErrMsg & " Convert Firewire to Dynamic Drives"
 						chkTweak.Enabled = False
 						btnSave.Enabled = False
@@ -565,7 +570,7 @@ Public Class HardDriveTweaks
 					chkTweak.Enabled = True
 
 					Try
-						Dim pKey As RegistryKey = RegistryDatabase.OpenBaseKey( _
+						pKey = RegistryDatabase.OpenBaseKey( _
 						RegistryRootKey.HKEY_LOCAL_MACHINE). _
 						OpenSubKey("SYSTEM\CurrentControlSet\Services\Atapi\Parameters", _
 						False)
@@ -598,6 +603,7 @@ Public Class HardDriveTweaks
 						End If
 
 					Catch ex As Exception
+						If Not pKey Is Nothing Then pKey.Close()
 						meInfo.Text = OpenErrMsg & " 48Bit LBA Support"
 						chkTweak.Enabled = False
 						btnSave.Enabled = False
@@ -614,7 +620,7 @@ Public Class HardDriveTweaks
 					chkTweak.Enabled = True
 
 					Try
-						Dim pKey As RegistryKey = RegistryDatabase.OpenBaseKey( _
+						pKey = RegistryDatabase.OpenBaseKey( _
 						RegistryRootKey.HKEY_LOCAL_MACHINE). _
 						OpenSubKey("SYSTEM\CurrentControlSet\Control\Class\{4D36E96A-E325-11CE-BFC1-08002BE10318}\0000", _
 						False)
@@ -647,6 +653,7 @@ Public Class HardDriveTweaks
 						End If
 
 					Catch ex As Exception
+						If Not pKey Is Nothing Then pKey.Close()
 						meInfo.Text = OpenErrMsg & " UMDA66 Mode on Intel Chipsets"
 						chkTweak.Enabled = False
 						btnSave.Enabled = False
