@@ -732,10 +732,11 @@ Public Class DesktopForm
                             chkTweak.Text = Check
                             regKey.SetValue("NoViewContextMenu", 0, RegistryValueType.DWord)
                         End If
-                        regKey.Close()
                     Catch ex As Exception
                         TweakName = "No View Context Menu"
                         meInfo.Text = SaveErrMsg & TweakName
+                    Finally
+                        If Not regKey Is Nothing Then regKey.Close()
                     End Try
                 Case 3
                     Try
@@ -753,10 +754,11 @@ Public Class DesktopForm
                             mask(0) = mask(0) And &HFE
                         End If
                         regKey.SetValue("UserPreferencesMask", mask, RegistryValueType.Binary)
-                        regKey.Close()
                     Catch ex As Exception
                         TweakName = "Active Window Tracking"
                         meInfo.Text = SaveErrMsg & TweakName
+                    Finally
+                        If Not regKey Is Nothing Then regKey.Close()
                     End Try
                 Case 4
                     Try
@@ -768,10 +770,11 @@ Public Class DesktopForm
                         ' Stored as a string taken from the editor text, matching how AfterSelect
                         ' reads it.
                         regKey.SetValue("ScreenSaverGracePeriod", seGracePeriod.Text, RegistryValueType.String)
-                        regKey.Close()
                     Catch ex As Exception
                         TweakName = "Screen Saver Grace Period"
                         meInfo.Text = SaveErrMsg & TweakName
+                    Finally
+                        If Not regKey Is Nothing Then regKey.Close()
                     End Try
                 Case 5
                     Try
@@ -780,11 +783,12 @@ Public Class DesktopForm
                         If File.Exists(tweakPath) = False Then regKey.ToBinary(tweakPath)
                         regKey.SetValue("ForegroundLockTimeout", seForeGroundLock.EditValue, RegistryValueType.DWord)
                         regKey.SetValue("ForegroundFlashCount", seFlashCount.EditValue, RegistryValueType.DWord)
-                        regKey.Close()
                     Catch ex As Exception
                         TweakName = "Windows Update Menu Text"
                         meInfo.Text = SaveErrMsg & TweakName
 
+                    Finally
+                        If Not regKey Is Nothing Then regKey.Close()
                     End Try
                 Case 6
 
@@ -801,11 +805,12 @@ Public Class DesktopForm
                             chkTweak.Text = Check
                             regKey.SetValue("LocalizedString", "@%SystemRoot%\system32\shell32.dll,-9216", RegistryValueType.ExpandString)
                         End If
-                        regKey.Close()
                     Catch ex As Exception
                         TweakName = "Windows Update Menu Text"
                         meInfo.Text = SaveErrMsg & TweakName
 
+                    Finally
+                        If Not regKey Is Nothing Then regKey.Close()
                     End Try
                 Case 7
                     '' "Desktop Process"
@@ -821,10 +826,11 @@ Public Class DesktopForm
                             chkTweak.Text = Check
                             regKey.SetValue("DesktopProcess", 0, RegistryValueType.DWord)
                         End If
-                        regKey.Close()
                     Catch ex As Exception
                         TweakName = "Desktop Process"
                         meInfo.Text = SaveErrMsg & TweakName
+                    Finally
+                        If Not regKey Is Nothing Then regKey.Close()
                     End Try
                 Case 8
                     '' "Pop up on Info tip"
@@ -841,10 +847,11 @@ Public Class DesktopForm
                             chkTweak.Text = Check
                             regKey.SetValue("ShowInfoTip", 0, RegistryValueType.DWord)
                         End If
-                        regKey.Close()
                     Catch ex As Exception
                         TweakName = "Show Info Tip"
                         meInfo.Text = SaveErrMsg & TweakName
+                    Finally
+                        If Not regKey Is Nothing Then regKey.Close()
                     End Try
                 Case 9
                     '' "NoRun"
@@ -860,10 +867,11 @@ Public Class DesktopForm
                             chkTweak.Text = Check
                             regKey.SetValue("NoRun", 0, RegistryValueType.DWord)
                         End If
-                        regKey.Close()
                     Catch ex As Exception
                         TweakName = "NoRun"
                         meInfo.Text = SaveErrMsg & TweakName
+                    Finally
+                        If Not regKey Is Nothing Then regKey.Close()
                     End Try
             End Select
         Catch ex As Exception
