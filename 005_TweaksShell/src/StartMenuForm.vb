@@ -484,10 +484,10 @@ Public Class StartMenuForm
                 ST4.Close()
             End If
         Catch ST44 As Exception
-
+            meInfo.Text = "The tweak information could not be loaded: " & ST44.Message
         Finally
             ' This is set in Finally, so the change handlers become active even when opening the
-            ' database or the registry failed. Exceptions in the Try above are swallowed.
+            ' database or the registry failed. Exceptions in the Try above are shown in meInfo.
             isLoaded = True
         End Try
     End Sub
