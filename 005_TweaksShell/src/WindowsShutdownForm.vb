@@ -778,10 +778,11 @@ Public Class WindowsShutdownForm
                             aKey.SetValue("NoSaveSettings", 1, RegistryValueType.REG_DWORD)
                         End If
 
-                        aKey.Close()
                     Catch ex As Exception
                         TweakName = "No Save Settings"
                         meInfo.Text = SaveErrMsg & TweakName
+                    Finally
+                        If Not aKey Is Nothing Then aKey.Close()
                     End Try
 
                 Case 3 'Enable clear page file on system shutdown
@@ -808,10 +809,11 @@ Public Class WindowsShutdownForm
                             aKey.SetValue("ClearPageFileAtShutdown", 0, RegistryValueType.REG_DWORD)
                         End If
 
-                        aKey.Close()
                     Catch ex As Exception
                         TweakName = "Clear Page File At Shutdown"
                         meInfo.Text = SaveErrMsg & TweakName
+                    Finally
+                        If Not aKey Is Nothing Then aKey.Close()
                     End Try
 
                 Case 4 'Enable auto end hung applications on shutdown
@@ -840,10 +842,11 @@ Public Class WindowsShutdownForm
                             aKey.SetValue("AutoEndTasks", "0", RegistryValueType.REG_SZ)
                         End If
 
-                        aKey.Close()
                     Catch ex As Exception
                         TweakName = "AutoEnd Tasks"
                         meInfo.Text = SaveErrMsg & TweakName
+                    Finally
+                        If Not aKey Is Nothing Then aKey.Close()
                     End Try
 
                 Case 5 'Enable auto reboot on BSOD
@@ -870,10 +873,11 @@ Public Class WindowsShutdownForm
                             aKey.SetValue("AutoReboot", 0, RegistryValueType.REG_DWORD)
                         End If
 
-                        aKey.Close()
                     Catch ex As Exception
                         TweakName = "Auto Reboot"
                         meInfo.Text = SaveErrMsg & TweakName
+                    Finally
+                        If Not aKey Is Nothing Then aKey.Close()
                     End Try
 
 
@@ -901,10 +905,11 @@ Public Class WindowsShutdownForm
                             aKey.SetValue("EnableQuickReboot", "0", RegistryValueType.REG_SZ)
                         End If
 
-                        aKey.Close()
                     Catch ex As Exception
                         TweakName = "Enable Quick Reboot"
                         meInfo.Text = SaveErrMsg & TweakName
+                    Finally
+                        If Not aKey Is Nothing Then aKey.Close()
                     End Try
 
                 Case 7 'Enable power off on system shutdown
@@ -933,10 +938,11 @@ Public Class WindowsShutdownForm
                             aKey.SetValue("PowerdownAfterShutdown", "0", RegistryValueType.REG_SZ)
                         End If
 
-                        aKey.Close()
                     Catch ex As Exception
                         TweakName = "Powerdown At Shutdown"
                         meInfo.Text = SaveErrMsg & TweakName
+                    Finally
+                        If Not aKey Is Nothing Then aKey.Close()
                     End Try
             End Select
 
