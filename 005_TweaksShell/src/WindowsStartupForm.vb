@@ -436,6 +436,7 @@ Public Class WindowsStartupForm
             btnSave.Visible = True
 
             meInfo.Text = ""
+            Dim oKey As RegistryKey = Nothing
             ' Each case sets its own filter and closes the table before touching the registry. An
             ' exception in the registry read therefore never leaves the table open.
             table.Open()
@@ -451,7 +452,7 @@ Public Class WindowsStartupForm
 
                     Try
                         'HKEY_CURRENT_USER, "Control Panel\Desktop", "FontSmoothing", , 2
-                        Dim oKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CurrentUser).OpenSubKey("Control Panel\Desktop", False)
+                        oKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CurrentUser).OpenSubKey("Control Panel\Desktop", False)
                         Dim returnType As String
                         If oKey IsNot Nothing Then
                             If oKey.QueryOnValueExist("FontSmoothing") Then
@@ -479,6 +480,7 @@ Public Class WindowsStartupForm
                             chkTweak.Enabled = True
                         End If
                     Catch ex As Exception
+                        If Not oKey Is Nothing Then oKey.Close()
                         TweakName = "Font Smoothing"
                         meInfo.Text = OpenErrMsg & TweakName
                     End Try
@@ -490,7 +492,7 @@ Public Class WindowsStartupForm
 
                     Try
                         'HKEY_LOCAL_MACHINE, "Software\Microsoft\Windows NT\CurrentVersion\Winlogon", "IgnoreShiftOveride", , 1
-                        Dim oKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.LocalMachine).OpenSubKey("Software\Microsoft\Windows NT\CurrentVersion\Winlogon", False)
+                        oKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.LocalMachine).OpenSubKey("Software\Microsoft\Windows NT\CurrentVersion\Winlogon", False)
                         Dim returnType As Long
                         If oKey IsNot Nothing Then
                             If oKey.QueryOnValueExist("IgnoreShiftOveride") Then
@@ -517,6 +519,7 @@ Public Class WindowsStartupForm
                             chkTweak.Enabled = True
                         End If
                     Catch ex As Exception
+                        If Not oKey Is Nothing Then oKey.Close()
                         TweakName = "Ignore Shift Override"
                         meInfo.Text = OpenErrMsg & TweakName
                     End Try
@@ -533,7 +536,7 @@ Public Class WindowsStartupForm
 
                     Try
                         'HKEY_LOCAL_MACHINE, "SYSTEM\CurrentControlSet\Control\Session Manager\Memory Management\PrefetchParameters", "EnablePrefetcher", , 1
-                        Dim oKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.LocalMachine).OpenSubKey("SYSTEM\CurrentControlSet\Control\Session Manager\Memory Management\PrefetchParameters", False)
+                        oKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.LocalMachine).OpenSubKey("SYSTEM\CurrentControlSet\Control\Session Manager\Memory Management\PrefetchParameters", False)
                         If oKey IsNot Nothing Then
                             If oKey.QueryOnValueExist("EnablePrefetcher") Then
                                 ' The value becomes the combo index directly. This relies on the
@@ -544,6 +547,7 @@ Public Class WindowsStartupForm
                             oKey.Close()
                         End If
                     Catch ex As Exception
+                        If Not oKey Is Nothing Then oKey.Close()
                         TweakName = "Enable Prefetcher"""
                         meInfo.Text = OpenErrMsg & TweakName
                     End Try
@@ -555,7 +559,7 @@ Public Class WindowsStartupForm
 
                     Try
                         'HKEY_CURRENT_USER, "Software\Microsoft\Windows NT\CurrentVersion\Winlogon", "ParseAutoexec", "String", Check
-                        Dim oKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CurrentUser).OpenSubKey("Software\Microsoft\Windows NT\CurrentVersion\Winlogon", False)
+                        oKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CurrentUser).OpenSubKey("Software\Microsoft\Windows NT\CurrentVersion\Winlogon", False)
                         Dim returnType As String
                         If oKey IsNot Nothing Then
                             If oKey.QueryOnValueExist("ParseAutoexec") Then
@@ -583,6 +587,7 @@ Public Class WindowsStartupForm
                             chkTweak.Enabled = True
                         End If
                     Catch ex As Exception
+                        If Not oKey Is Nothing Then oKey.Close()
                         TweakName = "Parse AutoExec"
                         meInfo.Text = OpenErrMsg & TweakName
                     End Try
@@ -594,7 +599,7 @@ Public Class WindowsStartupForm
 
                     Try
                         'HKEY_LOCAL_MACHINE, "SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon", "ReportBootOk", "String", Check
-                        Dim oKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.LocalMachine).OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon", False)
+                        oKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.LocalMachine).OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon", False)
                         Dim returnType As String
                         If oKey IsNot Nothing Then
                             If oKey.QueryOnValueExist("ReportBootOk") Then
@@ -621,6 +626,7 @@ Public Class WindowsStartupForm
                             chkTweak.Enabled = True
                         End If
                     Catch ex As Exception
+                        If Not oKey Is Nothing Then oKey.Close()
                         TweakName = "Report Boot OK"
                         meInfo.Text = OpenErrMsg & TweakName
                     End Try
@@ -632,7 +638,7 @@ Public Class WindowsStartupForm
 
                     Try
                         'HKEY_LOCAL_MACHINE, "SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon", "LogonType", , 1
-                        Dim oKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.LocalMachine).OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon", False)
+                        oKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.LocalMachine).OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon", False)
                         Dim returnType As Long
                         If oKey IsNot Nothing Then
                             If oKey.QueryOnValueExist("LogonType") Then
@@ -659,6 +665,7 @@ Public Class WindowsStartupForm
                             chkTweak.Enabled = True
                         End If
                     Catch ex As Exception
+                        If Not oKey Is Nothing Then oKey.Close()
                         TweakName = "Logon Type"
                         meInfo.Text = OpenErrMsg & TweakName
                     End Try
@@ -670,7 +677,7 @@ Public Class WindowsStartupForm
 
                     Try
                         'HKEY_LOCAL_MACHINE, "SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon", "AllowMultipleTSSessions", , 1
-                        Dim oKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.LocalMachine).OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon", False)
+                        oKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.LocalMachine).OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon", False)
                         Dim returnType As Long
                         If oKey IsNot Nothing Then
                             If oKey.QueryOnValueExist("AllowMultipleTSSessions") Then
@@ -696,6 +703,7 @@ Public Class WindowsStartupForm
                             chkTweak.Enabled = True
                         End If
                     Catch ex As Exception
+                        If Not oKey Is Nothing Then oKey.Close()
                         TweakName = "Allow Multiple TS Sessions"
                         meInfo.Text = OpenErrMsg & TweakName
                     End Try
@@ -707,7 +715,7 @@ Public Class WindowsStartupForm
 
                     Try
                         'HKEY_LOCAL_MACHINE, "SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon", "Administrator", , 1
-                        Dim oKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.LocalMachine).OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon", False)
+                        oKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.LocalMachine).OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon", False)
                         Dim returnType As Long
                         If oKey IsNot Nothing Then
                             If oKey.QueryOnValueExist("Administrator") Then
@@ -733,6 +741,7 @@ Public Class WindowsStartupForm
                             chkTweak.Enabled = True
                         End If
                     Catch ex As Exception
+                        If Not oKey Is Nothing Then oKey.Close()
                         TweakName = "Administrator"
                         meInfo.Text = OpenErrMsg & TweakName
                     End Try
@@ -750,7 +759,7 @@ Public Class WindowsStartupForm
 
                     Try
                         'HKEY_USERS, ".DEFAULT\Control Panel\Colors", "Background", "String", "58 110 165"
-                        Dim oKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.Users).OpenSubKey(".DEFAULT\Control Panel\Colors", False)
+                        oKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.Users).OpenSubKey(".DEFAULT\Control Panel\Colors", False)
                         If oKey IsNot Nothing Then
                             If oKey.QueryOnValueExist("Background") Then
                                 ' The value holds three space-separated decimals in R G B order.
@@ -779,7 +788,7 @@ Public Class WindowsStartupForm
 
                     Try
                         'HKEY_CURRENT_USER, "Software\Microsoft\Windows\CurrentVersion\UnreadMail", "MessageExpiryDays", , 3
-                        Dim oKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CurrentUser).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\UnreadMail", False)
+                        oKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CurrentUser).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\UnreadMail", False)
                         Dim returnType As Long
                         If oKey IsNot Nothing Then
                             If oKey.QueryOnValueExist("MessageExpiryDays") Then
@@ -807,6 +816,7 @@ Public Class WindowsStartupForm
                             chkTweak.Enabled = True
                         End If
                     Catch ex As Exception
+                        If Not oKey Is Nothing Then oKey.Close()
                         TweakName = "Message Expiry Days"
                         meInfo.Text = OpenErrMsg & TweakName
                     End Try
