@@ -566,6 +566,11 @@ Public Class NetworkProtocolTweaksForm
                     Exit Select
             End Select
         Catch ex As Exception
+            Try
+                table.Close()
+            Catch
+            End Try
+            meInfo.Text = "There has been an error trying to read the information for: " & e.Node.Text & vbCrLf & ex.Message
         Finally
 
         End Try
