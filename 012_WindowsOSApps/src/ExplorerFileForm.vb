@@ -414,9 +414,10 @@ Public Class ExplorerFileForm
             BuildTree()
             meInfo.Text = "This page of tweaks will let you fine tune Explorer; while it is in file manager mode, where possible."
         Catch ex As Exception
+            meInfo.Text = "The tweak information could not be loaded: " & ex.Message
         Finally
             ' Set in Finally so CheckedChanged reacts to the user even when the data file failed
-            ' to open and the error was swallowed.
+            ' to open and the error was shown in meInfo.
             isLoaded = True
         End Try
 
@@ -1068,8 +1069,7 @@ Public Class ExplorerFileForm
         Me.Cursor = Cursors.WaitCursor
         Dim RegKey As BlackBytes.Registry.RegistryKey
         ' Each Case builds the backup path before its inner Try. A failure creating the folders
-        ' therefore lands in the outer Catch before any registry change, and no error text is
-        ' shown.
+        ' therefore lands in the outer Catch before any registry change, which shows the error.
         Try
             Select Case pID
                 Case 1 'No String Compare Logical - Win 2000
@@ -1535,6 +1535,7 @@ Public Class ExplorerFileForm
                     End Try
             End Select
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Heading, MessageBoxButtons.OK, MessageBoxIcon.Error)
             ' The cursor and button are reset here and again below, so both the error path and the
             ' normal path leave the form in the same state.
             Me.Cursor = Cursors.Default
