@@ -218,6 +218,7 @@ Public Class ExplorerSearchForm
 
 
         Catch ex As Exception
+            Me.meInfo.Text = "The tweak information could not be loaded: " & ex.Message
         Finally
             ' Set in Finally, so it becomes True whether or not the database opened. The check box
             ' handlers ignore every change made before this point.
@@ -605,9 +606,9 @@ Public Class ExplorerSearchForm
                         Me.TweakName = "Use Search Assistant"
                         Me.meInfo.Text = SaveErrMsg & Me.TweakName
                     End Try
-                ' This case writes no backup file.
                 Case 3
                     'for the Enable Filter tweak
+                    Dim fName As String = ReturnFileName(CheckForFolder("EnableFilter", "ExplorerSearchTweaks"), "EnableFilter")
                     Dim openTweak As RegistryKey
                     Try
                         openTweak = RegistryDatabase.OpenBaseKey(RegistryRootKey.HKEY_CURRENT_USER).OpenSubKey("Software\Policies\Microsoft\Windows\Directory UI", True)
@@ -617,6 +618,8 @@ Public Class ExplorerSearchForm
 
                         ' do the task
                         If Not openTweak Is Nothing Then
+                            ' create a backup of the registry if none exists
+                            If Not File.Exists(fName) Then openTweak.ToBinary(fName)
                             ' set the value
                             If chkTweak.Checked Then
                                 Me.chkTweak.Text = Uncheck
