@@ -1,5 +1,5 @@
 ' Stand-in for the VistaDB embedded database, which cannot be had here. A .vdb file is a SQLite database
-' (made at build from the schema scripts in 011_Bossman/data), reached through Mono.Data.Sqlite.
+' (made at build from the schema scripts in Bossman/data), reached through Mono.Data.Sqlite.
 ' VistaDBTable is a cursor over the rows that pass its filter (an SQL WHERE clause, as given), in the order
 ' of its ActiveIndex (a column name; PRIMARY_KEY is the key column). Password and Cypher are taken, and
 ' nothing is encrypted.
