@@ -464,15 +464,15 @@ Public Class StartMenuForm
             meInfo.Text = "This page of tweaks will let you fine tune the Windows Start Menu where possible. "
 
             ' see if we have a classic menu turned on
-            Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", False)
+            Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", False)
             ' If the Policies\Explorer key is missing, IsClassic keeps its default of False and
             ' the page treats the menu as the newer Start Menu.
-            If Not ST4 Is Nothing Then
+            If Not tweakKey Is Nothing Then
                 ' Only a NoSimpleStartMenu DWORD equal to 1 counts as the classic menu. A missing
                 ' value, or any other number, counts as not classic.
-                If ST4.QueryOnValueExist("NoSimpleStartMenu") Then
-                    Dim ST3 As Integer = ST4.QueryDwordValue("NoSimpleStartMenu")
-                    If ST3 = 1 Then
+                If tweakKey.QueryOnValueExist("NoSimpleStartMenu") Then
+                    Dim tweakValue As Integer = tweakKey.QueryDwordValue("NoSimpleStartMenu")
+                    If tweakValue = 1 Then
                         IsClassic = True
                     Else
                         IsClassic = False
@@ -481,10 +481,10 @@ Public Class StartMenuForm
                     IsClassic = False
                 End If
 
-                ST4.Close()
+                tweakKey.Close()
             End If
-        Catch ST44 As Exception
-            meInfo.Text = "The tweak information could not be loaded: " & ST44.Message
+        Catch ex As Exception
+            meInfo.Text = "The tweak information could not be loaded: " & ex.Message
         Finally
             ' This is set in Finally, so the change handlers become active even when opening the
             ' database or the registry failed. Exceptions in the Try above are shown in meInfo.
@@ -625,15 +625,15 @@ Public Class StartMenuForm
                     chkTweak.Visible = False
                     Try
                         'see if reg key exists
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Control Panel\Desktop", False)
-                        If Not ST4 Is Nothing Then
-                            If ST4.QueryOnValueExist("MenuShowDelay") Then
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Control Panel\Desktop", False)
+                        If Not tweakKey Is Nothing Then
+                            If tweakKey.QueryOnValueExist("MenuShowDelay") Then
                                 ' The delay is read as a string and shown as is. If the value is
                                 ' absent, the box keeps the text set during the reset above.
-                                teSpeedMenu.Text = ST4.QueryStringValue("MenuShowDelay")
+                                teSpeedMenu.Text = tweakKey.QueryStringValue("MenuShowDelay")
                             End If
 
-                            ST4.Close()
+                            tweakKey.Close()
                         Else
                             chkTweak.Checked = False
                             chkTweak.Text = Check
@@ -654,13 +654,13 @@ Public Class StartMenuForm
                         chkTweak.Visible = True
                     End If
                     Try
-                        Dim ST3 As Integer = 0
+                        Dim tweakValue As Integer = 0
                         'see if reg key exists
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", False)
-                        If Not ST4 Is Nothing Then
-                            If ST4.QueryOnValueExist("NoStartMenuPinnedList") Then
-                                ST3 = ST4.QueryDwordValue("NoStartMenuPinnedList")
-                                If ST3 = 1 Then
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", False)
+                        If Not tweakKey Is Nothing Then
+                            If tweakKey.QueryOnValueExist("NoStartMenuPinnedList") Then
+                                tweakValue = tweakKey.QueryDwordValue("NoStartMenuPinnedList")
+                                If tweakValue = 1 Then
                                     chkTweak.Text = Uncheck
                                     chkTweak.Enabled = True
                                     chkTweak.Checked = True
@@ -675,7 +675,7 @@ Public Class StartMenuForm
                                 chkTweak.Enabled = True
                             End If
 
-                            ST4.Close()
+                            tweakKey.Close()
                         Else
                             chkTweak.Checked = False
                             chkTweak.Text = Check
@@ -695,15 +695,15 @@ Public Class StartMenuForm
                         chkTweak.Visible = True
                     End If
                     Try
-                        Dim ST3 As Integer = 0
+                        Dim tweakValue As Integer = 0
                         ' The classic menu reads the NoRecentDocsMenu policy. Otherwise
                         ' Start_ShowRecentDocs under Explorer\Advanced is read.
                         If IsClassic Then
-                            Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", False)
-                            If Not ST4 Is Nothing Then
-                                If ST4.QueryOnValueExist("NoRecentDocsMenu") Then
-                                    ST3 = ST4.QueryDwordValue("NoRecentDocsMenu")
-                                    If ST3 = 1 Then
+                            Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", False)
+                            If Not tweakKey Is Nothing Then
+                                If tweakKey.QueryOnValueExist("NoRecentDocsMenu") Then
+                                    tweakValue = tweakKey.QueryDwordValue("NoRecentDocsMenu")
+                                    If tweakValue = 1 Then
                                         chkTweak.Text = Uncheck
                                         chkTweak.Checked = True
                                         chkTweak.Enabled = True
@@ -717,19 +717,19 @@ Public Class StartMenuForm
                                     chkTweak.Text = Check
                                     chkTweak.Enabled = True
                                 End If
-                                ST4.Close()
+                                tweakKey.Close()
                             Else
                                 chkTweak.Checked = False
                                 chkTweak.Text = Check
                                 chkTweak.Enabled = True
                             End If
                         Else
-                            Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
-                            If Not ST4 Is Nothing Then
-                                If ST4.QueryOnValueExist("Start_ShowRecentDocs") Then
-                                    ST3 = ST4.QueryDwordValue("Start_ShowRecentDocs")
+                            Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
+                            If Not tweakKey Is Nothing Then
+                                If tweakKey.QueryOnValueExist("Start_ShowRecentDocs") Then
+                                    tweakValue = tweakKey.QueryDwordValue("Start_ShowRecentDocs")
                                     '--1 is disabled, 2 is hidden
-                                    If ST3 = 2 Or ST3 = 1 Then
+                                    If tweakValue = 2 Or tweakValue = 1 Then
                                         chkTweak.Checked = False
                                         chkTweak.Text = Check
                                         chkTweak.Enabled = True
@@ -744,7 +744,7 @@ Public Class StartMenuForm
                                     chkTweak.Text = Check
                                     chkTweak.Enabled = True
                                 End If
-                                ST4.Close()
+                                tweakKey.Close()
                             Else
                                 chkTweak.Checked = False
                                 chkTweak.Text = Check
@@ -765,18 +765,18 @@ Public Class StartMenuForm
                         chkTweak.Visible = True
                     End If
                     Try
-                        Dim ST3 As Integer = 0
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\NonEnum", False)
-                        If Not ST4 Is Nothing Then
+                        Dim tweakValue As Integer = 0
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\NonEnum", False)
+                        If Not tweakKey Is Nothing Then
                             ' For the classic menu the value named by the GUID string under
                             ' NonEnum is read, where DWORD 1 shows checked. Otherwise
                             ' Start_ShowMyComputer under Explorer\Advanced is read.
                             If IsClassic Then
                                 ' The value name is the GUID string, and it is read as a DWORD
                                 ' where 1 shows checked.
-                                If ST4.QueryOnValueExist("{20D04FE0-3AEA-1069-A2D8-08002B30309D}") Then
-                                    ST3 = ST4.QueryDwordValue("{20D04FE0-3AEA-1069-A2D8-08002B30309D}")
-                                    If ST3 = 1 Then
+                                If tweakKey.QueryOnValueExist("{20D04FE0-3AEA-1069-A2D8-08002B30309D}") Then
+                                    tweakValue = tweakKey.QueryDwordValue("{20D04FE0-3AEA-1069-A2D8-08002B30309D}")
+                                    If tweakValue = 1 Then
                                         chkTweak.Checked = True
                                         chkTweak.Text = Uncheck
                                         chkTweak.Enabled = True
@@ -793,12 +793,12 @@ Public Class StartMenuForm
                             Else
                                 ' The NonEnum handle is closed before the variable is reused for
                                 ' the Advanced key, so only one handle is open at a time.
-                                ST4.Close()
-                                ST4 = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
-                                If ST4.QueryOnValueExist("Start_ShowMyComputer") Then
-                                    ST3 = ST4.QueryDwordValue("Start_ShowMyComputer")
+                                tweakKey.Close()
+                                tweakKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
+                                If tweakKey.QueryOnValueExist("Start_ShowMyComputer") Then
+                                    tweakValue = tweakKey.QueryDwordValue("Start_ShowMyComputer")
                                     'ShowMyComputer is enabled
-                                    If ST3 = 1 Then
+                                    If tweakValue = 1 Then
                                         chkTweak.Text = Check
                                         chkTweak.Enabled = True
                                         chkTweak.Checked = False
@@ -814,7 +814,7 @@ Public Class StartMenuForm
                                 End If
                             End If
 
-                            ST4.Close()
+                            tweakKey.Close()
                         Else
                             chkTweak.Checked = False
                             chkTweak.Text = Check
@@ -831,15 +831,15 @@ Public Class StartMenuForm
                     meInfo.Text = table.GetMemo("tweak")
                     table.Close()
                     Try
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
-                        If Not ST4 Is Nothing Then
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
+                        If Not tweakKey Is Nothing Then
                             ' The classic menu stores scrolling as the string
                             ' StartMenuScrollPrograms. Only the exact text YES shows checked, and
                             ' any other string, NO included, shows unchecked.
                             If IsClassic Then
-                                If ST4.QueryOnValueExist("StartMenuScrollPrograms") Then
-                                    Dim ST3 As String = ST4.QueryStringValue("StartMenuScrollPrograms")
-                                    If ST3 = "YES" Then
+                                If tweakKey.QueryOnValueExist("StartMenuScrollPrograms") Then
+                                    Dim tweakValue As String = tweakKey.QueryStringValue("StartMenuScrollPrograms")
+                                    If tweakValue = "YES" Then
                                         chkTweak.Checked = True
                                         chkTweak.Text = Uncheck
                                         chkTweak.Enabled = True
@@ -854,9 +854,9 @@ Public Class StartMenuForm
                                     chkTweak.Enabled = True
                                 End If
                             Else
-                                If ST4.QueryOnValueExist("Start_ScrollPrograms") Then
-                                    Dim ST3 As Integer = ST4.QueryDwordValue("Start_ScrollPrograms")
-                                    If ST3 = 1 Then
+                                If tweakKey.QueryOnValueExist("Start_ScrollPrograms") Then
+                                    Dim tweakValue As Integer = tweakKey.QueryDwordValue("Start_ScrollPrograms")
+                                    If tweakValue = 1 Then
                                         chkTweak.Checked = True
                                         chkTweak.Text = Uncheck
                                         chkTweak.Enabled = True
@@ -872,7 +872,7 @@ Public Class StartMenuForm
                                 End If
                             End If
 
-                            ST4.Close()
+                            tweakKey.Close()
                         Else
                             chkTweak.Checked = False
                             chkTweak.Text = Check
@@ -887,13 +887,13 @@ Public Class StartMenuForm
                     meInfo.Text = table.GetMemo("tweak")
                     table.Close()
                     Try
-                        Dim ST3 As Integer = 0
+                        Dim tweakValue As Integer = 0
                         If IsClassic Then
-                            Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", False)
-                            If Not ST4 Is Nothing Then
-                                If ST4.QueryOnValueExist("NoSMConfigurePrograms") Then
-                                    ST3 = ST4.QueryDwordValue("NoSMConfigurePrograms")
-                                    If ST3 = 1 Then
+                            Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", False)
+                            If Not tweakKey Is Nothing Then
+                                If tweakKey.QueryOnValueExist("NoSMConfigurePrograms") Then
+                                    tweakValue = tweakKey.QueryDwordValue("NoSMConfigurePrograms")
+                                    If tweakValue = 1 Then
                                         chkTweak.Checked = True
                                         chkTweak.Text = Uncheck
                                         chkTweak.Enabled = True
@@ -907,20 +907,20 @@ Public Class StartMenuForm
                                     chkTweak.Text = Check
                                     chkTweak.Enabled = True
                                 End If
-                                ST4.Close()
+                                tweakKey.Close()
                             Else
                                 chkTweak.Checked = False
                                 chkTweak.Text = Check
                                 chkTweak.Enabled = True
                             End If
                         Else
-                            Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
-                            If Not ST4 Is Nothing Then
-                                If ST4.QueryOnValueExist("Start_ShowSetProgramAccessAndDefaults") Then
-                                    ST3 = ST4.QueryDwordValue("Start_ShowSetProgramAccessAndDefaults")
+                            Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
+                            If Not tweakKey Is Nothing Then
+                                If tweakKey.QueryOnValueExist("Start_ShowSetProgramAccessAndDefaults") Then
+                                    tweakValue = tweakKey.QueryDwordValue("Start_ShowSetProgramAccessAndDefaults")
                                     ' The sense is inverted here: a stored 1 shows unchecked, and
                                     ' any other value shows checked.
-                                    If ST3 = 1 Then
+                                    If tweakValue = 1 Then
                                         'enabled
                                         chkTweak.Checked = False
                                         chkTweak.Text = Check
@@ -941,7 +941,7 @@ Public Class StartMenuForm
                                 chkTweak.Text = Check
                                 chkTweak.Enabled = True
                             End If
-                            ST4.Close()
+                            tweakKey.Close()
                         End If
 
                     Catch ex As Exception
@@ -953,12 +953,12 @@ Public Class StartMenuForm
                     meInfo.Text = table.GetMemo("tweak")
                     table.Close()
                     Try
-                        Dim ST3 As Integer = 0
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", False)
-                        If Not ST4 Is Nothing Then
-                            If ST4.QueryOnValueExist("NoStartMenuMFUprogramsList") Then
-                                ST3 = ST4.QueryDwordValue("NoStartMenuMFUprogramsList")
-                                If ST3 = 1 Then
+                        Dim tweakValue As Integer = 0
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", False)
+                        If Not tweakKey Is Nothing Then
+                            If tweakKey.QueryOnValueExist("NoStartMenuMFUprogramsList") Then
+                                tweakValue = tweakKey.QueryDwordValue("NoStartMenuMFUprogramsList")
+                                If tweakValue = 1 Then
                                     chkTweak.Enabled = True
                                     chkTweak.Text = Uncheck
                                     chkTweak.Checked = True
@@ -972,7 +972,7 @@ Public Class StartMenuForm
                                 chkTweak.Text = Check
                                 chkTweak.Enabled = True
                             End If
-                            ST4.Close()
+                            tweakKey.Close()
                         Else
                             chkTweak.Checked = False
                             chkTweak.Text = Check
@@ -989,12 +989,12 @@ Public Class StartMenuForm
                     meInfo.Text = table.GetMemo("tweak")
                     table.Close()
                     Try
-                        Dim ST3 As Integer = 0
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
-                        If Not ST4 Is Nothing Then
-                            If ST4.QueryOnValueExist("StartMenuFavorites") Then
-                                ST3 = ST4.QueryDwordValue("StartMenuFavorites")
-                                If ST3 = 1 Then
+                        Dim tweakValue As Integer = 0
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
+                        If Not tweakKey Is Nothing Then
+                            If tweakKey.QueryOnValueExist("StartMenuFavorites") Then
+                                tweakValue = tweakKey.QueryDwordValue("StartMenuFavorites")
+                                If tweakValue = 1 Then
                                     chkTweak.Checked = True
                                     chkTweak.Text = Uncheck
                                     chkTweak.Enabled = True
@@ -1008,7 +1008,7 @@ Public Class StartMenuForm
                                 chkTweak.Text = Check
                                 chkTweak.Enabled = True
                             End If
-                            ST4.Close()
+                            tweakKey.Close()
                         Else
                             chkTweak.Checked = False
                             chkTweak.Text = Check
@@ -1023,12 +1023,12 @@ Public Class StartMenuForm
                     meInfo.Text = table.GetMemo("tweak")
                     table.Close()
                     Try
-                        Dim ST3 As Integer = 0
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", False)
-                        If Not ST4 Is Nothing Then
-                            If ST4.QueryOnValueExist("NoUserNameInStartMenu") Then
-                                ST3 = ST4.QueryDwordValue("NoUserNameInStartMenu")
-                                If ST3 = 1 Then
+                        Dim tweakValue As Integer = 0
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", False)
+                        If Not tweakKey Is Nothing Then
+                            If tweakKey.QueryOnValueExist("NoUserNameInStartMenu") Then
+                                tweakValue = tweakKey.QueryDwordValue("NoUserNameInStartMenu")
+                                If tweakValue = 1 Then
                                     chkTweak.Checked = True
                                     chkTweak.Text = Uncheck
                                     chkTweak.Enabled = True
@@ -1042,7 +1042,7 @@ Public Class StartMenuForm
                                 chkTweak.Text = Check
                                 chkTweak.Enabled = True
                             End If
-                            ST4.Close()
+                            tweakKey.Close()
                         Else
                             chkTweak.Checked = False
                             chkTweak.Text = Check
@@ -1057,12 +1057,12 @@ Public Class StartMenuForm
                     meInfo.Text = table.GetMemo("tweak")
                     table.Close()
                     Try
-                        Dim ST3 As Integer = 0
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", False)
-                        If Not ST4 Is Nothing Then
-                            If ST4.QueryOnValueExist("NoStartMenuMorePrograms") Then
-                                ST3 = ST4.QueryDwordValue("NoStartMenuMorePrograms")
-                                If ST3 = 1 Then
+                        Dim tweakValue As Integer = 0
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", False)
+                        If Not tweakKey Is Nothing Then
+                            If tweakKey.QueryOnValueExist("NoStartMenuMorePrograms") Then
+                                tweakValue = tweakKey.QueryDwordValue("NoStartMenuMorePrograms")
+                                If tweakValue = 1 Then
                                     chkTweak.Checked = True
                                     chkTweak.Text = Uncheck
                                     chkTweak.Enabled = True
@@ -1076,7 +1076,7 @@ Public Class StartMenuForm
                                 chkTweak.Text = Check
                                 chkTweak.Enabled = True
                             End If
-                            ST4.Close()
+                            tweakKey.Close()
                         Else
                             chkTweak.Checked = False
                             chkTweak.Text = Check
@@ -1099,18 +1099,18 @@ Public Class StartMenuForm
                         pnlDocCount.Visible = True
                     End If
                     Try
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", False)
-                        If Not ST4 Is Nothing Then
-                            If ST4.QueryOnValueExist("MaxRecentDocs") Then
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", False)
+                        If Not tweakKey Is Nothing Then
+                            If tweakKey.QueryOnValueExist("MaxRecentDocs") Then
                                 ' The stored DWORD becomes the spin value. If the value is absent,
                                 ' the spin keeps the 0 set during the reset.
-                                seRecentDocCount.EditValue = ST4.QueryDwordValue("MaxRecentDocs")
+                                seRecentDocCount.EditValue = tweakKey.QueryDwordValue("MaxRecentDocs")
                             Else
                                 chkTweak.Checked = False
                                 chkTweak.Text = Check
                                 chkTweak.Enabled = True
                             End If
-                            ST4.Close()
+                            tweakKey.Close()
                         Else
                             chkTweak.Checked = False
                             chkTweak.Text = Check
@@ -1126,14 +1126,14 @@ Public Class StartMenuForm
                     meInfo.Text = table.GetMemo("tweak")
                     table.Close()
                     Try
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
-                        If Not ST4 Is Nothing Then
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
+                        If Not tweakKey Is Nothing Then
                             If IsClassic Then
-                                If ST4.QueryOnValueExist("CascadeControlPanel") Then
-                                    Dim ST3 As String = ST4.QueryStringValue("CascadeControlPanel")
+                                If tweakKey.QueryOnValueExist("CascadeControlPanel") Then
+                                    Dim tweakValue As String = tweakKey.QueryStringValue("CascadeControlPanel")
                                     ' In the classic menu the cascade flag is a string, and only
                                     ' YES counts as on.
-                                    If ST3 = "YES" Then
+                                    If tweakValue = "YES" Then
                                         chkTweak.Text = Uncheck
                                         chkTweak.Checked = True
                                         chkTweak.Enabled = True
@@ -1148,11 +1148,11 @@ Public Class StartMenuForm
                                     chkTweak.Enabled = True
                                 End If
                             Else
-                                If ST4.QueryOnValueExist("Start_ShowControlPanel") Then
-                                    Dim ST3 As Integer = ST4.QueryDwordValue("Start_ShowControlPanel")
+                                If tweakKey.QueryOnValueExist("Start_ShowControlPanel") Then
+                                    Dim tweakValue As Integer = tweakKey.QueryDwordValue("Start_ShowControlPanel")
                                     ' Only a stored 2 shows checked. For example, 0 or 1 both show
                                     ' unchecked.
-                                    If ST3 = 2 Then
+                                    If tweakValue = 2 Then
                                         chkTweak.Text = Uncheck
                                         chkTweak.Checked = True
                                         chkTweak.Enabled = True
@@ -1168,7 +1168,7 @@ Public Class StartMenuForm
                                 End If
                             End If
 
-                            ST4.Close()
+                            tweakKey.Close()
                         Else
                             chkTweak.Checked = False
                             chkTweak.Text = Check
@@ -1184,12 +1184,12 @@ Public Class StartMenuForm
                     meInfo.Text = table.GetMemo("tweak")
                     table.Close()
                     Try
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
-                        If Not ST4 Is Nothing Then
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
+                        If Not tweakKey Is Nothing Then
                             If IsClassic Then
-                                If ST4.QueryOnValueExist("CascadeNetworkConnections") Then
-                                    Dim ST3 As String = ST4.QueryStringValue("CascadeNetworkConnections")
-                                    If ST3 = "YES" Then
+                                If tweakKey.QueryOnValueExist("CascadeNetworkConnections") Then
+                                    Dim tweakValue As String = tweakKey.QueryStringValue("CascadeNetworkConnections")
+                                    If tweakValue = "YES" Then
                                         chkTweak.Text = Uncheck
                                         chkTweak.Checked = True
                                         chkTweak.Enabled = True
@@ -1204,9 +1204,9 @@ Public Class StartMenuForm
                                     chkTweak.Enabled = True
                                 End If
                             Else
-                                If ST4.QueryOnValueExist("Start_ShowNetCon") Then
-                                    Dim ST3 As Integer = ST4.QueryDwordValue("Start_ShowNetCon")
-                                    If ST3 = 2 Then
+                                If tweakKey.QueryOnValueExist("Start_ShowNetCon") Then
+                                    Dim tweakValue As Integer = tweakKey.QueryDwordValue("Start_ShowNetCon")
+                                    If tweakValue = 2 Then
                                         chkTweak.Text = Uncheck
                                         chkTweak.Checked = True
                                         chkTweak.Enabled = True
@@ -1221,7 +1221,7 @@ Public Class StartMenuForm
                                     chkTweak.Enabled = True
                                 End If
                             End If
-                            ST4.Close()
+                            tweakKey.Close()
                         Else
                             chkTweak.Checked = False
                             chkTweak.Text = Check
@@ -1236,12 +1236,12 @@ Public Class StartMenuForm
                     meInfo.Text = table.GetMemo("tweak")
                     table.Close()
                     Try
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
-                        If Not ST4 Is Nothing Then
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
+                        If Not tweakKey Is Nothing Then
                             If IsClassic Then
-                                If ST4.QueryOnValueExist("CascadeMyDocuments") Then
-                                    Dim ST3 As String = ST4.QueryStringValue("CascadeMyDocuments")
-                                    If ST3 = "YES" Then
+                                If tweakKey.QueryOnValueExist("CascadeMyDocuments") Then
+                                    Dim tweakValue As String = tweakKey.QueryStringValue("CascadeMyDocuments")
+                                    If tweakValue = "YES" Then
                                         chkTweak.Text = Uncheck
                                         chkTweak.Checked = True
                                         chkTweak.Enabled = True
@@ -1256,9 +1256,9 @@ Public Class StartMenuForm
                                     chkTweak.Enabled = True
                                 End If
                             Else
-                                If ST4.QueryOnValueExist("Start_ShowMyDocs") Then
-                                    Dim ST3 As Integer = ST4.QueryDwordValue("Start_ShowMyDocs")
-                                    If ST3 = 2 Then
+                                If tweakKey.QueryOnValueExist("Start_ShowMyDocs") Then
+                                    Dim tweakValue As Integer = tweakKey.QueryDwordValue("Start_ShowMyDocs")
+                                    If tweakValue = 2 Then
                                         chkTweak.Text = Uncheck
                                         chkTweak.Checked = True
                                         chkTweak.Enabled = True
@@ -1273,7 +1273,7 @@ Public Class StartMenuForm
                                     chkTweak.Enabled = True
                                 End If
                             End If
-                            ST4.Close()
+                            tweakKey.Close()
                         Else
                             chkTweak.Checked = False
                             chkTweak.Text = Check
@@ -1288,12 +1288,12 @@ Public Class StartMenuForm
                     meInfo.Text = table.GetMemo("tweak")
                     table.Close()
                     Try
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
-                        If Not ST4 Is Nothing Then
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
+                        If Not tweakKey Is Nothing Then
                             If IsClassic Then
-                                If ST4.QueryOnValueExist("CascadePrinters") Then
-                                    Dim ST3 As String = ST4.QueryStringValue("CascadePrinters")
-                                    If ST3 = "YES" Then
+                                If tweakKey.QueryOnValueExist("CascadePrinters") Then
+                                    Dim tweakValue As String = tweakKey.QueryStringValue("CascadePrinters")
+                                    If tweakValue = "YES" Then
                                         chkTweak.Text = Uncheck
                                         chkTweak.Checked = True
                                         chkTweak.Enabled = True
@@ -1308,9 +1308,9 @@ Public Class StartMenuForm
                                     chkTweak.Enabled = True
                                 End If
                             Else
-                                If ST4.QueryOnValueExist("Start_ShowPrinters") Then
-                                    Dim ST3 As Integer = ST4.QueryDwordValue("Start_ShowPrinters")
-                                    If ST3 = 2 Then
+                                If tweakKey.QueryOnValueExist("Start_ShowPrinters") Then
+                                    Dim tweakValue As Integer = tweakKey.QueryDwordValue("Start_ShowPrinters")
+                                    If tweakValue = 2 Then
                                         chkTweak.Text = Uncheck
                                         chkTweak.Checked = True
                                         chkTweak.Enabled = True
@@ -1325,7 +1325,7 @@ Public Class StartMenuForm
                                     chkTweak.Enabled = True
                                 End If
                             End If
-                            ST4.Close()
+                            tweakKey.Close()
                         Else
                             chkTweak.Checked = False
                             chkTweak.Text = Check
@@ -1340,12 +1340,12 @@ Public Class StartMenuForm
                     meInfo.Text = table.GetMemo("tweak")
                     table.Close()
                     Try
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
-                        If Not ST4 Is Nothing Then
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
+                        If Not tweakKey Is Nothing Then
                             If IsClassic Then
-                                If ST4.QueryOnValueExist("CascadeMyPictures") Then
-                                    Dim ST3 As String = ST4.QueryStringValue("CascadeMyPictures")
-                                    If ST3 = "YES" Then
+                                If tweakKey.QueryOnValueExist("CascadeMyPictures") Then
+                                    Dim tweakValue As String = tweakKey.QueryStringValue("CascadeMyPictures")
+                                    If tweakValue = "YES" Then
                                         chkTweak.Text = Uncheck
                                         chkTweak.Checked = True
                                         chkTweak.Enabled = True
@@ -1360,9 +1360,9 @@ Public Class StartMenuForm
                                     chkTweak.Enabled = True
                                 End If
                             Else
-                                If ST4.QueryOnValueExist("Start_ShowMyPics") Then
-                                    Dim ST3 As Integer = ST4.QueryDwordValue("Start_ShowMyPics")
-                                    If ST3 = 2 Then
+                                If tweakKey.QueryOnValueExist("Start_ShowMyPics") Then
+                                    Dim tweakValue As Integer = tweakKey.QueryDwordValue("Start_ShowMyPics")
+                                    If tweakValue = 2 Then
                                         chkTweak.Text = Uncheck
                                         chkTweak.Checked = True
                                         chkTweak.Enabled = True
@@ -1377,7 +1377,7 @@ Public Class StartMenuForm
                                     chkTweak.Enabled = True
                                 End If
                             End If
-                            ST4.Close()
+                            tweakKey.Close()
                         Else
                             chkTweak.Checked = False
                             chkTweak.Text = Check
@@ -1450,15 +1450,15 @@ Public Class StartMenuForm
                         ' StartupPath\archives\TweakRegistryBackups\TweaksShell\StartMenuTweaks\MenuShowDelay\<stamp>\regBackup_MenuShowDelay_<stamp>.reg.
                         Dim kFName As String = ReturnFileName(CheckForFolder("MenuShowDelay", "StartMenuTweaks"), "MenuShowDelay")
                         '------------------------------------------------------------------------------------------------
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Control Panel\Desktop", True)
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Control Panel\Desktop", True)
                         '----create a backup of the registry information for this key
                         If Not System.IO.File.Exists(kFName) Then
-                            ST4.ToBinary(kFName)
+                            tweakKey.ToBinary(kFName)
                         End If
                         ' MenuShowDelay is stored as a string value, matching QueryStringValue on
                         ' the read side.
-                        ST4.SetValue("MenuShowDelay", teSpeedMenu.Text, RegistryValueType.String)
-                        ST4.Close()
+                        tweakKey.SetValue("MenuShowDelay", teSpeedMenu.Text, RegistryValueType.String)
+                        tweakKey.Close()
 
                     Catch ex As Exception
                         TweakName = "Menu Show Delay"
@@ -1470,29 +1470,29 @@ Public Class StartMenuForm
                         '----check to see if the folder for the page of tweaks exists by date
                         Dim whichTweak As String = ReturnFileName(CheckForFolder("NoStartMenuPinnedList", "StartMenuTweaks"), "NoStartMenuPinnedList")
                         '----backup the registry key
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", True)
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", True)
                         ' The Policies\Explorer key may not exist yet, so it is created before the
                         ' backup and the write. The Explorer\Advanced key used by other cases is
                         ' opened without this fallback.
-                        If ST4 Is Nothing Then
-                            ST4 = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer")
+                        If tweakKey Is Nothing Then
+                            tweakKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer")
                         End If
                         ' A backup is only written when no file with this name exists yet. If two
                         ' saves produce the same date stamp, the first file is kept, so the backup
                         ' holds the key as it stood before the earlier save.
                         If Not System.IO.File.Exists(whichTweak) Then
-                            ST4.ToBinary(whichTweak)
+                            tweakKey.ToBinary(whichTweak)
                         End If
                         If chkTweak.Checked = True Then
                             chkTweak.Text = Uncheck
                             ' Unchecking writes 0 rather than deleting the value. On reading, 0
                             ' and a missing value both show unchecked.
-                            ST4.SetValue("NoStartMenuPinnedList", 1, RegistryValueType.Dword)
+                            tweakKey.SetValue("NoStartMenuPinnedList", 1, RegistryValueType.Dword)
                         Else
                             chkTweak.Text = Check
-                            ST4.SetValue("NoStartMenuPinnedList", 0, RegistryValueType.Dword)
+                            tweakKey.SetValue("NoStartMenuPinnedList", 0, RegistryValueType.Dword)
                         End If
-                        ST4.Close()
+                        tweakKey.Close()
                     Catch ex As Exception
                         TweakName = "No Start Menu Pinned List"
                         meInfo.Text = SaveErrMsg & TweakName
@@ -1505,38 +1505,38 @@ Public Class StartMenuForm
                         ' earlier backups stay under the old name.
                         Dim whichTweak As String = ReturnFileName(CheckForFolder("NoRecentDocMenu", "StartMenuTweaks"), "NoRecentDocMenu")
                         'change from windows 2000
-                        Dim ST4 As RegistryKey
+                        Dim tweakKey As RegistryKey
                         ' The classic menu uses the NoRecentDocsMenu policy value. The newer menu
                         ' uses Start_ShowRecentDocs under Explorer\Advanced instead.
                         If IsClassic Then
-                            ST4 = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", True)
-                            If ST4 Is Nothing Then
-                                ST4 = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer")
+                            tweakKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", True)
+                            If tweakKey Is Nothing Then
+                                tweakKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer")
                             End If
                             If Not System.IO.File.Exists(whichTweak) Then
-                                ST4.ToBinary(whichTweak)
+                                tweakKey.ToBinary(whichTweak)
                             End If
                             If chkTweak.Checked = True Then
                                 chkTweak.Text = Uncheck
-                                ST4.SetValue("NoRecentDocsMenu", 1, RegistryValueType.Dword)
+                                tweakKey.SetValue("NoRecentDocsMenu", 1, RegistryValueType.Dword)
                             Else
                                 chkTweak.Text = Check
-                                ST4.SetValue("NoRecentDocsMenu", 0, RegistryValueType.Dword)
+                                tweakKey.SetValue("NoRecentDocsMenu", 0, RegistryValueType.Dword)
                             End If
                         Else
-                            ST4 = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
+                            tweakKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
                             If Not System.IO.File.Exists(whichTweak) Then
-                                ST4.ToBinary(whichTweak)
+                                tweakKey.ToBinary(whichTweak)
                             End If
                             If chkTweak.Checked = True Then
                                 chkTweak.Text = Uncheck
-                                ST4.SetValue("Start_ShowRecentDocs", 0, RegistryValueType.Dword) 'disable
+                                tweakKey.SetValue("Start_ShowRecentDocs", 0, RegistryValueType.Dword) 'disable
                             Else
                                 chkTweak.Text = Check
-                                ST4.SetValue("Start_ShowRecentDocs", 2, RegistryValueType.Dword) 'hide
+                                tweakKey.SetValue("Start_ShowRecentDocs", 2, RegistryValueType.Dword) 'hide
                             End If
                         End If
-                        ST4.Close()
+                        tweakKey.Close()
                     Catch ex As Exception
                         TweakName = "Show Recent Documents"
                         meInfo.Text = SaveErrMsg & TweakName
@@ -1545,34 +1545,34 @@ Public Class StartMenuForm
                     Try
                         Dim whichTweak As String = ReturnFileName(CheckForFolder("RemoveMyComputer", "StartMenuTweaks"), "RemoveMyComputer")
                         If IsClassic Then
-                            Dim ST4A As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\NonEnum", True)
-                            If ST4A Is Nothing Then
-                                ST4A = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\NonEnum")
+                            Dim classicKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\NonEnum", True)
+                            If classicKey Is Nothing Then
+                                classicKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\NonEnum")
                             End If
                             If Not System.IO.File.Exists(whichTweak) Then
-                                ST4A.ToBinary(whichTweak)
+                                classicKey.ToBinary(whichTweak)
                             End If
                             If chkTweak.Checked = False Then
                                 chkTweak.Text = Uncheck
-                                ST4A.SetValue("{20D04FE0-3AEA-1069-A2D8-08002B30309D}", "", RegistryValueType.String) 'enable
+                                classicKey.SetValue("{20D04FE0-3AEA-1069-A2D8-08002B30309D}", "", RegistryValueType.String) 'enable
                             Else
                                 chkTweak.Text = Check
-                                ST4A.DeleteValue("{20D04FE0-3AEA-1069-A2D8-08002B30309D}") 'disable
+                                classicKey.DeleteValue("{20D04FE0-3AEA-1069-A2D8-08002B30309D}") 'disable
                             End If
-                            ST4A.Close()
+                            classicKey.Close()
                         Else
-                            Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
+                            Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
                             If Not System.IO.File.Exists(whichTweak) Then
-                                ST4.ToBinary(whichTweak)
+                                tweakKey.ToBinary(whichTweak)
                             End If
                             If chkTweak.Checked = True Then
                                 chkTweak.Text = Uncheck
-                                ST4.SetValue("Start_ShowMyComputer", 0, RegistryValueType.Dword) 'disable
+                                tweakKey.SetValue("Start_ShowMyComputer", 0, RegistryValueType.Dword) 'disable
                             Else
                                 chkTweak.Text = Check
-                                ST4.SetValue("Start_ShowMyComputer", 1, RegistryValueType.Dword) 'enable
+                                tweakKey.SetValue("Start_ShowMyComputer", 1, RegistryValueType.Dword) 'enable
                             End If
-                            ST4.Close()
+                            tweakKey.Close()
                         End If
 
                     Catch ex As Exception
@@ -1582,32 +1582,32 @@ Public Class StartMenuForm
                 Case 5
                     Try
                         Dim whichTweak As String = ReturnFileName(CheckForFolder("StartMenuScrollPrograms", "StartMenuTweaks"), "StartMenuScrollPrograms")
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
                         ' Both branches back up the same Explorer\Advanced key under the same file
                         ' name. Only the value written differs.
                         If IsClassic Then
                             If Not System.IO.File.Exists(whichTweak) Then
-                                ST4.ToBinary(whichTweak)
+                                tweakKey.ToBinary(whichTweak)
                             End If
                             If chkTweak.Checked = True Then
                                 chkTweak.Text = Uncheck
                                 ' The classic-menu scroll setting is a YES or NO string, while the
                                 ' newer menu uses a 1 or 0 DWORD.
-                                ST4.SetValue("StartMenuScrollPrograms", "YES", RegistryValueType.String)
+                                tweakKey.SetValue("StartMenuScrollPrograms", "YES", RegistryValueType.String)
                             Else
                                 chkTweak.Text = Check
-                                ST4.SetValue("StartMenuScrollPrograms", "NO", RegistryValueType.String)
+                                tweakKey.SetValue("StartMenuScrollPrograms", "NO", RegistryValueType.String)
                             End If
                         Else
                             If Not System.IO.File.Exists(whichTweak) Then
-                                ST4.ToBinary(whichTweak)
+                                tweakKey.ToBinary(whichTweak)
                             End If
                             If chkTweak.Checked = True Then
                                 chkTweak.Text = Uncheck
-                                ST4.SetValue("Start_ScrollPrograms", 1, RegistryValueType.Dword)
+                                tweakKey.SetValue("Start_ScrollPrograms", 1, RegistryValueType.Dword)
                             Else
                                 chkTweak.Text = Check
-                                ST4.SetValue("Start_ScrollPrograms", 0, RegistryValueType.Dword)
+                                tweakKey.SetValue("Start_ScrollPrograms", 0, RegistryValueType.Dword)
                             End If
                         End If
 
@@ -1623,34 +1623,34 @@ Public Class StartMenuForm
                         Dim whichTweak As String = ReturnFileName(CheckForFolder("NoSMConfigurePrograms", "StartMenuTweaks"), "NoSMConfigurePrograms")
                         '----backup the registry key
                         If IsClassic Then
-                            Dim ST4a As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", True)
-                            If ST4a Is Nothing Then
-                                ST4a = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer")
+                            Dim classicKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", True)
+                            If classicKey Is Nothing Then
+                                classicKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer")
                             End If
                             If Not System.IO.File.Exists(whichTweak) Then
-                                ST4a.ToBinary(whichTweak)
+                                classicKey.ToBinary(whichTweak)
                             End If
                             If chkTweak.Checked = True Then
                                 chkTweak.Text = Uncheck
-                                ST4a.SetValue("NoSMConfigurePrograms", 1, RegistryValueType.Dword)
+                                classicKey.SetValue("NoSMConfigurePrograms", 1, RegistryValueType.Dword)
                             Else
                                 chkTweak.Text = Check
-                                ST4a.SetValue("NoSMConfigurePrograms", 0, RegistryValueType.Dword)
+                                classicKey.SetValue("NoSMConfigurePrograms", 0, RegistryValueType.Dword)
                             End If
-                            ST4a.Close()
+                            classicKey.Close()
                         Else
-                            Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
+                            Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
                             If Not System.IO.File.Exists(whichTweak) Then
-                                ST4.ToBinary(whichTweak)
+                                tweakKey.ToBinary(whichTweak)
                             End If
                             If chkTweak.Checked = True Then
                                 chkTweak.Text = Uncheck
-                                ST4.SetValue("Start_ShowSetProgramAccessAndDefaults", 1, RegistryValueType.Dword)
+                                tweakKey.SetValue("Start_ShowSetProgramAccessAndDefaults", 1, RegistryValueType.Dword)
                             Else
                                 chkTweak.Text = Check
-                                ST4.SetValue("Start_ShowSetProgramAccessAndDefaults", 0, RegistryValueType.Dword)
+                                tweakKey.SetValue("Start_ShowSetProgramAccessAndDefaults", 0, RegistryValueType.Dword)
                             End If
-                            ST4.Close()
+                            tweakKey.Close()
                         End If
 
                     Catch ex As Exception
@@ -1663,23 +1663,23 @@ Public Class StartMenuForm
                         '----check to see if the folder for the page of tweaks exists by date
                         Dim whichTweak As String = ReturnFileName(CheckForFolder("NoStartMenuMFU", "StartMenuTweaks"), "NoStartMenuMFU")
                         '----backup the registry key
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", True)
-                        If ST4 Is Nothing Then
-                            ST4 = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer")
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", True)
+                        If tweakKey Is Nothing Then
+                            tweakKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer")
                         End If
                         If Not System.IO.File.Exists(whichTweak) Then
-                            ST4.ToBinary(whichTweak)
+                            tweakKey.ToBinary(whichTweak)
                         End If
                         If chkTweak.Checked = True Then
                             chkTweak.Text = Uncheck
                             ' Registry value names are case-insensitive, so this writes the same
                             ' value that AfterSelect reads as NoStartMenuMFUprogramsList.
-                            ST4.SetValue("NoStartMenuMFUProgramsList", 1, RegistryValueType.Dword)
+                            tweakKey.SetValue("NoStartMenuMFUProgramsList", 1, RegistryValueType.Dword)
                         Else
                             chkTweak.Text = Check
-                            ST4.SetValue("NoStartMenuMFUProgramsList", 0, RegistryValueType.Dword)
+                            tweakKey.SetValue("NoStartMenuMFUProgramsList", 0, RegistryValueType.Dword)
                         End If
-                        ST4.Close()
+                        tweakKey.Close()
 
                     Catch ex As Exception
                         TweakName = "No Start Menu MFU Programs List"
@@ -1691,19 +1691,19 @@ Public Class StartMenuForm
                         '----check to see if the folder for the page of tweaks exists by date
                         Dim whichTweak As String = ReturnFileName(CheckForFolder("ShowMenuFavorites", "StartMenuTweaks"), "ShowMenuFavorites")
                         '----backup the registry key
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
                         If Not System.IO.File.Exists(whichTweak) Then
-                            ST4.ToBinary(whichTweak)
+                            tweakKey.ToBinary(whichTweak)
                         End If
                         If chkTweak.Checked = True Then
                             chkTweak.Text = Uncheck
-                            ST4.SetValue("StartMenuFavorites", 1, RegistryValueType.Dword)
+                            tweakKey.SetValue("StartMenuFavorites", 1, RegistryValueType.Dword)
                         Else
                             chkTweak.Text = Check
-                            ST4.SetValue("StartMenuFavorites", 0, RegistryValueType.Dword)
+                            tweakKey.SetValue("StartMenuFavorites", 0, RegistryValueType.Dword)
                         End If
 
-                        ST4.Close()
+                        tweakKey.Close()
                     Catch ex As Exception
                         TweakName = "Show Menu Favorites"
                         meInfo.Text = SaveErrMsg & TweakName
@@ -1711,21 +1711,21 @@ Public Class StartMenuForm
                 Case 9
                     Try
                         Dim whichTweak As String = ReturnFileName(CheckForFolder("NoUsernameInStartMenu", "StartMenuTweaks"), "NoUsernameInStartMenu")
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", True)
-                        If ST4 Is Nothing Then
-                            ST4 = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer")
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", True)
+                        If tweakKey Is Nothing Then
+                            tweakKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer")
                         End If
                         If Not System.IO.File.Exists(whichTweak) Then
-                            ST4.ToBinary(whichTweak)
+                            tweakKey.ToBinary(whichTweak)
                         End If
                         If chkTweak.Checked = True Then
                             chkTweak.Text = Uncheck
-                            ST4.SetValue("NoUserNameInStartMenu", 1, RegistryValueType.Dword)
+                            tweakKey.SetValue("NoUserNameInStartMenu", 1, RegistryValueType.Dword)
                         Else
                             chkTweak.Text = Check
-                            ST4.SetValue("NoUserNameInStartMenu", 0, RegistryValueType.Dword)
+                            tweakKey.SetValue("NoUserNameInStartMenu", 0, RegistryValueType.Dword)
                         End If
-                        ST4.Close()
+                        tweakKey.Close()
                     Catch ex As Exception
                         TweakName = "No Username In Start Menu"
                         meInfo.Text = SaveErrMsg & TweakName
@@ -1734,22 +1734,22 @@ Public Class StartMenuForm
                     Try
                         Dim whichTweak As String = ReturnFileName(CheckForFolder("NoStartMenuMorePrograms", "StartMenuTweaks"), "NoStartMenuMorePrograms")
                         '----backup the registry key
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", True)
-                        If ST4 Is Nothing Then
-                            ST4 = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer")
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", True)
+                        If tweakKey Is Nothing Then
+                            tweakKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer")
                         End If
                         If Not System.IO.File.Exists(whichTweak) Then
-                            ST4.ToBinary(whichTweak)
+                            tweakKey.ToBinary(whichTweak)
                         End If
                         If chkTweak.Checked = True Then
                             chkTweak.Text = Uncheck
-                            ST4.SetValue("NoStartMenuMorePrograms", 1, RegistryValueType.Dword)
+                            tweakKey.SetValue("NoStartMenuMorePrograms", 1, RegistryValueType.Dword)
                         Else
                             chkTweak.Text = Check
-                            ST4.SetValue("NoStartMenuMorePrograms", 0, RegistryValueType.Dword)
+                            tweakKey.SetValue("NoStartMenuMorePrograms", 0, RegistryValueType.Dword)
                         End If
 
-                        ST4.Close()
+                        tweakKey.Close()
 
                     Catch ex As Exception
                         TweakName = "No Start Menu More Programs"
@@ -1761,17 +1761,17 @@ Public Class StartMenuForm
                         '----check to see if the folder for the page of tweaks exists by date
                         Dim whichTweak As String = ReturnFileName(CheckForFolder("MaxRecentDocs", "StartMenuTweaks"), "MaxRecentDocs")
                         '----backup the registry key
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", True)
-                        If ST4 Is Nothing Then
-                            ST4 = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer")
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", True)
+                        If tweakKey Is Nothing Then
+                            tweakKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer")
                         End If
                         If Not System.IO.File.Exists(whichTweak) Then
-                            ST4.ToBinary(whichTweak)
+                            tweakKey.ToBinary(whichTweak)
                         End If
                         ' The spin value goes straight in as a DWORD.
                         ' seRecentDocCount_EditValueChanged keeps it from being negative.
-                        ST4.SetValue("MaxRecentDocs", seRecentDocCount.EditValue, RegistryValueType.Dword)
-                        ST4.Close()
+                        tweakKey.SetValue("MaxRecentDocs", seRecentDocCount.EditValue, RegistryValueType.Dword)
+                        tweakKey.Close()
 
                     Catch ex As Exception
                         TweakName = "Max Recent Documents"
@@ -1783,37 +1783,37 @@ Public Class StartMenuForm
                         '----check to see if the folder for the page of tweaks exists by date
                         Dim whichTweak As String = ReturnFileName(CheckForFolder("CascadeControlPanel", "StartMenuTweaks"), "CascadeControlPanel")
                         '----backup the registry key
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
                         ' In the classic branch the cascade setting is a YES or NO string. In the
                         ' other branch, checked writes 2 and unchecked writes 0. AfterSelect
                         ' treats only 2 as checked.
                         If IsClassic Then
                             If Not System.IO.File.Exists(whichTweak) Then
-                                ST4.ToBinary(whichTweak)
+                                tweakKey.ToBinary(whichTweak)
                             End If
                             If chkTweak.Checked = True Then
                                 chkTweak.Text = Uncheck
-                                ST4.SetValue("CascadeControlPanel", "YES", RegistryValueType.String)
+                                tweakKey.SetValue("CascadeControlPanel", "YES", RegistryValueType.String)
                             Else
                                 chkTweak.Text = Check
-                                ST4.SetValue("CascadeControlPanel", "NO", RegistryValueType.String)
+                                tweakKey.SetValue("CascadeControlPanel", "NO", RegistryValueType.String)
                             End If
                         Else
                             If Not System.IO.File.Exists(whichTweak) Then
-                                ST4.ToBinary(whichTweak)
+                                tweakKey.ToBinary(whichTweak)
                             End If
                             If chkTweak.Checked = True Then
                                 chkTweak.Text = Uncheck
                                 ' Checked is written as 2, matching the value AfterSelect shows as
                                 ' checked. A stored 1, for example, would have read as unchecked
                                 ' and becomes 0 when saved unchecked.
-                                ST4.SetValue("Start_ShowControlPanel", 2, RegistryValueType.Dword)
+                                tweakKey.SetValue("Start_ShowControlPanel", 2, RegistryValueType.Dword)
                             Else
                                 chkTweak.Text = Check
-                                ST4.SetValue("Start_ShowControlPanel", 0, RegistryValueType.Dword)
+                                tweakKey.SetValue("Start_ShowControlPanel", 0, RegistryValueType.Dword)
                             End If
                         End If
-                        ST4.Close()
+                        tweakKey.Close()
                     Catch ex As Exception
                         TweakName = "Show Control Panel"
                         meInfo.Text = SaveErrMsg & TweakName
@@ -1825,29 +1825,29 @@ Public Class StartMenuForm
                         '----check to see if the folder for the page of tweaks exists by date
                         Dim whichTweak As String = ReturnFileName(CheckForFolder("CascadeNetworkConnections", "StartMenuTweaks"), "CascadeNetworkConnections")
                         '----backup the registry key
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
                         If Not System.IO.File.Exists(whichTweak) Then
-                            ST4.ToBinary(whichTweak)
+                            tweakKey.ToBinary(whichTweak)
                         End If
-                        If Not ST4 Is Nothing Then
+                        If Not tweakKey Is Nothing Then
                             If IsClassic Then
                                 If chkTweak.Checked = True Then
                                     chkTweak.Text = Uncheck
-                                    ST4.SetValue("CascadeNetworkConnections", "YES", RegistryValueType.String)
+                                    tweakKey.SetValue("CascadeNetworkConnections", "YES", RegistryValueType.String)
                                 Else
                                     chkTweak.Text = Check
-                                    ST4.SetValue("CascadeNetworkConnections", "NO", RegistryValueType.String)
+                                    tweakKey.SetValue("CascadeNetworkConnections", "NO", RegistryValueType.String)
                                 End If
                             Else
                                 If chkTweak.Checked = True Then
                                     chkTweak.Text = Uncheck
-                                    ST4.SetValue("Start_ShowNetCon", 2, RegistryValueType.Dword)
+                                    tweakKey.SetValue("Start_ShowNetCon", 2, RegistryValueType.Dword)
                                 Else
                                     chkTweak.Text = Check
-                                    ST4.SetValue("Start_ShowNetCon", 0, RegistryValueType.Dword)
+                                    tweakKey.SetValue("Start_ShowNetCon", 0, RegistryValueType.Dword)
                                 End If
                             End If
-                            ST4.Close()
+                            tweakKey.Close()
                         End If
 
                     Catch ex As Exception
@@ -1860,29 +1860,29 @@ Public Class StartMenuForm
                         '----check to see if the folder for the page of tweaks exists by date
                         Dim whichTweak As String = ReturnFileName(CheckForFolder("CascadeMyDocuments", "StartMenuTweaks"), "CascadeMyDocuments")
                         '----backup the registry key
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
                         If Not System.IO.File.Exists(whichTweak) Then
-                            ST4.ToBinary(whichTweak)
+                            tweakKey.ToBinary(whichTweak)
                         End If
-                        If Not ST4 Is Nothing Then
+                        If Not tweakKey Is Nothing Then
                             If IsClassic Then
                                 If chkTweak.Checked = True Then
                                     chkTweak.Text = Uncheck
-                                    ST4.SetValue("CascadeMyDocuments", "YES", RegistryValueType.String)
+                                    tweakKey.SetValue("CascadeMyDocuments", "YES", RegistryValueType.String)
                                 Else
                                     chkTweak.Text = Check
-                                    ST4.SetValue("CascadeMyDocuments", "NO", RegistryValueType.String)
+                                    tweakKey.SetValue("CascadeMyDocuments", "NO", RegistryValueType.String)
                                 End If
                             Else
                                 If chkTweak.Checked = True Then
                                     chkTweak.Text = Uncheck
-                                    ST4.SetValue("Start_ShowMyDocs", 2, RegistryValueType.Dword)
+                                    tweakKey.SetValue("Start_ShowMyDocs", 2, RegistryValueType.Dword)
                                 Else
                                     chkTweak.Text = Check
-                                    ST4.SetValue("Start_ShowMyDocs", 0, RegistryValueType.Dword)
+                                    tweakKey.SetValue("Start_ShowMyDocs", 0, RegistryValueType.Dword)
                                 End If
                             End If
-                            ST4.Close()
+                            tweakKey.Close()
                         End If
 
                     Catch ex As Exception
@@ -1895,29 +1895,29 @@ Public Class StartMenuForm
                         '----check to see if the folder for the page of tweaks exists by date
                         Dim whichTweak As String = ReturnFileName(CheckForFolder("CascadePrinters", "StartMenuTweaks"), "CascadePrinters")
                         '----backup the registry key
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
                         If Not System.IO.File.Exists(whichTweak) Then
-                            ST4.ToBinary(whichTweak)
+                            tweakKey.ToBinary(whichTweak)
                         End If
-                        If Not ST4 Is Nothing Then
+                        If Not tweakKey Is Nothing Then
                             If IsClassic Then
                                 If chkTweak.Checked = True Then
                                     chkTweak.Text = Uncheck
-                                    ST4.SetValue("CascadePrinters", "YES", RegistryValueType.String)
+                                    tweakKey.SetValue("CascadePrinters", "YES", RegistryValueType.String)
                                 Else
                                     chkTweak.Text = Check
-                                    ST4.SetValue("CascadePrinters", "NO", RegistryValueType.String)
+                                    tweakKey.SetValue("CascadePrinters", "NO", RegistryValueType.String)
                                 End If
                             Else
                                 If chkTweak.Checked = True Then
                                     chkTweak.Text = Uncheck
-                                    ST4.SetValue("Start_ShowPrinters", 2, RegistryValueType.Dword)
+                                    tweakKey.SetValue("Start_ShowPrinters", 2, RegistryValueType.Dword)
                                 Else
                                     chkTweak.Text = Check
-                                    ST4.SetValue("Start_ShowPrinters", 0, RegistryValueType.Dword)
+                                    tweakKey.SetValue("Start_ShowPrinters", 0, RegistryValueType.Dword)
                                 End If
                             End If
-                            ST4.Close()
+                            tweakKey.Close()
                         End If
 
                     Catch ex As Exception
@@ -1930,29 +1930,29 @@ Public Class StartMenuForm
                         '----check to see if the folder for the page of tweaks exists by date
                         Dim whichTweak As String = ReturnFileName(CheckForFolder("CascadeMyPictures", "StartMenuTweaks"), "CascadeMyPictures")
                         '----backup the registry key 
-                        Dim ST4 As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
+                        Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
                         If Not System.IO.File.Exists(whichTweak) Then
-                            ST4.ToBinary(whichTweak)
+                            tweakKey.ToBinary(whichTweak)
                         End If
-                        If Not ST4 Is Nothing Then
+                        If Not tweakKey Is Nothing Then
                             If IsClassic Then
                                 If chkTweak.Checked = True Then
                                     chkTweak.Text = Uncheck
-                                    ST4.SetValue("CascadeMyPictures", "YES", RegistryValueType.String)
+                                    tweakKey.SetValue("CascadeMyPictures", "YES", RegistryValueType.String)
                                 Else
                                     chkTweak.Text = Check
-                                    ST4.SetValue("CascadeMyPictures", "NO", RegistryValueType.String)
+                                    tweakKey.SetValue("CascadeMyPictures", "NO", RegistryValueType.String)
                                 End If
                             Else
                                 If chkTweak.Checked = True Then
                                     chkTweak.Text = Uncheck
-                                    ST4.SetValue("Start_ShowMyPics", 2, RegistryValueType.Dword)
+                                    tweakKey.SetValue("Start_ShowMyPics", 2, RegistryValueType.Dword)
                                 Else
                                     chkTweak.Text = Check
-                                    ST4.SetValue("Start_ShowMyPics", 0, RegistryValueType.Dword)
+                                    tweakKey.SetValue("Start_ShowMyPics", 0, RegistryValueType.Dword)
                                 End If
                             End If
-                            ST4.Close()
+                            tweakKey.Close()
                         End If
 
                     Catch ex As Exception
