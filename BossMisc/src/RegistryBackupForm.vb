@@ -74,7 +74,6 @@ Partial Public Class RegistryBackupForm
             If Me.chkRoot.Checked Then
                 ' Any failure in this block skips this hive's progress step, and the run
                 ' goes on to the next hive.
-                regKey = Nothing
                 Try
                     Me.lStatus.Text = "Backing up HKEY_CLASSES_ROOT"
                     Me.lStatus.Refresh()
@@ -100,7 +99,6 @@ Partial Public Class RegistryBackupForm
             End If
 
             If Me.chkMachine.Checked Then
-                regKey = Nothing
                 Try
                     Me.lStatus.Text = "Backing up HKEY_LOCAL_MACHINE"
                     Me.lStatus.Refresh()
@@ -125,7 +123,6 @@ Partial Public Class RegistryBackupForm
             End If
 
             If Me.chkCurrent.Checked Then
-                regKey = Nothing
                 Try
                     Me.lStatus.Text = "Backing up HKEY_CURRENT_USER"
                     Me.lStatus.Refresh()
@@ -150,7 +147,6 @@ Partial Public Class RegistryBackupForm
             End If
 
             If Me.chkUsers.Checked Then
-                regKey = Nothing
                 Try
                     Me.lStatus.Text = "Backing up HKEY_USERS"
                     Me.lStatus.Refresh()
@@ -175,7 +171,6 @@ Partial Public Class RegistryBackupForm
             End If
 
             If Me.chkConfig.Checked Then
-                regKey = Nothing
                 Try
                     Me.lStatus.Text = "Backing up HKEY_CURRENT_CONFIG"
                     Me.lStatus.Refresh()
