@@ -133,7 +133,7 @@ Public Class StartMenuForm
         tvNode.NodeFont = New Font("Arial", 9, FontStyle.Regular)
         tvNode.ForeColor = Color.Navy
         tvNode.Text = "Applies to Windows XP Start Menu - Not Classic Menu"
-        tvNode.Tag = 9
+        tvNode.Tag = 2
         tvNode.ImageIndex = 3
         tvNode.SelectedImageIndex = 3
         tvParentNode.Nodes.Add(tvNode)
@@ -767,7 +767,7 @@ Public Class StartMenuForm
                     Try
                         Dim tweakValue As Integer = 0
                         Dim tweakKey As RegistryKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\NonEnum", False)
-                        If Not tweakKey Is Nothing Then
+                        If Not tweakKey Is Nothing OrElse Not IsClassic Then
                             ' For the classic menu the value named by the GUID string under
                             ' NonEnum is read, where DWORD 1 shows checked. Otherwise
                             ' Start_ShowMyComputer under Explorer\Advanced is read.
@@ -791,9 +791,10 @@ Public Class StartMenuForm
                                     chkTweak.Enabled = True
                                 End If
                             Else
-                                ' The NonEnum handle is closed before the variable is reused for
-                                ' the Advanced key, so only one handle is open at a time.
-                                tweakKey.Close()
+                                ' The NonEnum handle, if the key exists, is closed before the
+                                ' variable is reused for the Advanced key, so only one handle is
+                                ' open at a time.
+                                If Not tweakKey Is Nothing Then tweakKey.Close()
                                 tweakKey = RegistryDatabase.OpenBaseKey(RegistryRootKey.CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced", False)
                                 If tweakKey.QueryOnValueExist("Start_ShowMyComputer") Then
                                     tweakValue = tweakKey.QueryDwordValue("Start_ShowMyComputer")
@@ -1552,12 +1553,12 @@ Public Class StartMenuForm
                             If Not System.IO.File.Exists(whichTweak) Then
                                 classicKey.ToBinary(whichTweak)
                             End If
-                            If chkTweak.Checked = False Then
+                            If chkTweak.Checked = True Then
                                 chkTweak.Text = Uncheck
-                                classicKey.SetValue("{20D04FE0-3AEA-1069-A2D8-08002B30309D}", "", RegistryValueType.String) 'enable
+                                classicKey.SetValue("{20D04FE0-3AEA-1069-A2D8-08002B30309D}", 1, RegistryValueType.Dword) 'disable
                             Else
                                 chkTweak.Text = Check
-                                classicKey.DeleteValue("{20D04FE0-3AEA-1069-A2D8-08002B30309D}") 'disable
+                                classicKey.DeleteValue("{20D04FE0-3AEA-1069-A2D8-08002B30309D}") 'enable
                             End If
                             classicKey.Close()
                         Else
@@ -1645,10 +1646,10 @@ Public Class StartMenuForm
                             End If
                             If chkTweak.Checked = True Then
                                 chkTweak.Text = Uncheck
-                                tweakKey.SetValue("Start_ShowSetProgramAccessAndDefaults", 1, RegistryValueType.Dword)
+                                tweakKey.SetValue("Start_ShowSetProgramAccessAndDefaults", 0, RegistryValueType.Dword)
                             Else
                                 chkTweak.Text = Check
-                                tweakKey.SetValue("Start_ShowSetProgramAccessAndDefaults", 0, RegistryValueType.Dword)
+                                tweakKey.SetValue("Start_ShowSetProgramAccessAndDefaults", 1, RegistryValueType.Dword)
                             End If
                             tweakKey.Close()
                         End If
