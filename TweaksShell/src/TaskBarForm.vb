@@ -546,9 +546,10 @@ Public Class TaskBarForm
                     If Not xKey Is Nothing Then
                         If xKey.QueryOnValueExist("NoTrayContextMenu") Then
                             Dim xNoTrayContextMenu As Integer = xKey.QueryDwordValue("NoTrayContextMenu")
-                            ' A stored 0 shows as checked, which matches SaveTweaks writing 0 for
-                            ' checked and 1 for unchecked. Any other value shows as unchecked.
-                            If xNoTrayContextMenu = 0 Then
+                            ' A stored 1 (the menu is disabled) shows as checked, which matches
+                            ' SaveTweaks writing 1 for checked and 0 for unchecked. Any other value
+                            ' shows as unchecked.
+                            If xNoTrayContextMenu = 1 Then
                                 Me.chkTweak.Text = Uncheck
                                 Me.chkTweak.Checked = True
                                 Me.chkTweak.Enabled = True
@@ -786,10 +787,10 @@ Public Class TaskBarForm
 
                         If Me.chkTweak.Checked Then
                             chkTweak.Text = Uncheck
-                            xKey.SetValue("NoTrayContextMenu", 0, BlackBytes.Registry.RegistryValueType.REG_DWORD)
+                            xKey.SetValue("NoTrayContextMenu", 1, BlackBytes.Registry.RegistryValueType.REG_DWORD)
                         Else
                             Me.chkTweak.Text = Check
-                            xKey.SetValue("NoTrayContextMenu", 1, BlackBytes.Registry.RegistryValueType.REG_DWORD)
+                            xKey.SetValue("NoTrayContextMenu", 0, BlackBytes.Registry.RegistryValueType.REG_DWORD)
                         End If
 
                         xKey.Close()
