@@ -370,9 +370,9 @@ Public Class HardDriveTweaks
 
 								Dim value As Integer = pKey.QueryDwordValue("NoCDBurning")
 
-								' If we get a value of 0 in the registry we know that the feature is not disabled
-								' if you look at their key it is backwards so we swap the values and check for 0 and set to our checkbox
-								If value = 0 Then
+								' A value of 1 means CD burning is disabled, as the checkbox says, and
+								' 0 means it is not; Save writes the same way.
+								If value = 1 Then
 									chkTweak.Checked = True
 									chkTweak.Text = Uncheck
 								Else
