@@ -847,7 +847,17 @@ Public Class ExplorerFileForm
                             Me.chkTweak.Text = Check
                             Me.chkTweak.Enabled = True
                         Else
-                            If RegKey.QueryOnValueExist("rundll32.exe shell32.dll,OpenAs_RunDLL %1") Then
+                            ' On is the shorter command that SaveTweaks writes as the key's default
+                            ' value (REG_SZ). Windows keeps the command as REG_EXPAND_SZ, read as well.
+                            Dim openCommand As String = ""
+                            If RegKey.QueryOnValueExist("") Then
+                                Try
+                                    openCommand = RegKey.QueryStringValue("")
+                                Catch ex As Exception
+                                    openCommand = RegKey.QueryExpandedStringValue("")
+                                End Try
+                            End If
+                            If openCommand = "%SystemRoot%\system32\rundll32.exe %SystemRoot%\system32\shell32.dll,OpenAs_RunDLL %1" Then
                                 Me.chkTweak.Checked = True
                                 Me.chkTweak.Text = Uncheck
                                 Me.chkTweak.Enabled = True
@@ -902,15 +912,22 @@ Public Class ExplorerFileForm
                     Me.meInfo.Text = table.GetMemo("tweak")
                     table.Close()
                     Try
-                        RegKey = RegistryDatabase.OpenBaseKey(BlackBytes.Registry.RegistryRootKey.HKEY_CLASSES_ROOT).OpenSubKey("AllFilesystemObjects\shellex\ContextMenuHandler\SendTo", False)
+                        RegKey = RegistryDatabase.OpenBaseKey(BlackBytes.Registry.RegistryRootKey.HKEY_CLASSES_ROOT).OpenSubKey("AllFilesystemObjects\shellex\ContextMenuHandlers\Send To", False)
                         If RegKey Is Nothing Then
                             Me.chkTweak.Checked = False
                             Me.chkTweak.Text = Check
                             Me.chkTweak.Enabled = True
                         Else
-                            Me.chkTweak.Checked = True
-                            Me.chkTweak.Text = Uncheck
-                            Me.chkTweak.Enabled = True
+                            ' On is the handler CLSID as the default value; off leaves it empty.
+                            If RegKey.QueryOnValueExist("") AndAlso RegKey.QueryStringValue("") <> "" Then
+                                Me.chkTweak.Checked = True
+                                Me.chkTweak.Text = Uncheck
+                                Me.chkTweak.Enabled = True
+                            Else
+                                Me.chkTweak.Checked = False
+                                Me.chkTweak.Text = Check
+                                Me.chkTweak.Enabled = True
+                            End If
                             RegKey.Close()
                         End If
                     Catch ex As Exception
@@ -1240,9 +1257,10 @@ Public Class ExplorerFileForm
                             RegKey.CreateSubKey("Move To")
                             RegKey.Close()
                             RegKey = RegistryDatabase.OpenBaseKey(BlackBytes.Registry.RegistryRootKey.HKEY_CLASSES_ROOT).OpenSubKey("AllFilesystemObjects\shellex\ContextMenuHandlers\Move To", True)
-                            ' "Move To" gets the same handler CLSID as "Copy To". Both subkeys are
-                            ' written with one value so the two menu entries come and go together.
-                            RegKey.SetValue("", "{C2FBB630-2971-11d1-A18C-00C04FD75D13}", BlackBytes.Registry.RegistryValueType.REG_SZ)
+                            ' "Move To" gets its own handler CLSID, one above that of "Copy To".
+                            ' Both subkeys are written together so the two menu entries come and
+                            ' go together.
+                            RegKey.SetValue("", "{C2FBB631-2971-11d1-A18C-00C04FD75D13}", BlackBytes.Registry.RegistryValueType.REG_SZ)
                             RegKey.Close()
                         Else
                             Me.chkTweak.Text = Check
@@ -1260,6 +1278,11 @@ Public Class ExplorerFileForm
                     Dim regFilePath As String = ReturnFileName(CheckForFolder("AppendCompletion", "ExplorerFileTweaks"), "AppendCompletion")
                     Try
                         RegKey = RegistryDatabase.OpenBaseKey(BlackBytes.Registry.RegistryRootKey.HKEY_CURRENT_USER).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\AutoComplete", True)
+                        ' The read side treats a missing AutoComplete key as "off", so it is
+                        ' created here before use.
+                        If RegKey Is Nothing Then
+                            RegKey = RegistryDatabase.OpenBaseKey(BlackBytes.Registry.RegistryRootKey.HKEY_CURRENT_USER).CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\AutoComplete")
+                        End If
                         If File.Exists(regFilePath) Then
                         Else
                             RegKey.ToBinary(regFilePath)
