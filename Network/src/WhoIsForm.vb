@@ -113,9 +113,9 @@ Public Class WhoIsForm
 
             'Now read back all the information returned.
             streamread = New System.IO.StreamReader(networkstream)
-            ' Read until Peek reports -1, meaning the reader has no further characters. ReadLine
-            ' drops each line break, so one is added back.
-            Do While streamread.Peek <> -1
+            ' Read until the server closes the connection (RFC 3912), waiting for each part of the
+            ' answer as it arrives. ReadLine drops each line break, so one is added back.
+            Do While Not streamread.EndOfStream
                 whoisResponse = streamread.ReadLine
                 meInfo.Text &= whoisResponse & vbNewLine
             Loop
