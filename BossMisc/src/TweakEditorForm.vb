@@ -13,6 +13,8 @@ Public Class TweakEditorForm
     ''' section list during Load does not start page or item loading.
     ''' </summary>
     Private isLoaded As Boolean = False
+    ''' <summary>The tweakID of the item Edit opened, which Save updates.</summary>
+    Private editTweakID As Integer
 
     Private Sub TweakEditorForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) _
             Handles MyBase.Load
@@ -152,7 +154,8 @@ Public Class TweakEditorForm
         table.Open()
         table.ActiveIndex = "PRIMARY_KEY"
         ' The ID comes from the first column text of the focused row.
-        table.SetFilter("tweakID = " & Convert.ToInt32(lvTitle.FocusedItem.Text))
+        editTweakID = Convert.ToInt32(lvTitle.FocusedItem.Text)
+        table.SetFilter("tweakID = " & editTweakID)
         If table.RowCount = 1 Then
             teTitle.Text = table.GetString("title")
             meInfo.Text = table.GetMemo("tweak")
@@ -181,9 +184,8 @@ Public Class TweakEditorForm
         table = New VistaDBTable(db, "tweakInfo")
         table.Open()
         table.ActiveIndex = "PRIMARY_KEY"
-        ' The row is looked up again by the focused ID at save time, so focus must still be on the
-        ' item opened for editing.
-        table.SetFilter("tweakID = " & Convert.ToInt32(lvTitle.FocusedItem.Text))
+        ' The row opened by Edit is saved, whichever item the list has focused since.
+        table.SetFilter("tweakID = " & editTweakID)
         If table.RowCount = 1 Then
             table.PutString("tweakSection", cboSectionName.Text)
             table.PutString("tweakPage", cboPageName.Text)
