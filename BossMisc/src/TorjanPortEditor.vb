@@ -156,6 +156,11 @@ Partial Public Class TorjanPortEditor
             If table.RowCount > 0 Then
                 table.PutString("trojName", tName.Text)
                 table.Post()
+            Else
+                ' No single row of this port was found, so nothing was added.
+                table.Close()
+                MessageBox.Show("This port number has no entry to add a trojan name to." & vbCrLf & "Please add the port number first.", "CalsaRel BOSS DB Editor", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Exit Sub
             End If
             table.Close()
             LoadTrojanNames(Me.sePort.Text)
