@@ -996,9 +996,12 @@ Public Class InternetExplorerApperanceForm
                         ' file name, so backups for one tweak stay together.
                         fileName = ReturnFileName(CheckForFolder("ChangeUpdateText", "InternetExplorerAppearance"), "ChangeUpdateText")
 
-                        ' Opened writable. This key must already exist for the backup and the
-                        ' write below to succeed.
+                        ' Opened writable, and created first when it does not exist yet, as the
+                        ' read side shows an empty text then.
                         rKey = BlackBytes.Registry.RegistryDatabase.OpenBaseKey(BlackBytes.Registry.RegistryRootKey.CurrentUser).OpenSubKey("Software\Policies\Microsoft\Internet Explorer", True)
+                        If rKey Is Nothing Then
+                            rKey = BlackBytes.Registry.RegistryDatabase.OpenBaseKey(BlackBytes.Registry.RegistryRootKey.CurrentUser).CreateSubKey("Software\Policies\Microsoft\Internet Explorer")
+                        End If
                         If Not File.Exists(fileName) Then
                             rKey.ToBinary(fileName)
                         End If
