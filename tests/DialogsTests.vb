@@ -32,13 +32,17 @@ Public Class DialogsTests
 
                    Member(Of Button)(dialog, "btnNew").PerformClick()
                    Item(dialog, "First", "One")
-                   Dim added As ListViewItem = Pick(list, Rows(list).Single().Split(" "c)(0))
+                   Member(Of Button)(dialog, "btnNew").PerformClick()
+                   Item(dialog, "Other", "Kept")
+                   Dim added As ListViewItem = Pick(list, Rows(list)(0).Split(" "c)(0))
                    Member(Of Button)(dialog, "btnEditItem").PerformClick()
                    Assert.Equal({"First", "One"}, {Member(Of TextBox)(dialog, "teTitle").Text, Member(Of RichTextBox)(dialog, "meInfo").Text})
+                   ' Another item clicked while editing: Save still updates the item Edit opened.
+                   Pick(list, Rows(list)(1).Split(" "c)(0))
                    Item(dialog, "Second", "Two")
-                   Assert.Equal({added.Text & " Second"}, Rows(list))
+                   Assert.Equal(added.Text & " Second", Rows(list)(0))
                End Sub)
-        Assert.Equal("Two", Data.Scalar("tweakInfo.vdb", "SELECT tweak FROM tweakInfo WHERE tweakSection = 'Dialog Tests' AND tweakPage = 'Dialog Page'"))
+        Assert.Equal("Two|Kept", Data.Scalar("tweakInfo.vdb", "SELECT group_concat(tweak, '|') FROM (SELECT tweak FROM tweakInfo WHERE tweakSection = 'Dialog Tests' AND tweakPage = 'Dialog Page' ORDER BY tweakID)"))
     End Sub
 
     <Fact> Public Sub GlossaryEditorBrowsesByLetterAndAddsUpdatesAndDeletesATerm()
@@ -146,6 +150,11 @@ Public Class DialogsTests
                    Assert.Equal("A remote administration trojan.", Member(Of RichTextBox)(dialog, "meInfo").Text)
 
                    Member(Of SpinEdit)(dialog, "sePort").EditValue = 1999D
+                   ' A name for a port not yet added is refused, not said to be added.
+                   Member(Of TextBox)(dialog, "tName").Text = "Early"
+                   Member(Of Button)(dialog, "btnNew").PerformClick()
+                   Assert.True(Dialogs.Saw("This port number has no entry"))
+                   Assert.False(Dialogs.Saw("New trojan name added"))
                    ClickLink(dialog)
                    Assert.True(Dialogs.Saw("New trojan port number added."))
                    For Each name As String In {"First", "Second"}

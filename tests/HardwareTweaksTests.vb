@@ -14,12 +14,16 @@ Public Class HardwareTweaksTests
     <Fact> Public Sub DiskDrivesSaveTheSpaceWarningAfterBackingUpItsKey()
         Const key As String = "SYSTEM\CurrentControlSet\Services\LanmanServer\Parameters"
         SetValue(Registry.LocalMachine, key, "DiskSpaceThreshold", 15)
+        SetValue(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", "NoCDBurning", 1)
         Dim backups As String = BackupFolder("DiskDrives", "HardDiskSpaceWarning")
         Ui.Run(Sub()
                    Dim page As Control = OpenTweak("Disk Drive Tweaks", "Hard Disk space warning")
                    Assert.Equal(15D, Member(Of NumericUpDown)(page, "seSpace").Value)
                    Member(Of NumericUpDown)(page, "seSpace").Value = 20
                    Save(page, "Registry key backed up to:", "regBackup_HardDiskSpaceWarning_", "Registry change completed.")
+                   ' NoCDBurning = 1 is CD burning disabled, which the box shows checked.
+                   PickTweak(page, "Disable CD burning")
+                   Assert.True(Member(Of CheckBox)(page, "chkTweak").Checked)
                End Sub)
         Assert.Contains("[HKEY_LOCAL_MACHINE\" & key & "]" & vbCrLf & """DiskSpaceThreshold""=dword:0000000f" & vbCrLf, OnlyBackup(backups))
         Assert.Equal(20, Registry.GetValue("HKEY_LOCAL_MACHINE\" & key, "DiskSpaceThreshold", Nothing))

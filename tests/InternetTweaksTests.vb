@@ -46,15 +46,20 @@ Public Class InternetTweaksTests
     End Sub
 
     ''' <summary>
-    ''' Appearance creates only the splash screen's machine key when missing; another missing key shows
-    ''' the save error and is not made.
+    ''' Appearance creates the splash screen's machine key and the Windows Update text's policy key when
+    ''' missing; another missing key shows the save error and is not made.
     ''' </summary>
-    <Fact> Public Sub AppearanceCreatesOnlyTheSplashKeyAndTellsOfOtherMissingKeys()
+    <Fact> Public Sub AppearanceCreatesThePolicyKeysAndTellsOfOtherMissingKeys()
         Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Policies\Microsoft\Internet Explorer", False)
+        Registry.CurrentUser.DeleteSubKeyTree(Policies, False)
         Registry.CurrentUser.DeleteSubKeyTree("Software\Microsoft\Internet Explorer\Toolbar", False)
         Ui.Run(Sub()
                    Dim page As Control = OpenTweak("Internet Explorer - Appearance", "Disable IE splash screen")
                    Member(Of CheckBox)(page, "chkTweak").Checked = True
+                   Save(page)
+
+                   PickTweak(page, "Change Windows Update Text")
+                   Member(Of TextBox)(page, "beText").Text = "Patches"
                    Save(page)
 
                    PickTweak(page, "Lock IE toolbars")
@@ -63,6 +68,7 @@ Public Class InternetTweaksTests
                    Assert.Equal("There has been an error trying to save the new registry setting for: Locked Toolbars", Member(Of RichTextBox)(page, "meInfo").Text)
                End Sub)
         Assert.Equal(1, Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Policies\Microsoft\Internet Explorer\Infodelivery\Restrictions", "NoSplash", Nothing))
+        Assert.Equal("Patches", Registry.GetValue("HKEY_CURRENT_USER\" & Policies, "Windows Update Menu Text", Nothing))
         Assert.Null(Registry.CurrentUser.OpenSubKey("Software\Microsoft\Internet Explorer\Toolbar"))
     End Sub
 

@@ -198,6 +198,27 @@ Public Class NetworkTests
                        Dim record As IEnumerable(Of String) = File.ReadAllLines(Path.Combine(Application.StartupPath, "WhoisRecords.txt")).SkipWhile(Function(l) l <> "Domain Name: example.test").TakeWhile(Function(l) l <> "")
                        Assert.Contains(String.Join(vbLf, record.Concat({"", "Results courtesy of"})), String.Join(vbLf, info.Lines))
                        SavesAndCopies(page, info.Text, "WhoIs")
+
+                       ' An answer that comes in two parts, the second a moment later, is shown whole.
+                       server.Kill()
+                       server.WaitForExit()
+                       server = Nothing
+                       Dim listener As New TcpListener(IPAddress.Loopback, 43)
+                       listener.Start()
+                       Dim answer As Task = Task.Run(Sub()
+                                                         Using client As TcpClient = listener.AcceptTcpClient(), writer As New StreamWriter(client.GetStream())
+                                                             Dim query As String = New StreamReader(client.GetStream()).ReadLine()
+                                                             writer.Write("Domain Name: " & query & vbCrLf)
+                                                             writer.Flush()
+                                                             Threading.Thread.Sleep(500)
+                                                             writer.Write("Registrar: Later" & vbCrLf)
+                                                         End Using
+                                                     End Sub)
+                       LookUp(page, "slow.test")
+                       listener.Stop()
+                       answer.Wait()
+                       Assert.Contains("Domain Name: slow.test", info.Lines)
+                       Assert.Contains("Registrar: Later", info.Lines)
                    End Sub)
         Finally
             If server IsNot Nothing Then server.Kill()

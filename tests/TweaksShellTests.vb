@@ -83,6 +83,7 @@ Public Class TweaksShellTests
         SetValue(Registry.CurrentUser, Explorer & "\Advanced", "TaskbarGroupSize", 3)
         SetValue(Registry.CurrentUser, Explorer & "\TrayNotify", "IconStreams", New Byte() {1, 2})
         SetValue(Registry.CurrentUser, Explorer & "\TrayNotify", "PastIconsStream", New Byte() {3})
+        SetValue(Registry.CurrentUser, Policies, "NoTrayContextMenu", 0)
         Dim backups As String = BackupFolder("TaskbarTweaks", "TaskbarGroupSize")
         Ui.Run(Sub()
                    Dim page As Control = OpenTweak("Windows Taskbar", "Set taskbar button group size")
@@ -95,6 +96,14 @@ Public Class TweaksShellTests
                    Assert.Equal("Clear icons", check.Text)
                    check.Checked = True
                    Save(page)
+
+                   PickTweak(page, "Disable taskbar context menu")
+                   check.Checked = True
+                   Save(page)
+                   Assert.Equal(1, Registry.GetValue("HKEY_CURRENT_USER\" & Policies, "NoTrayContextMenu", Nothing))
+                   Dim tree As TreeView = Member(Of TreeView)(page, "tvTweaks")
+                   tree.SelectedNode = tree.SelectedNode.Nodes(0)
+                   Assert.True(check.Checked)
                End Sub)
         Assert.Contains("""TaskbarGroupSize""=dword:00000003", OnlyBackup(backups))
         Assert.Equal(4, Registry.GetValue("HKEY_CURRENT_USER\" & Explorer & "\Advanced", "TaskbarGroupSize", Nothing))
@@ -144,21 +153,38 @@ Public Class TweaksShellTests
 
     ''' <summary>
     ''' The classic Start Menu (NoSimpleStartMenu = 1 when the page loads) keeps its settings as policies,
-    ''' the XP menu in Explorer\Advanced.
+    ''' the XP menu in Explorer\Advanced; each tweak saved checked reads back checked.
     ''' </summary>
     <Fact> Public Sub StartMenuWritesTheClassicOrTheXPMenusValue()
+        Const NonEnum As String = "Software\Microsoft\Windows\CurrentVersion\Policies\NonEnum"
+        Const MyComputer As String = "{20D04FE0-3AEA-1069-A2D8-08002B30309D}"
         SetValue(Registry.CurrentUser, Explorer & "\Advanced", "Start_ShowRecentDocs", 2)
+        Registry.CurrentUser.DeleteSubKeyTree(NonEnum, False)
         For Each classic As Integer In {0, 1}
             SetValue(Registry.CurrentUser, Policies, "NoSimpleStartMenu", classic)
             Ui.Run(Sub()
                        Dim page As Control = OpenTweak("Start Menu Tweaks", "Remove recent documents from the Start Menu")
-                       Member(Of CheckBox)(page, "chkTweak").Checked = True
+                       Dim check As CheckBox = Member(Of CheckBox)(page, "chkTweak")
+                       Dim tree As TreeView = Member(Of TreeView)(page, "tvTweaks")
+                       check.Checked = True
                        Save(page)
+                       For Each tweak As String In {"Remove My Computer from Desktop and Start Menu", "Remove Set Program Access and Defaiults from Start Menu"}
+                           PickTweak(page, tweak)
+                           check.Checked = True
+                           Save(page)
+                           tree.SelectedNode = tree.SelectedNode.Nodes(0)
+                           Assert.True(check.Checked, tweak)
+                       Next
+                       ' The pinned items' note for the XP menu shows the pinned items' tweak.
+                       PickTweak(page, "Remove pinned items from the Start Menu")
+                       tree.SelectedNode = tree.SelectedNode.Nodes(1)
+                       Assert.Equal("Remove pinned items from the Start Menu", Member(Of RichTextBox)(page, "meInfo").Text)
                    End Sub)
             Ui.CloseAll()
         Next
         Assert.Equal(0, Registry.GetValue("HKEY_CURRENT_USER\" & Explorer & "\Advanced", "Start_ShowRecentDocs", Nothing))
         Assert.Equal(1, Registry.GetValue("HKEY_CURRENT_USER\" & Policies, "NoRecentDocsMenu", Nothing))
+        Assert.Equal(New Object() {0, 0, 1, 1}, New Object() {Registry.GetValue("HKEY_CURRENT_USER\" & Explorer & "\Advanced", "Start_ShowMyComputer", Nothing), Registry.GetValue("HKEY_CURRENT_USER\" & Explorer & "\Advanced", "Start_ShowSetProgramAccessAndDefaults", Nothing), Registry.GetValue("HKEY_CURRENT_USER\" & NonEnum, MyComputer, Nothing), Registry.GetValue("HKEY_CURRENT_USER\" & Policies, "NoSMConfigurePrograms", Nothing)})
     End Sub
 
     ''' <summary>

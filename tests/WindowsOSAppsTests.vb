@@ -10,6 +10,7 @@ Public Class WindowsOSAppsTests
     Private Const Avi As String = "{87D62D94-71B3-4b9a-9489-5FE6850DC73E}"
     Private Const Handlers As String = "AllFilesystemObjects\shellex\ContextMenuHandlers"
     Private Const Folder As String = "{C2FBB630-2971-11d1-A18C-00C04FD75D13}"
+    Private Const MoveFolder As String = "{C2FBB631-2971-11d1-A18C-00C04FD75D13}"
 
     ''' <summary>On renames the AVI key to -{...} with what it holds; the page reads that as on, and off renames it back.</summary>
     <Fact> Public Sub FilesRenamesTheAviKeyAndBack()
@@ -36,23 +37,45 @@ Public Class WindowsOSAppsTests
         Assert.Equal("quartz.dll", Registry.GetValue("HKEY_CLASSES_ROOT\CLSID\" & Avi & "\InProcServer32", "", Nothing))
     End Sub
 
-    ''' <summary>The Copy To and Move To subkeys are made with the folder handler, read back as on, and removed.</summary>
+    ''' <summary>
+    ''' The Copy To and Move To subkeys are made with their folder handlers, read back as on, and removed;
+    ''' Send To and Open With read back as saved, and auto complete makes its missing key.
+    ''' </summary>
     <Fact> Public Sub FilesAddsAndRemovesCopyToAndMoveTo()
         Registry.ClassesRoot.DeleteSubKeyTree(Handlers, False)
         Registry.ClassesRoot.CreateSubKey(Handlers & "\Send To").Close()
+        Using k As RegistryKey = Registry.ClassesRoot.CreateSubKey("Unknown\shell\openas\command")
+            k.SetValue("", "%SystemRoot%\system32\rundll32.exe %SystemRoot%\system32\shell32.dll,OpenAs_RunDLL %1 %2", RegistryValueKind.ExpandString)
+        End Using
+        Registry.CurrentUser.DeleteSubKeyTree("Software\Microsoft\Windows\CurrentVersion\Explorer\AutoComplete", False)
         Ui.Run(Sub()
                    Dim page As Control = OpenTweak("Explorer - Files", "Add menu option to Move or Copy To as folder")
                    Dim check As CheckBox = Member(Of CheckBox)(page, "chkTweak")
                    check.Checked = True
                    Save(page)
                    Assert.Equal(Folder, Registry.GetValue("HKEY_CLASSES_ROOT\" & Handlers & "\Copy To", "", Nothing))
-                   Assert.Equal(Folder, Registry.GetValue("HKEY_CLASSES_ROOT\" & Handlers & "\Move To", "", Nothing))
+                   Assert.Equal(MoveFolder, Registry.GetValue("HKEY_CLASSES_ROOT\" & Handlers & "\Move To", "", Nothing))
 
                    ReadAgain(page)
                    Assert.True(check.Checked And check.Enabled)
                    check.Checked = False
                    Save(page)
+
+                   For Each tweak As String In {"Show Send To context menu", "Show 'Open With' program checkbox"}
+                       For Each state As Boolean In {True, False}
+                           TweakPages.PickTweak(page, tweak)
+                           Assert.True(check.Enabled, tweak)
+                           check.Checked = state
+                           Save(page)
+                           ReadAgain(page)
+                           Assert.Equal(state, check.Checked)
+                       Next
+                   Next
+                   TweakPages.PickTweak(page, "Change auto complete mode")
+                   check.Checked = True
+                   Save(page)
                End Sub)
+        Assert.Equal("Yes", Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\AutoComplete", "Append Completion", Nothing))
         Using k As RegistryKey = Registry.ClassesRoot.OpenSubKey(Handlers)
             Assert.Equal({"send to"}, k.GetSubKeyNames().Select(Function(n) n.ToLowerInvariant()).ToArray())
         End Using
