@@ -63,7 +63,7 @@ Public Class WindowsOSAppsTests
 
                    For Each tweak As String In {"Show Send To context menu", "Show 'Open With' program checkbox"}
                        For Each state As Boolean In {True, False}
-                           TweakPages.PickTweak(page, tweak)
+                           PickTweak(page, tweak)
                            Assert.True(check.Enabled, tweak)
                            check.Checked = state
                            Save(page)
@@ -71,7 +71,7 @@ Public Class WindowsOSAppsTests
                            Assert.Equal(state, check.Checked)
                        Next
                    Next
-                   TweakPages.PickTweak(page, "Change auto complete mode")
+                   PickTweak(page, "Change auto complete mode")
                    check.Checked = True
                    Save(page)
                End Sub)
